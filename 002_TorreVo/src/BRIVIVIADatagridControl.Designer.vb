@@ -1,0 +1,52 @@
+Partial Class BRIVIVIADatagridControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents dsDatagridControl As TorreVo.DatagridControlDataSet
+    Friend WithEvents bsDatagridControl As System.Windows.Forms.BindingSource
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblTotal As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents btnEditarRegistro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnEditarCelda As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MitOrdenamiento As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MitSeleccionarColumnas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblFiltro As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents bsPaginacion As System.Windows.Forms.BindingSource
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents btnBorrarFiltros As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerFiltroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblOrdenamiento As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents dtgControl As BRIVIVIADataGridView
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnVer As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnColumnas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnOrdenamiento As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents cmbPaginacionNumeroRegistros As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents btnActualizar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnMoverPrimerItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnMoverItemPrevio As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents txtPaginacion As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents lblContadorPaginacion As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents BindingNavigatorSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnMoverSiguienteItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnMoverUltimoItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnAgregar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEditar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnDeshacer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnExportar As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnGrafico As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents pnlWaitCursor As System.Windows.Forms.Panel
+    Friend WithEvents pbBarraEspera As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+End Class
