@@ -1,0 +1,1 @@
+-- Seed rows for a first start of the control database.
