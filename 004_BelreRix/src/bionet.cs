@@ -263,7 +263,7 @@ namespace BelreRix
 
                 for (int i = 0; i < m_NumOfUser; i++)
                 {
-                    arrUserHdr[i] = (BSSDK.BEUserHdr)Marshal.PtrToStructure(new IntPtr(pUserHdr.ToInt32() + (i * Marshal.SizeOf(typeof(BSSDK.BEUserHdr)))), typeof(BSSDK.BEUserHdr));
+                    arrUserHdr[i] = (BSSDK.BEUserHdr)Marshal.PtrToStructure(new IntPtr(pUserHdr.ToInt64() + (i * Marshal.SizeOf(typeof(BSSDK.BEUserHdr)))), typeof(BSSDK.BEUserHdr));
 
                 MessageBox.Show("ID: " + arrUserHdr[i].userID.ToString() + "Admin:" + arrUserHdr[i].adminLevel.ToString());
                 }
@@ -334,7 +334,7 @@ namespace BelreRix
 
                     // The ReadLog function is used to read the first log record.
                     // You can obtain the log contatiner by casting the super log point.
-                    IntPtr pLog = new IntPtr(readlog.ToInt32() + (totalRead * Marshal.SizeOf(typeof(BSSDK.BSLogRecord))));
+                    IntPtr pLog = new IntPtr(readlog.ToInt64() + (totalRead * Marshal.SizeOf(typeof(BSSDK.BSLogRecord))));
                     // Only the first batch uses BS_ReadLog, and every later batch continues with
                     // BS_ReadNextLog. Each batch is written right after the records already read.
                     // After one full batch, for example, pLog points 8192 records past readlog.
@@ -374,7 +374,7 @@ namespace BelreRix
                     // warning)You should be use Marshal.SizeOf function to obtain the log container size.
                     // DO NOT use the SIZE_OF_EVENTLOG_REC.
 
-                    IntPtr pLog = new IntPtr(readlog.ToInt32() + (i * Marshal.SizeOf(typeof(BSSDK.BSLogRecord))));
+                    IntPtr pLog = new IntPtr(readlog.ToInt64() + (i * Marshal.SizeOf(typeof(BSSDK.BSLogRecord))));
 
                     // Each record is read at a fixed stride of Marshal.SizeOf(BSLogRecord), the
                     // same stride used when the batches were written.
