@@ -80,18 +80,23 @@ public class BSSDK
         return File.Exists(file) ? File.ReadAllLines(file).Select(l => l.Split(' ')).ToList() : new List<string[]>();
     }
 
-    // A device starts its log with "System Started" (106) the first time it is used.
-    static List<BSLogRecord> Logs(uint id)
+    // A device's log starts with "System Started" (106) the first time it is used.
+    static string LogFile(uint id)
     {
-        if (!File.Exists(FileOf(id, ".logs"))) AddLog(id, 0, 106, 0xFFFF);
-        return File.ReadAllLines(FileOf(id, ".logs")).Select(l => l.Split(' ').Select(long.Parse).ToArray()).Select(v => new BSLogRecord {
-            eventTime = (int)v[0], userID = (uint)v[1], eventType = (byte)v[2], tnaEvent = (ushort)v[3], reserved = (uint)v[4] }).ToList();
+        string file = FileOf(id, ".logs");
+        if (!File.Exists(file)) File.WriteAllText(file, Record(0, 106, 0xFFFF));
+        return file;
     }
 
-    static void AddLog(uint id, uint userID, byte eventType, ushort tnaEvent)
+    static string Record(uint userID, byte eventType, ushort tnaEvent)
     {
-        int now = (int)(DateTime.Now - new DateTime(1970, 1, 1)).TotalSeconds;
-        File.AppendAllText(FileOf(id, ".logs"), now + " " + userID + " " + eventType + " " + tnaEvent + " 0\n");
+        return (int)(DateTime.Now - new DateTime(1970, 1, 1)).TotalSeconds + " " + userID + " " + eventType + " " + tnaEvent + " 0\n";
+    }
+
+    static List<BSLogRecord> Logs(uint id)
+    {
+        return File.ReadAllLines(LogFile(id)).Select(l => l.Split(' ').Select(long.Parse).ToArray()).Select(v => new BSLogRecord {
+            eventTime = (int)v[0], userID = (uint)v[1], eventType = (byte)v[2], tnaEvent = (ushort)v[3], reserved = (uint)v[4] }).ToList();
     }
 
     public static int BS_InitSDK() { Directory.CreateDirectory(Dir); return BS_SDK_SUCCESS; }
@@ -176,7 +181,7 @@ public class BSSDK
         uint userID = ((BEUserHdr)Marshal.PtrToStructure(userHdr, typeof(BEUserHdr))).userID;
         IEnumerable<string> kept = Users(id).Where(u => u[0] != userID.ToString()).Select(u => string.Join(" ", u));
         File.WriteAllLines(FileOf(id, ".users"), kept.Concat(new[] { userID + " " + Convert.ToBase64String(hdr) + " " + Convert.ToBase64String(templateData) }));
-        AddLog(id, userID, 23, 0xFFFF);
+        File.AppendAllText(LogFile(id), Record(userID, 23, 0xFFFF));
         return BS_SDK_SUCCESS;
     }
 
@@ -213,7 +218,7 @@ public class BSSDK
     {
         if (!sockets.ContainsKey(handle)) return FAIL;
         numOfLog = Logs(sockets[handle].id).Count;
-        File.WriteAllText(FileOf(sockets[handle].id, ".logs"), "");
+        File.WriteAllText(LogFile(sockets[handle].id), "");
         return BS_SDK_SUCCESS;
     }
 
