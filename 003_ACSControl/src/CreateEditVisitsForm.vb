@@ -336,7 +336,7 @@ Public Class CreateEditVisitsForm
                 Dim dtfecha As Date = Date.Now.Date.Add(New TimeSpan(23, 59, 0))
                 Dim dtEfectiveDateFinal = dtfecha.AddDays(30)
 
-                Dim result As Date? = TmtnVisitsDao.GetActivateVisit(TxtPersonUid.Text)
+                Dim result As Date? = TmtnVisitsDao.GetActivateVisit(TxtPersonUid.Text, o.VST_ID)
                 If (result IsNot Nothing) Then
                     ' A validity on or before the end of the person's latest active visit would
                     ' overlap it, so the save stops here.
@@ -368,7 +368,6 @@ Public Class CreateEditVisitsForm
                 o.VST_NOTES = TxtObservations.Text
                 o.VST_ORGANIZATION_ID = CmbCompany.SelectedValue
                 o.VST_REASON = TxtMotive.Text
-                o.VST_CREATED_BY = DateTime.Now
                 o.VST_MODIFIED_BY = DateTime.Now
 
                 ' A blank vehicle box removes any vehicle from the visit.
@@ -398,6 +397,7 @@ Public Class CreateEditVisitsForm
                         daoTrecVisits.LoadVisits(o.VST_PERSON_ID)
                         MessageBox.Show(Util.GetResxMessage("TmtnVisitsCreateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
+                        DialogResult = DialogResult.OK
                         Close()
                     End If
                 Else
@@ -412,13 +412,13 @@ Public Class CreateEditVisitsForm
                         daoTrecVisits.LoadVisits(o.VST_PERSON_ID)
                         MessageBox.Show(Util.GetResxMessage("TmtnVisitsUpdateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
+                        DialogResult = DialogResult.OK
                         Close()
                     End If
                 End If
 
-                ' This check sits outside both confirmation branches, so it runs after Close() and
-                ' also when the user answered No.
-                If ChkPrint.Checked = True Then
+                ' Prints only after a confirmed save, which set DialogResult to OK before Close().
+                If ChkPrint.Checked = True AndAlso DialogResult = DialogResult.OK Then
                     ' The visit is read back by VST_ID so the label shows the person, employee and
                     ' organization names as stored.
                     VisitVo1 = TmtnVisitsDao.GetByKey_ToPrint(o.VST_ID)

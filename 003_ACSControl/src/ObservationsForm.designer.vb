@@ -68,7 +68,6 @@ Partial Class ObservationsForm
         '
         'BtnSave
         '
-        Me.BtnSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.BtnSave.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.BtnSave.Image = CType(resources.GetObject("BtnSave.Image"), System.Drawing.Image)
         Me.BtnSave.Location = New System.Drawing.Point(119, 104)

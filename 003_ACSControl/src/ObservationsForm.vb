@@ -160,6 +160,7 @@ Public Class ObservationsForm
                     TrecRecordsDao.Update(Me.Key, o, References.ctx.UserName)
                     MessageBox.Show(Util.GetResxMessage("ObservationsUpdateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     '' cerramos el formulario
+                    Me.DialogResult = DialogResult.OK
                     Me.Close()
 
                 End If

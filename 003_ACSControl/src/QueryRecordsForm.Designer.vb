@@ -85,7 +85,7 @@ Partial Class QueryRecordsForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAEditarConDobleClic = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAHabilitarAgrupacion = True
         Me.BRIVIVIADatagridControl1.BRIVIVIALayoutType = Nothing
-        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.Paginado
+        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.EntityFramework
         Me.BRIVIVIADatagridControl1.BRIVIVIAOrdenamientoColumna = ""
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezado = Me.PanelHeader
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezadoVisible = True
@@ -102,8 +102,8 @@ Partial Class QueryRecordsForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAReInicializarColumnasAlRefrescar = False
         Me.BRIVIVIADatagridControl1.BRIVIVIASeleccionMultiple = False
         Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Automatico
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.Control
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.Control
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.EnGrilla
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.EnGrilla
         Me.BRIVIVIADatagridControl1.BRIVIVIATipoSeleccion = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloAgregar = "Agregar"
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloEdicion = "Editar"

@@ -149,64 +149,64 @@ Handles BackgroundWorker1.RunWorkerCompleted
         Try
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("PER_UID", Util.GetResxMessage("AppIdentificationLbl"), True, GetType(System.String), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, , _
-                90, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, False, _
+                90, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("PER_NAME", Util.GetResxMessage("AppNameLbl"), True, GetType(System.String), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, , _
-                300, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, False, _
+                300, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("REC_CHECK_IN", Util.GetResxMessage("AppCheckInLbl"), True, GetType(System.DateTime), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.B_A__No_Visible, True, , _
-                150, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Descendente, True, False, _
+                150, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("REC_CHECK_OUT", Util.GetResxMessage("AppCheckOutLbl"), True, GetType(System.DateTime), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, , _
-                150, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, False, _
+                150, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("VHC_CODE", Util.GetResxMessage("AppVehicleLbl"), True, GetType(System.String), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, True, _
-                100, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, True, _
+                100, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("REC_VISIT_ID", Util.GetResxMessage("AppVisitLbl"), True, GetType(System.Int64), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, True, _
-                100, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, True, _
+                100, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("BRC_NAME", Util.GetResxMessage("LoginFrmBranchLbl"), True, GetType(System.String), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, True, _
-                                100, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, True, _
+                                100, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("CIT_NAME", Util.GetResxMessage("LoginFrmCititesLbl"), True, GetType(System.String), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, True, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, True, _
-                100, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, True, _
+                100, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("REC_ID", "REC_ID", True, GetType(System.Int64), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, False, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, True, _
-                100, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, True, _
+                100, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("REC_DATE", "REC_DATE", True, GetType(System.DateTime), _
-                TorreVo.Controls.TipoCampoDataGridView.Tipo_NoEditable, _
+                TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, False, True, _
-                TorreVo.Controls.TipoOrden.A_B__No_Visible, True, True, _
-                100, TorreVo.Controls.TipoDeLetra.Fuente_Normal)
+                TorreVo.Controls.TipoOrden.Ascendente, True, True, _
+                100, TorreVo.Controls.TipoDeLetra.Normal)
         Catch ex As Exception
             BRIVIVIAUtilidades.ShowError(ex.Message)
         End Try

@@ -83,7 +83,7 @@ Partial Class QueryRecordsInstallationPersonalForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAEditarConDobleClic = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAHabilitarAgrupacion = True
         Me.BRIVIVIADatagridControl1.BRIVIVIALayoutType = Nothing
-        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.Forzoso
+        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.EntityFramework
         Me.BRIVIVIADatagridControl1.BRIVIVIAOrdenamientoColumna = ""
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezado = Me.PanelHeader
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezadoVisible = True
@@ -99,9 +99,9 @@ Partial Class QueryRecordsInstallationPersonalForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAPermiteVisualizarVer = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAReInicializarColumnasAlRefrescar = False
         Me.BRIVIVIADatagridControl1.BRIVIVIASeleccionMultiple = False
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Final
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.SobreGrilla
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.EnVentana
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Automatico
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.EnGrilla
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.EnFormulario
         Me.BRIVIVIADatagridControl1.BRIVIVIATipoSeleccion = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloAgregar = "Agregar"
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloEdicion = "Editar"
@@ -112,7 +112,7 @@ Partial Class QueryRecordsInstallationPersonalForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAVisualizarArchivoDeExcel = True
         Me.BRIVIVIADatagridControl1.Size = New System.Drawing.Size(599, 477)
         Me.BRIVIVIADatagridControl1.TabIndex = 42
-        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.SoloLecturaAdmon
+        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.SinModificacion
         '
         'PanelHeader
         '

@@ -65,75 +65,75 @@ Public Class QueryRecordsInstallationPersonalForm
         Try
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("PER_UID", GetResxMessage("AppIdentificationLbl"),
-                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                    True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                    True,
-                                                   True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                   True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                    False, False, "A", "I")
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("PER_NAME", GetResxMessage("AppNameLbl"),
-                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                    True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                    True,
-                                                   True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                   True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                    False, False)
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("DEP_NAME", GetResxMessage("AppDeparmentLbl"),
-                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                    True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                    True,
-                                                   True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                   True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                    False, False)
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("EGP_NAME", GetResxMessage("AppGroupsLbl"),
-                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                   True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                    True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                    True,
-                                                   True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                   True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                    False, False)
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("ROL_NAME", GetResxMessage("AppRolesLbl"),
-                                                  True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                  True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                   True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                   True,
-                                                  True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                  True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                   False, False)
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("REC_CHECK_IN", GetResxMessage("AppHourInLbl"),
-                                                   True, GetType(DateTime), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                   True, GetType(DateTime), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                    True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                    True,
-                                                   False, 150, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                   False, 150, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                    False, False)
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("REC_VISIT_ID", GetResxMessage("AppVisitLbl"),
-                                                   True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                   True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                    True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                    True,
-                                                   True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                   True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                    False, False)
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("VHC_CODE", GetResxMessage("AppVehicleLbl"),
-                                                    True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                    True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                     True, True, True, TorreVo.Controls.TipoOrden.Ascendente,
                                                     True,
-                                                    True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                    True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                     False, False)
 
             ' REC_ID and PER_ID are read by name from FilaActual for the manual exit and the
             ' photo, so these column names must match those lookups.
             Me.BRIVIVIADatagridControl1.AgregarColumnas("REC_ID", "REC_ID",
-                                                    True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                    True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                     True, False, True, TorreVo.Controls.TipoOrden.Descendente,
                                                     True,
-                                                    True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                    True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                     False, False)
 
             Me.BRIVIVIADatagridControl1.AgregarColumnas("PER_ID", "REC_ID",
-                                                    True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.Cadena,
+                                                    True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox,
                                                     True, False, True, TorreVo.Controls.TipoOrden.Descendente,
                                                     True,
-                                                    True, 100, TorreVo.Controls.TipoDeLetra.Regular, 0,
+                                                    True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0,
                                                     False, False)
 
 
@@ -193,7 +193,7 @@ Public Class QueryRecordsInstallationPersonalForm
 
     End Sub
 
-    Public Sub LoadDetalleColumnasTipoComboBox()
+    Public Sub LoadDetalleColumnasTipoComboBox() Implements TorreVo.CCLIDatagridControl.LoadDetalleColumnasTipoComboBox
 
         Try
 

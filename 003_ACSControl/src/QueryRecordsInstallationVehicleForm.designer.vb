@@ -137,7 +137,7 @@ Partial Class QueryRecordsInstallationVehicleForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAEditarConDobleClic = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAHabilitarAgrupacion = True
         Me.BRIVIVIADatagridControl1.BRIVIVIALayoutType = Nothing
-        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.PaginadoDesdeBaseDeDatos
+        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.EntityFramework
         Me.BRIVIVIADatagridControl1.BRIVIVIAOrdenamientoColumna = ""
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezado = Me.PanelHeader
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezadoVisible = True
@@ -153,9 +153,9 @@ Partial Class QueryRecordsInstallationVehicleForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAPermiteVisualizarVer = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAReInicializarColumnasAlRefrescar = False
         Me.BRIVIVIADatagridControl1.BRIVIVIASeleccionMultiple = False
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Ninguno
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.Popup
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.Popup
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Manual
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.EnFormulario
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.EnFormulario
         Me.BRIVIVIADatagridControl1.BRIVIVIATipoSeleccion = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloAgregar = "Agregar"
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloEdicion = "Editar"
@@ -173,7 +173,7 @@ Partial Class QueryRecordsInstallationVehicleForm
         Me.BRIVIVIADatagridControl1.Name = "BRIVIVIADatagridControl1"
         Me.BRIVIVIADatagridControl1.Size = New System.Drawing.Size(738, 412)
         Me.BRIVIVIADatagridControl1.TabIndex = 7
-        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.Ninguna
+        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.SinModificacion
         '
         'QueryRecordsInstallationVehicleForm
         '

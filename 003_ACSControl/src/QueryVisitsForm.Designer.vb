@@ -85,7 +85,7 @@ Partial Class QueryVisitsForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAEditarConDobleClic = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAHabilitarAgrupacion = True
         Me.BRIVIVIADatagridControl1.BRIVIVIALayoutType = Nothing
-        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.SirveParaConsultasDeVariasTablas
+        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.EntityFramework
         Me.BRIVIVIADatagridControl1.BRIVIVIAOrdenamientoColumna = ""
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezado = Me.PanelHeader
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezadoVisible = True
@@ -101,9 +101,9 @@ Partial Class QueryVisitsForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAPermiteVisualizarVer = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAReInicializarColumnasAlRefrescar = False
         Me.BRIVIVIADatagridControl1.BRIVIVIASeleccionMultiple = False
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Automatica
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.Formulario
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.Formulario
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Automatico
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.EnFormulario
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.EnFormulario
         Me.BRIVIVIADatagridControl1.BRIVIVIATipoSeleccion = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloAgregar = "Agregar"
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloEdicion = "Editar"
@@ -121,7 +121,7 @@ Partial Class QueryVisitsForm
         Me.BRIVIVIADatagridControl1.Name = "BRIVIVIADatagridControl1"
         Me.BRIVIVIADatagridControl1.Size = New System.Drawing.Size(730, 270)
         Me.BRIVIVIADatagridControl1.TabIndex = 6
-        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.SinCambios
+        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.SinModificacion
         '
         'PanelHeader
         '

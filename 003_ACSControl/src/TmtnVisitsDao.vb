@@ -179,13 +179,13 @@ Public Class TmtnVisitsDao
         End Try
     End Function
 
-    Public Function GetActivateVisit(Key As String) As Nullable(Of Date)
+    Public Function GetActivateVisit(Key As String, Optional ExceptId As Long = 0) As Nullable(Of Date)
         Try
             Dim Objvisit = New VREC_VISITS_VO1
             ' This takes the visit with the latest effective date for the person. With no visits,
             ' the function returns Nothing.
             Objvisit = (From o In Context.VREC_VISITS_VO1
-                                         Where o.PER_UID = Key).OrderByDescending(Function(o) o.VST_EFFECTIVE_DATE).Select(Function(o) o).FirstOrDefault
+                                         Where o.PER_UID = Key And o.VST_ID <> ExceptId).OrderByDescending(Function(o) o.VST_EFFECTIVE_DATE).Select(Function(o) o).FirstOrDefault
             If Objvisit IsNot Nothing Then
                 Return Objvisit.VST_EFFECTIVE_DATE
             End If
