@@ -265,7 +265,7 @@ Partial Public Class BRIVIVIADatagridControl
             ' The grid column is looked up by the list view column's Name, so both must use the
             ' same names.
             Using g As New BRIVIVIADatagridControlFiltrosEnColumnasDialog(dtgControl(ListView1.Columns(e.Column).Name), strNombreColumna, dsDatagridControl, bsDatagridControl, dtgControl, Me, ListView1)
-                AddHandler g.SigwareOrdenarColumnaClick, AddressOf OrdenarColumna
+                AddHandler g.DalvodexOrdenarColumnaClick, AddressOf OrdenarColumna
 
                 If g.ShowDialog = Windows.Forms.DialogResult.OK Then
 

@@ -216,7 +216,7 @@ Partial Public Class BRIVIVIADatagridControl
     ''' writes BRIVIVIAOrdenPorDefecto into _strOrdenamiento so later reads keep that value. It also
     ''' refreshes lblOrdenamiento, so it must be read on the UI thread.
     ''' </summary>
-    Public ReadOnly Property BRIVIVIAOrdenamiento(OrderByEntityFramework As String) As String
+    Public ReadOnly Property BRIVIVIAOrdenamiento(Optional OrderByEntityFramework As String = "") As String
         Get
             _OrdenamientoEntityFramework = OrderByEntityFramework
             If String.IsNullOrEmpty(_strOrdenamiento) Then

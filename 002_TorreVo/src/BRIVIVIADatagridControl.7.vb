@@ -165,7 +165,7 @@ Partial Public Class BRIVIVIADatagridControl
       ''Se requiere validar que el control no sea de solo lectura  
       Try
          Select Case _TipoAdicion
-            Case TipoAdicion.Estilo
+            Case TipoAdicion.EnGrilla
                ''Si tiene Columnas, significa que se esta presentando informacion
                If dtgControl.Columns.Count > 0 Then
 
@@ -247,10 +247,10 @@ Partial Public Class BRIVIVIADatagridControl
 
                End If
 
-            Case TipoAdicion.Formulario
+            Case TipoAdicion.EnFormulario
                _AbrirFormularioDeAdicion()
 
-            Case TipoAdicion.No_Disponible
+            Case TipoAdicion.NoPermiteAdicion
                ' With adding unavailable, the user sees only an alert and no row is added.
                ShowAlert("El control no permite adición")
          End Select

@@ -55,15 +55,15 @@ Partial Public Class BRIVIVIADatagridControl
     Public Sub SaveChanges()
         Try
 
-            ' In read-only mode nothing is saved.
+            ' With stored procedures each row is saved on its own, so nothing is pushed here.
             Select Case _ModoDeAccesoADatos
-                Case TipoDeAccesoADatos.SoloLectura
+                Case TipoDeAccesoADatos.ProcedimientoAlmacenado
 
-                Case TipoDeAccesoADatos.Edicion
+                Case TipoDeAccesoADatos.EntityFramework
                     Cursor = Cursors.WaitCursor
 
                     ' The grid's Cargando is raised before EndEdit, and the Finally lowers it on
-                    ' every path, including SoloLectura.
+                    ' every path, including ProcedimientoAlmacenado.
                     dtgControl.Cargando = True
                     ' EndEdit pushes the pending edit into the DataRow before either save style
                     ' reads row states.
@@ -73,7 +73,7 @@ Partial Public Class BRIVIVIADatagridControl
                         Case TipoDeModificacionActual.Celda 'No hacer el llamado al guardado registro por registro
                             EditarCeldaEstilo()
 
-                        Case TipoDeModificacionActual.Fila 'Hacer el llamado al guardado registro por registro
+                        Case TipoDeModificacionActual.Registro 'Hacer el llamado al guardado registro por registro
                             EditarRegistroEstilo()
 
                     End Select

@@ -79,10 +79,6 @@ Partial Public Class BRIVIVIADatagridControl
     ''' A Decimal is used so a fractional point size such as 9.25 keeps its exact value.
     ''' </summary>
     Dim numSizeFont As Decimal = 9.25D
-    ''' <summary>
-    ''' When False, refreshing keeps the current columns instead of building them again.
-    ''' </summary>
-    Private _BRIVIVIAReInicializarColumnasAlRefrescar As Boolean = False
     Dim pnlEncabezado As New Panel
     Private _BRIVIVIAPanelEncabezadoVisible As Boolean = False
     ''' <summary>
@@ -91,7 +87,6 @@ Partial Public Class BRIVIVIADatagridControl
     ''' </summary>
     Private _CantidadTotalFilasEstimadas As Long = 0
     Private _HabilitarAgrupacion As Boolean = True
-    Private _OrdenamientoEntityFramework As String = String.Empty
     Private _OrdenPorDefecto As String = String.Empty
     Public Event BRIVIVIACellValidating As BRIVIVIACellValidatingEventHandler
     Public Event BRIVIVIAOrdenamientoColumnaClick As BRIVIVIAOrdenamientoColumnaClickEventHandler
