@@ -85,7 +85,7 @@ Partial Class BRIVIVIADatagridControl
         Me.btnMoverPrimerItem = New System.Windows.Forms.ToolStripButton("|<") With {.Name = "btnMoverPrimerItem", .ToolTipText = "Primera página"}
         Me.btnMoverItemPrevio = New System.Windows.Forms.ToolStripButton("<") With {.Name = "btnMoverItemPrevio", .ToolTipText = "Página anterior"}
         Me.BindingNavigatorSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.txtPaginacion = New System.Windows.Forms.ToolStripTextBox("txtPaginacion") With {.ReadOnly = True, .AutoSize = False, .Width = 90}
+        Me.txtPaginacion = New System.Windows.Forms.ToolStripTextBox("txtPaginacion") With {.ReadOnly = True}
         Me.lblContadorPaginacion = New System.Windows.Forms.ToolStripLabel() With {.Name = "lblContadorPaginacion"}
         Me.btnMoverSiguienteItem = New System.Windows.Forms.ToolStripButton(">") With {.Name = "btnMoverSiguienteItem", .ToolTipText = "Página siguiente"}
         Me.btnMoverUltimoItem = New System.Windows.Forms.ToolStripButton(">|") With {.Name = "btnMoverUltimoItem", .ToolTipText = "Última página"}
