@@ -446,6 +446,7 @@ Public Class BRIVIVIADataGridViewColumnas
                 Case Is = Type.GetType("TorreVo.BRIVIVIADataGridViewImageColumn") : TipoColumna = DirectCast(dtgColumn, BRIVIVIADataGridViewImageColumn)
                 Case Is = Type.GetType("TorreVo.BRIVIVIADataGridViewLinkColumn") : TipoColumna = DirectCast(dtgColumn, BRIVIVIADataGridViewLinkColumn)
                 Case Is = Type.GetType("TorreVo.BRIVIVIADataGridViewButtonColumn") : TipoColumna = DirectCast(dtgColumn, BRIVIVIADataGridViewButtonColumn)
+                Case Is = Type.GetType("TorreVo.BRIVIVIADataGridViewPercentageColumn") : TipoColumna = DirectCast(dtgColumn, BRIVIVIADataGridViewPercentageColumn)
             End Select
 
             Return TipoColumna

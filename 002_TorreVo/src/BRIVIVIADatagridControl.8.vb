@@ -275,17 +275,17 @@ Partial Public Class BRIVIVIADatagridControl
                     Dim tipo As Type = dtgControl.Columns(Columna).GetType
                     ' Matching is by exact runtime type; a column of any other type keeps only the
                     ' Visible change above.
-                    If tipo = Type.GetType("TorreVo.DataGridViewComboBoxColumnBRIVIVIA") Then
+                    If tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewComboBoxColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewComboBoxColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewTextBoxColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewTextBoxColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewTextBoxColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewCheckBoxColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewCheckBoxColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewCheckBoxColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewImageColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewImageColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewImageColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewLinkColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewLinkColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewLinkColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewButtonColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewButtonColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewButtonColumn).ColumnaVisible = Visible
                     End If
 
