@@ -3,7 +3,8 @@ Option Explicit On
 
 ' Last piece of the generated typed dataset: the row classes of the tables other than Columnas and
 ' the row-change event classes. Each typed property reads its column by the name given in the
-' table's InitClass; only the properties the compiled code reads are written.
+' table's InitClass; only the properties the compiled code reads are written (combo columns bind
+' to valor and nombre).
 Partial Public Class DatagridControlDataSet
     Inherits Global.System.Data.DataSet
 
@@ -49,6 +50,22 @@ Partial Public Class DatagridControlDataSet
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)
         End Sub
+        Public Property valor() As Object
+            Get
+                Return CType(Me("valor"), Object)
+            End Get
+            Set
+                Me("valor") = value
+            End Set
+        End Property
+        Public Property nombre() As String
+            Get
+                Return CType(Me("nombre"), String)
+            End Get
+            Set
+                Me("nombre") = value
+            End Set
+        End Property
     End Class
 
     Public Class columnas_visibles_disponiblesRow
@@ -137,6 +154,22 @@ Partial Public Class DatagridControlDataSet
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)
         End Sub
+        Public Property valor() As Object
+            Get
+                Return CType(Me("valor"), Object)
+            End Get
+            Set
+                Me("valor") = value
+            End Set
+        End Property
+        Public Property nombre() As String
+            Get
+                Return CType(Me("nombre"), String)
+            End Get
+            Set
+                Me("nombre") = value
+            End Set
+        End Property
     End Class
 
     Public Class ColumnasRowChangeEvent
