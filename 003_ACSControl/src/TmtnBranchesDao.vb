@@ -55,7 +55,7 @@ Public Class TmtnBranchesDao
             Dim list =
                 (From o In Context.TMTN_BRANCHES
                  Where o.BRC_DELETED = "N" And o.BRC_ENABLED = "Y" And o.BRC_CITY_ID = CityId
-                 Select New With {Key .BRC_ID = o.BRC_ID, Key .BRC_NAME = o.BRC_NAME}
+                 Select o.BRC_ID, o.BRC_NAME
                 Order By BRC_NAME).ToList
 
 
@@ -88,7 +88,7 @@ Public Class TmtnBranchesDao
             Dim list =
                 (From o In Context.TMTN_BRANCHES
                  Where o.BRC_DELETED = "N" And o.BRC_ENABLED = "Y"
-                 Select New With {Key .BRC_ID = o.BRC_ID, Key .BRC_NAME = o.BRC_NAME}
+                 Select o.BRC_ID, o.BRC_NAME
                 Order By BRC_NAME).ToList
 
 

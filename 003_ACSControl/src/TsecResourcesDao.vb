@@ -81,4 +81,20 @@ Public Class TsecResourcesDao
             Throw
         End Try
     End Function
+
+    ''' <summary>
+    ''' Names of the resources granted to the user through its groups (user, membership, group, grant
+    ''' and resource all not deleted).
+    ''' </summary>
+    Public Function GetListByUser(ByVal UName As String) As List(Of String)
+        Dim i = From u In Context.TSEC_USERS
+                Join m In Context.TSEC_GROUP_MEMBERS On u.USR_ID Equals m.GRM_MEMBER_ID
+                Join g In Context.TSEC_GROUPS On m.GRM_GROUP_ID Equals g.GRP_ID
+                Join gr In Context.TSEC_GROUP_RESOURCES On g.GRP_ID Equals gr.GRR_GROUP_ID
+                Join r In Context.TSEC_RESOURCES On gr.GRR_RESOURCE_ID Equals r.RSC_ID
+                Where u.USR_NAME = UName AndAlso u.USR_DELETED = "N" AndAlso m.GRM_DELETED = "N" AndAlso g.GRP_DELETED = "N" _
+                    AndAlso gr.GRR_DELETED = "N" AndAlso r.RSC_DELETED = "N"
+                Select r.RSC_NAME Distinct
+        Return i.ToList
+    End Function
 End Class
