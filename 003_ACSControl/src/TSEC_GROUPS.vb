@@ -1,3 +1,6 @@
+''' <summary>
+''' A security group; its members get its resources. GRP_ADMIN "Y" marks the administrator group.
+''' </summary>
 Public Class TSEC_GROUPS
     Public Property GRP_ID As Long
     Public Property GRP_NAME As String

@@ -31,6 +31,8 @@ Public Class TmtnVehicleDao
     ''' An empty or 0 value leaves its filter off.
     ''' </summary>
     Private Function Filter(ByVal Code As String, ByVal TypeId As Long, ByVal BrandId As Long, ByVal ModelId As Long, ByVal Year As String) As IQueryable(Of VMTN_VEHICLES_VO1)
+        If Code = "" Then Code = Nothing
+        If Year = "" Then Year = Nothing
         Return From o In Context.VMTN_VEHICLES_VO1
                Where (o.VHC_CODE = Code Or Code = Nothing) AndAlso
                      (o.VHC_VEHICLE_TYPE_ID = TypeId Or TypeId = 0) AndAlso
