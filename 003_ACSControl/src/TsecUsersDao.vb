@@ -223,7 +223,7 @@ Public Class TsecUsersDao
             Dim oOld As TSEC_USERS = Context.TSEC_USERS.Find(o.USR_ID)
             oOld.USR_NAME = o.USR_NAME
             If o.USR_PASSWORD IsNot String.Empty Then
-                If Not o.USR_PASSWORD.StartsWith("SHA1") Then
+                If Not o.USR_PASSWORD.StartsWith("sha1:") Then
                     oOld.USR_PASSWORD = SHA1Encode(o.USR_PASSWORD)
                 End If
             End If

@@ -39,6 +39,27 @@ Public Class SecurityTests
     End Sub
 
     <Fact>
+    Public Sub EditingAUserKeepsHisPasswordUntilANewOneIsTyped()
+        Dim User = NewUser("clave")
+        Dim Principal As TMTN_BRANCHES
+        Using Context As New AcsContext
+            Principal = New TmtnBranchesDao(Context).GetListByName("Sede Principal").Single()
+            Dim Dao As New TsecUsersDao(Context)
+            ' SecurityFormAdvanced hands back the user as loaded, with the stored hash.
+            Dim Stored = Dao.GetById(User.USR_ID)
+            Stored.USR_DESCRIPTION = "Cajero principal"
+            Dao.Update(Stored, "admin")
+            Context.SaveChanges()
+            Assert.True(New SecurityContext().Login(User.USR_NAME, "clave", Principal))
+
+            Stored.USR_PASSWORD = "nueva"
+            Dao.Update(Stored, "admin")
+            Context.SaveChanges()
+        End Using
+        Assert.True(New SecurityContext().Login(User.USR_NAME, "nueva", Principal))
+    End Sub
+
+    <Fact>
     Public Sub TheMenuComesWithItsTypesInSequenceOrderAndTheAdministratorMayOpenEveryScreen()
         Dim Items = New SecureService().TmtnMenuItemsGetList()
 
