@@ -225,6 +225,7 @@ Public Class PrintTextDocument
     End Sub
 
     Public Sub PrintDocument()
+        RemoveHandler PrintPage, AddressOf prt_PrintPage
         AddHandler PrintPage, AddressOf prt_PrintPage
         Print()
     End Sub
