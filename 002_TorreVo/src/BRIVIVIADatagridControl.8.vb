@@ -55,15 +55,15 @@ Partial Public Class BRIVIVIADatagridControl
     Public Sub SaveChanges()
         Try
 
-            ' In read-only mode nothing is saved.
+            ' With stored procedures each row is saved on its own, so nothing is pushed here.
             Select Case _ModoDeAccesoADatos
-                Case TipoDeAccesoADatos.SoloLectura
+                Case TipoDeAccesoADatos.ProcedimientoAlmacenado
 
-                Case TipoDeAccesoADatos.Edicion
+                Case TipoDeAccesoADatos.EntityFramework
                     Cursor = Cursors.WaitCursor
 
                     ' The grid's Cargando is raised before EndEdit, and the Finally lowers it on
-                    ' every path, including SoloLectura.
+                    ' every path, including ProcedimientoAlmacenado.
                     dtgControl.Cargando = True
                     ' EndEdit pushes the pending edit into the DataRow before either save style
                     ' reads row states.
@@ -73,7 +73,7 @@ Partial Public Class BRIVIVIADatagridControl
                         Case TipoDeModificacionActual.Celda 'No hacer el llamado al guardado registro por registro
                             EditarCeldaEstilo()
 
-                        Case TipoDeModificacionActual.Fila 'Hacer el llamado al guardado registro por registro
+                        Case TipoDeModificacionActual.Registro 'Hacer el llamado al guardado registro por registro
                             EditarRegistroEstilo()
 
                     End Select
@@ -275,17 +275,17 @@ Partial Public Class BRIVIVIADatagridControl
                     Dim tipo As Type = dtgControl.Columns(Columna).GetType
                     ' Matching is by exact runtime type; a column of any other type keeps only the
                     ' Visible change above.
-                    If tipo = Type.GetType("TorreVo.DataGridViewComboBoxColumnBRIVIVIA") Then
+                    If tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewComboBoxColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewComboBoxColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewTextBoxColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewTextBoxColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewTextBoxColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewCheckBoxColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewCheckBoxColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewCheckBoxColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewImageColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewImageColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewImageColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewLinkColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewLinkColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewLinkColumn).ColumnaVisible = Visible
-                    ElseIf tipo = Type.GetType("TorreVo.DataGridViewButtonColumnBRIVIVIA") Then
+                    ElseIf tipo = Type.GetType("TorreVo.BRIVIVIADataGridViewButtonColumn") Then
                         CType(dtgControl.Columns(Columna), BRIVIVIADataGridViewButtonColumn).ColumnaVisible = Visible
                     End If
 
