@@ -12,6 +12,7 @@ Public Class MainFrm
 
     Sub New()
         InitializeComponent()
+        References._mainFrm = Me
         Text = My.Application.Info.Title
         References.ctx = New SecurityContext
         References._loginFrm = New LoginFrm
@@ -67,6 +68,16 @@ Public Class MainFrm
         Next
         MenuStrip.Items.Clear()
         DepthSearch("0", MenuStrip.Items)
+        ' The session and window entries of this form follow the ones from the database.
+        MenuStrip.Items.Add(New ToolStripMenuItem("Sesión", Nothing,
+            New ToolStripMenuItem("Cerrar sesión", Nothing, AddressOf CerrarSesionToolStripMenuItem1_Click),
+            New ToolStripMenuItem("Salir", Nothing, AddressOf SalirToolStripMenuItem_Click)))
+        MenuStrip.Items.Add(New ToolStripMenuItem("Ventana", Nothing,
+            New ToolStripMenuItem("Cascada", Nothing, AddressOf CascadeToolStripMenuItem_Click),
+            New ToolStripMenuItem("Mosaico vertical", Nothing, AddressOf TileVerticalToolStripMenuItem_Click),
+            New ToolStripMenuItem("Mosaico horizontal", Nothing, AddressOf TileHorizontalToolStripMenuItem_Click),
+            New ToolStripMenuItem("Organizar iconos", Nothing, AddressOf ArrangeIconsToolStripMenuItem_Click),
+            New ToolStripMenuItem("Cerrar todas", Nothing, AddressOf CloseAllToolStripMenuItem_Click)))
     End Sub
 
     Sub DepthSearch(ByVal Node As String, ByVal Items As ToolStripItemCollection)
@@ -257,7 +268,7 @@ Public Class MainFrm
             loopNodes(xmlDoc, oElmntRoot, Path)
             Dim directoryInfo As DirectoryInfo = New DirectoryInfo(Path)
             Dim oElmntChild As XmlElement
-            For Each dir In directoryInfo.GetDirectories()
+            For Each dir As DirectoryInfo In directoryInfo.GetDirectories()
                 ' Each folder becomes an element named after it; a name that is not a valid XML
                 ' name throws, and the catch below drops the rest of that level's subfolders.
                 oElmntChild = xmlDoc.CreateElement(dir.Name)
@@ -325,6 +336,8 @@ Public Class MainFrm
     Private Sub CerrarSesionToolStripMenuItem1_Click(sender As Object, e As EventArgs)
         Try
             Logout()
+            References._loginFrm.ReInitialize()
+            InitializeSecurityContext()
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
         End Try
