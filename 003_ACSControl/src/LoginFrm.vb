@@ -122,8 +122,9 @@ My.Resources.langFile)
         System.Windows.Forms.Application.Exit()
     End Sub
     Private Sub LoginForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Any close without OK, including the window's close box, ends the whole application.
-        If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then System.Windows.Forms.Application.Exit()
+        ' Any close without OK, including the window's close box, ends the whole application (not
+        ' again for the closing that Application.Exit itself raises).
+        If Me.DialogResult <> System.Windows.Forms.DialogResult.OK AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then System.Windows.Forms.Application.Exit()
     End Sub
     Public Sub ReInitialize()
         ' This clears the password on the instance held in References, which may not be Me.

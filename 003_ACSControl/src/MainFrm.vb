@@ -40,7 +40,9 @@ Public Class MainFrm
         Else
             MenuStrip.Visible = False
             PanelInfo.Visible = False
-            References._loginFrm.ShowDialog()
+            ' A login closed without OK ends the program; the Application.Exit it calls from its own
+            ' loop does not end Mono's main loop.
+            If References._loginFrm.ShowDialog() <> DialogResult.OK Then Environment.Exit(0)
         End If
     End Sub
 
@@ -230,8 +232,9 @@ Public Class MainFrm
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
         Finally
-            ' Runs even if Logout fails, so the process always ends when the main window closes.
-            Application.Exit()
+            ' Runs even if Logout fails, so the process always ends when the main window closes; not
+            ' again for the closing that Application.Exit itself raises.
+            If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
         End Try
     End Sub
 
@@ -336,7 +339,7 @@ Public Class MainFrm
     Private Sub CerrarSesionToolStripMenuItem1_Click(sender As Object, e As EventArgs)
         Try
             Logout()
-            References._loginFrm.ReInitialize()
+            References._loginFrm = New LoginFrm
             InitializeSecurityContext()
         Catch ex As Exception
             Debug.WriteLine(ex.Message)

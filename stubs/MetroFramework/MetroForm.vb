@@ -13,6 +13,10 @@ Namespace MetroFramework.Forms
 
         Public Property ShadowType As MetroFormShadowType = MetroFormShadowType.None
 
+        Public Sub New()
+            FormBorderStyle = FormBorderStyle.None
+        End Sub
+
         Protected Overrides ReadOnly Property DefaultPadding As Padding
             Get
                 Return New Padding(20, 60, 20, 20)
