@@ -78,7 +78,7 @@ Partial Class QueryVehiclesForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAEditarConDobleClic = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAHabilitarAgrupacion = True
         Me.BRIVIVIADatagridControl1.BRIVIVIALayoutType = Nothing
-        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.NoUsarBaseDeDatos
+        Me.BRIVIVIADatagridControl1.BRIVIVIAModoDeAccesoADatos = TorreVo.BRIVIVIADatagridControl.TipoDeAccesoADatos.EntityFramework
         Me.BRIVIVIADatagridControl1.BRIVIVIAOrdenamientoColumna = ""
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezado = Me.PanelHeader
         Me.BRIVIVIADatagridControl1.BRIVIVIAPanelEncabezadoVisible = True
@@ -94,9 +94,9 @@ Partial Class QueryVehiclesForm
         Me.BRIVIVIADatagridControl1.BRIVIVIAPermiteVisualizarVer = True
         Me.BRIVIVIADatagridControl1.BRIVIVIAReInicializarColumnasAlRefrescar = False
         Me.BRIVIVIADatagridControl1.BRIVIVIASeleccionMultiple = False
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.AdicionLibre
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.FormularioSeparado
-        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.FormularioSeparado
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoAdicionColumnas = TorreVo.BRIVIVIADatagridControl.TipoAdicionColumnas.Manual
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeAdicion = TorreVo.BRIVIVIADatagridControl.TipoAdicion.EnFormulario
+        Me.BRIVIVIADatagridControl1.BRIVIVIATipoDeEdicion = TorreVo.BRIVIVIADatagridControl.TipoEdicion.EnFormulario
         Me.BRIVIVIADatagridControl1.BRIVIVIATipoSeleccion = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloAgregar = "Agregar"
         Me.BRIVIVIADatagridControl1.BRIVIVIATituloEdicion = "Editar"
@@ -114,7 +114,7 @@ Partial Class QueryVehiclesForm
         Me.BRIVIVIADatagridControl1.Name = "BRIVIVIADatagridControl1"
         Me.BRIVIVIADatagridControl1.Size = New System.Drawing.Size(737, 264)
         Me.BRIVIVIADatagridControl1.TabIndex = 6
-        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.Ninguno
+        Me.BRIVIVIADatagridControl1.TipoModificacionActual = TorreVo.BRIVIVIADatagridControl.TipoDeModificacionActual.SinModificacion
         '
         'PanelHeader
         '
