@@ -74,7 +74,7 @@ Public Class CreateEditVehicleRecordsForm
             ' Add any initialization after the InitializeComponent() call.
             SetResources()
         Catch ex As Exception
-            ShowDialog(ex)
+            TorreVo.BRIVIVIAUtilidades.ShowError(ex)
         End Try
 
     End Sub
@@ -105,7 +105,7 @@ Public Class CreateEditVehicleRecordsForm
             ' Add any initialization after the InitializeComponent() call.
             SetResources()
         Catch ex As Exception
-            ShowDialog(ex)
+            TorreVo.BRIVIVIAUtilidades.ShowError(ex)
         End Try
 
     End Sub
@@ -457,8 +457,6 @@ Public Class CreateEditVehicleRecordsForm
                 ' The date is stamped on every save, so editing a record also moves its date to
                 ' now.
                 o.VRC_DATE = DateTime.Now()
-                o.VRC_CREATED_BY = Date.Now()
-                o.VRC_MODIFIED_BY = Date.Now()
 
                 ' 3. Validar placas
                 Dim vehicleOk = ValidateVehicle()

@@ -44,7 +44,7 @@ Public Class CreateEditVehiclesForm
 
             SetResources()
         Catch ex As Exception
-            ShowDialog(ex)
+            TorreVo.BRIVIVIAUtilidades.ShowError(ex)
         End Try
     End Sub
 
@@ -74,7 +74,7 @@ Public Class CreateEditVehiclesForm
 
             SetResources()
         Catch ex As Exception
-            ShowDialog(ex)
+            TorreVo.BRIVIVIAUtilidades.ShowError(ex)
         End Try
     End Sub
 
