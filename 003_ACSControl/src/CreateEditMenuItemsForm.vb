@@ -44,8 +44,8 @@ Public Class CreateEditMenuItemsForm
                 Me.o = New TMTN_MENU_ITEMS
                 Me.o.MIT_ID = Me._Row("MIT_ID")
                 Me.o.MIT_NAME = Me._Row("MIT_NAME")
-                Me.o.MIT_OBJECT_NAME = CStr(Me._Row("MIT_OBJECT_NAME"))
-                Me.o.MIT_ROOT_ID = Me._Row("MIT_ROOT_ID")
+                Me.o.MIT_OBJECT_NAME = Me._Row("MIT_OBJECT_NAME").ToString()
+                Me.o.MIT_ROOT_ID = If(IsDBNull(Me._Row("MIT_ROOT_ID")), Nothing, Me._Row("MIT_ROOT_ID"))
                 Me.o.MIT_TYPE_ID = CLng(Me._Row("MIT_TYPE_ID"))
                 Me.o.MIT_SEQUENCE = CLng(Me._Row("MIT_SEQUENCE"))
                 Me.o.MIT_INSTANCES = Me._Row("MIT_INSTANCES")
@@ -53,7 +53,7 @@ Public Class CreateEditMenuItemsForm
 
                 Me.TxtName.Text = Me.o.MIT_NAME
                 Me.TxtResource.Text = Me.o.MIT_OBJECT_NAME
-                Me.TxtRoot.Text = CStr(Me.o.MIT_ROOT_ID)
+                Me.TxtRoot.Text = Me.o.MIT_ROOT_ID.ToString()
                 Me.TxtSequence.Text = CStr(Me.o.MIT_SEQUENCE)
                 ' Only "Y" checks the box. Any other stored value shows as unchecked and is saved
                 ' back as "N".
