@@ -69,12 +69,14 @@ Public Class TmtnSyncFlowDao
     End Function
     Public Function Update(ByRef o As TMTN_SYNC_FLOW, UName As String) As TMTN_SYNC_FLOW
         Try
-            ' Only the name, localhost UID and hostname are copied. All other stored fields keep
-            ' their values.
+            ' The six fields the form edits are copied. All other stored fields keep their values.
             Dim NextObj = Context.TMTN_SYNC_FLOW.Find(o.SFW_ID)
             NextObj.SFW_NAME = o.SFW_NAME
             NextObj.SFW_LOCALHOST_UID = o.SFW_LOCALHOST_UID
             NextObj.SFW_HOSTNAME = o.SFW_HOSTNAME
+            NextObj.SFW_PORT = o.SFW_PORT
+            NextObj.SFW_SERVICE_NAME = o.SFW_SERVICE_NAME
+            NextObj.SFW_ENABLED = o.SFW_ENABLED
             NextObj.SFW_MODIFIED_BY = UName
             NextObj.SFW_MODIFIED_ON = DateTime.Now()
             ' This saves every pending change in the shared context, not just this update.
