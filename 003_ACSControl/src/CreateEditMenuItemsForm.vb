@@ -48,7 +48,7 @@ Public Class CreateEditMenuItemsForm
                 Me.o.MIT_ROOT_ID = If(IsDBNull(Me._Row("MIT_ROOT_ID")), Nothing, Me._Row("MIT_ROOT_ID"))
                 Me.o.MIT_TYPE_ID = CLng(Me._Row("MIT_TYPE_ID"))
                 Me.o.MIT_SEQUENCE = CLng(Me._Row("MIT_SEQUENCE"))
-                Me.o.MIT_INSTANCES = Me._Row("MIT_INSTANCES")
+                Me.o.MIT_INSTANCES = If(IsDBNull(Me._Row("MIT_INSTANCES")), Nothing, Me._Row("MIT_INSTANCES"))
                 Me.o.MIT_SHOWDIALOG = CStr(Me._Row("MIT_SHOWDIALOG"))
 
                 Me.TxtName.Text = Me.o.MIT_NAME
@@ -60,7 +60,7 @@ Public Class CreateEditMenuItemsForm
                 Me.ChkDialog.Checked = (Me.o.MIT_SHOWDIALOG = "Y")
                 ' The control allows 0 to 10. A stored value outside that range throws, and the
                 ' catch below reports it.
-                Me.NumInstance.Value = CDec(Me.o.MIT_INSTANCES)
+                Me.NumInstance.Value = CDec(Me.o.MIT_INSTANCES.GetValueOrDefault())
                 ' This works only because the type list was bound in the constructor, before Load
                 ' runs.
                 Me.CmbType1.SelectedValue = Me.o.MIT_TYPE_ID
