@@ -41,7 +41,7 @@ Public Class QueryMenuItemsForm
 
     Private Sub BtnSearch_Click(sender As Object, e As EventArgs) Handles BtnSearch.Click
         Try
-            LoadDatos(False)
+            LoadDatos(True)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

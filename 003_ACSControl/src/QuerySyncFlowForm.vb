@@ -43,7 +43,7 @@ Public Class QuerySyncFlowForm
 
 	Private Sub BtnSearch_Click(sender As Object, e As EventArgs) Handles BtnSearch.Click
 		Try
-			LoadDatos(False)
+			LoadDatos(True)
 		Catch ex As Exception
 			MessageBox.Show(ex.Message)
 		End Try
@@ -152,14 +152,14 @@ Public Class QuerySyncFlowForm
 
     Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
         ' FormClosing also fires when the close is cancelled, so the grid reloads either way. True
-        ' is passed to BRIVIVIAPaginacionRegistroInicial, unlike the search button, which passes False.
+        ' is passed to BRIVIVIAPaginacionRegistroInicial, as the search button does.
         LoadDatos(True)
     End Sub
     Private Sub Search_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtName.KeyUp
 
 
         If e.KeyCode.Equals(Keys.Enter) Then
-            ' Enter in the name box passes True, while the search button passes False.
+            ' Enter in the name box passes True, as the search button does.
             LoadDatos(True)
         End If
 
