@@ -45,22 +45,22 @@ Public Class CreateEditMenuItemsForm
                 Me.o.MIT_ID = Me._Row("MIT_ID")
                 Me.o.MIT_NAME = Me._Row("MIT_NAME")
                 Me.o.MIT_OBJECT_NAME = Me._Row("MIT_OBJECT_NAME").ToString()
-                Me.o.MIT_ROOT_ID = If(IsDBNull(Me._Row("MIT_ROOT_ID")), Nothing, Me._Row("MIT_ROOT_ID"))
+                Me.o.MIT_ROOT_ID = Me._Row("MIT_ROOT_ID")
                 Me.o.MIT_TYPE_ID = CLng(Me._Row("MIT_TYPE_ID"))
                 Me.o.MIT_SEQUENCE = CLng(Me._Row("MIT_SEQUENCE"))
-                Me.o.MIT_INSTANCES = If(IsDBNull(Me._Row("MIT_INSTANCES")), Nothing, Me._Row("MIT_INSTANCES"))
+                Me.o.MIT_INSTANCES = Me._Row("MIT_INSTANCES")
                 Me.o.MIT_SHOWDIALOG = CStr(Me._Row("MIT_SHOWDIALOG"))
 
                 Me.TxtName.Text = Me.o.MIT_NAME
                 Me.TxtResource.Text = Me.o.MIT_OBJECT_NAME
-                Me.TxtRoot.Text = Me.o.MIT_ROOT_ID.ToString()
+                Me.TxtRoot.Text = CStr(Me.o.MIT_ROOT_ID)
                 Me.TxtSequence.Text = CStr(Me.o.MIT_SEQUENCE)
                 ' Only "Y" checks the box. Any other stored value shows as unchecked and is saved
                 ' back as "N".
                 Me.ChkDialog.Checked = (Me.o.MIT_SHOWDIALOG = "Y")
                 ' The control allows 0 to 10. A stored value outside that range throws, and the
                 ' catch below reports it.
-                Me.NumInstance.Value = CDec(Me.o.MIT_INSTANCES.GetValueOrDefault())
+                Me.NumInstance.Value = CDec(Me.o.MIT_INSTANCES)
                 ' This works only because the type list was bound in the constructor, before Load
                 ' runs.
                 Me.CmbType1.SelectedValue = Me.o.MIT_TYPE_ID
