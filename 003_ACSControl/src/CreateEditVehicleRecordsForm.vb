@@ -475,6 +475,7 @@ Public Class CreateEditVehicleRecordsForm
                             ' Creacion del registro
                             MessageBox.Show(Util.GetResxMessage("TmtnVehiclesRecordTypeCreateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             ' Closing
+                            DialogResult = DialogResult.OK
                             Me.Close()
                         End If
                     Else
@@ -484,13 +485,14 @@ Public Class CreateEditVehicleRecordsForm
                             ' Actualizacion del registro
                             MessageBox.Show(Util.GetResxMessage("TmtnVehiclesRecordTypeUpdateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             ' Close
+                            DialogResult = DialogResult.OK
                             Me.Close()
                         End If
                     End If
 
-                    ' The record is read again by key, so the label is built from what was stored,
-                    ' including its related entities.
-                    If ChkPrint.Checked Then
+                    ' After a confirmed save the record is read again by key, so the label is built
+                    ' from what was stored, including its related entities.
+                    If ChkPrint.Checked AndAlso DialogResult = DialogResult.OK Then
                         o = Me.TmtnVehicleRecordsDao.GetByKey(o.VRC_ID)
                         ImprimirEtiquetaFT01(o)
                     End If
