@@ -165,6 +165,8 @@ Partial Public Class BRIVIVIADatagridControl
                     ' A ListViewItem can belong to only one ListView, so the rows built in
                     ' listtemp are cloned before they are added to ListView2.
                     newitem = item.Clone
+                    ' .NET's Clone keeps the group; Mono's leaves it out, so it is set again.
+                    newitem.Group = item.Group
                     newitem.ToolTipText = "total"
                     ListView2.Items.Add(newitem)
 
