@@ -11,7 +11,7 @@ Partial Public Class BRIVIVIADatagridControl
 #Region "Eventos"
     Private Sub MitSeleccionarColumnas_Click(sender As System.Object, e As System.EventArgs) Handles MitSeleccionarColumnas.Click
         Try
-            SeleccionarColumnasPersonalizadas()
+            SeleccionarColumnas(btnColumnas.DropDownItems(strSeleccionarColPer), e)
         Catch ex As Exception
             ShowError(ex.Message)
         End Try
