@@ -44,7 +44,7 @@ Public Class CreateEditMenuItemsForm
                 Me.o = New TMTN_MENU_ITEMS
                 Me.o.MIT_ID = Me._Row("MIT_ID")
                 Me.o.MIT_NAME = Me._Row("MIT_NAME")
-                Me.o.MIT_OBJECT_NAME = CStr(Me._Row("MIT_OBJECT_NAME"))
+                Me.o.MIT_OBJECT_NAME = Me._Row("MIT_OBJECT_NAME").ToString()
                 Me.o.MIT_ROOT_ID = Me._Row("MIT_ROOT_ID")
                 Me.o.MIT_TYPE_ID = CLng(Me._Row("MIT_TYPE_ID"))
                 Me.o.MIT_SEQUENCE = CLng(Me._Row("MIT_SEQUENCE"))
