@@ -43,7 +43,7 @@ Public Class QuerySyncFlowForm
 
 	Private Sub BtnSearch_Click(sender As Object, e As EventArgs) Handles BtnSearch.Click
 		Try
-			LoadDatos(False)
+			LoadDatos(True)
 		Catch ex As Exception
 			MessageBox.Show(ex.Message)
 		End Try
@@ -54,13 +54,13 @@ Public Class QuerySyncFlowForm
     End Sub
     Public Sub LoadColumnas() Implements TorreVo.CCLIDatagridControl.LoadColumnas
         Try
-            BRIVIVIADatagridControl1.AgregarColumnas("SFW_ID", "SFW_ID" ,True , GetType(Long), TorreVo.Controls.TipoCampoDataGridView.Texto ,True , False , True , TorreVo.Controls.TipoOrden.Ascending, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.no , "" , False )
-            BRIVIVIADatagridControl1.AgregarColumnas("SFW_NAME", GetResxMessage("AppNameLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.Texto ,True , True , True , TorreVo.Controls.TipoOrden.NoOrdenada, True , False , 200,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.no , "" , False )
-            BRIVIVIADatagridControl1.AgregarColumnas("SFW_LOCALHOST_UID", GetResxMessage("AppUidLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.Texto ,True , True , True , TorreVo.Controls.TipoOrden.Ascending, True , False , 250,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.no , "" , False )
-            BRIVIVIADatagridControl1.AgregarColumnas("SFW_HOSTNAME", GetResxMessage("AppHostNameLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.Texto ,True , True , True , TorreVo.Controls.TipoOrden.Ascending, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.no , "" , False )
-            BRIVIVIADatagridControl1.AgregarColumnas("SFW_PORT", GetResxMessage("AppPortLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.Texto ,True , True , True , TorreVo.Controls.TipoOrden.Ascending, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.no , "" , False )
-            BRIVIVIADatagridControl1.AgregarColumnas("SFW_SERVICE_NAME", GetResxMessage("AppServiceNameLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.Texto ,True , True , True , TorreVo.Controls.TipoOrden.Ascending, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.no , "" , False )
-            BRIVIVIADatagridControl1.AgregarColumnas("SFW_ENABLED", GetResxMessage("AppEnabledLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.Check ,True , True , True , TorreVo.Controls.TipoOrden.Ascending, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,True, "Y","N", "" , False , TorreVo.Controls.BRIVIVIABoolean.no , "" , False )
+            BRIVIVIADatagridControl1.AgregarColumnas("SFW_ID", "SFW_ID" ,True , GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox ,True , False , True , TorreVo.Controls.TipoOrden.Ascendente, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.Falso , "" , False )
+            BRIVIVIADatagridControl1.AgregarColumnas("SFW_NAME", GetResxMessage("AppNameLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox ,True , True , True , TorreVo.Controls.TipoOrden.PorDefecto, True , False , 200,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.Falso , "" , False )
+            BRIVIVIADatagridControl1.AgregarColumnas("SFW_LOCALHOST_UID", GetResxMessage("AppUidLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox ,True , True , True , TorreVo.Controls.TipoOrden.Ascendente, True , False , 250,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.Falso , "" , False )
+            BRIVIVIADatagridControl1.AgregarColumnas("SFW_HOSTNAME", GetResxMessage("AppHostNameLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox ,True , True , True , TorreVo.Controls.TipoOrden.Ascendente, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.Falso , "" , False )
+            BRIVIVIADatagridControl1.AgregarColumnas("SFW_PORT", GetResxMessage("AppPortLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox ,True , True , True , TorreVo.Controls.TipoOrden.Ascendente, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.Falso , "" , False )
+            BRIVIVIADatagridControl1.AgregarColumnas("SFW_SERVICE_NAME", GetResxMessage("AppServiceNameLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox ,True , True , True , TorreVo.Controls.TipoOrden.Ascendente, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,False, "A","I", "" , False , TorreVo.Controls.BRIVIVIABoolean.Falso , "" , False )
+            BRIVIVIADatagridControl1.AgregarColumnas("SFW_ENABLED", GetResxMessage("AppEnabledLbl") ,True , GetType(String), TorreVo.Controls.TipoCampoDataGridView.CheckBox ,True , True , True , TorreVo.Controls.TipoOrden.Ascendente, True , True , 100,TorreVo.Controls.TipoDeLetra.Normal,0,False,True, "Y","N", "" , False , TorreVo.Controls.BRIVIVIABoolean.Falso , "" , False )
         Catch ex As Exception
             TorreVo.BRIVIVIAUtilidades.ShowError(ex.Message)
         End Try
@@ -152,14 +152,14 @@ Public Class QuerySyncFlowForm
 
     Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
         ' FormClosing also fires when the close is cancelled, so the grid reloads either way. True
-        ' is passed to BRIVIVIAPaginacionRegistroInicial, unlike the search button, which passes False.
+        ' is passed to BRIVIVIAPaginacionRegistroInicial, as the search button does.
         LoadDatos(True)
     End Sub
     Private Sub Search_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtName.KeyUp
 
 
         If e.KeyCode.Equals(Keys.Enter) Then
-            ' Enter in the name box passes True, while the search button passes False.
+            ' Enter in the name box passes True, as the search button does.
             LoadDatos(True)
         End If
 
