@@ -199,7 +199,7 @@ Handles BackgroundWorker1.RunWorkerCompleted
                 ("REC_ID", "REC_ID", True, GetType(System.Int64), _
                 TorreVo.Controls.TipoCampoDataGridView.TextBox, _
                 True, False, True, _
-                TorreVo.Controls.TipoOrden.Ascendente, True, True, _
+                TorreVo.Controls.TipoOrden.PorDefecto, True, True, _
                 100, TorreVo.Controls.TipoDeLetra.Normal)
             Me.BRIVIVIADatagridControl1.AgregarColumnas _
                 ("REC_DATE", "REC_DATE", True, GetType(System.DateTime), _
