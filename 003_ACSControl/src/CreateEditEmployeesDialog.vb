@@ -159,12 +159,12 @@ Public Class CreateEditEmployeesDialog
 
 #End Region
 
-    Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
-    Private Sub Cancel_Button_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Cancel_Button_Click(sender As System.Object, e As System.EventArgs) Handles Cancel_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -211,6 +211,7 @@ Public Class CreateEditEmployeesDialog
             Return Nothing
         End If
         TmtnPerson = TmtnPersonsDao.GetByUid(CedulaTextBox.Text)
+        Me.FormAction = Util.Action.Create
 
         If (TmtnPerson IsNot Nothing) Then
             Me.LblPersonName.Text = TmtnPerson.PER_FIRST_NAME & " " & TmtnPerson.PER_LAST_NAME
@@ -318,7 +319,7 @@ Public Class CreateEditEmployeesDialog
 
                         ' After saving, a second DAO bound to the current branch and machine
                         ' reloads this person's employee data.
-                        Dim employeesDao As New TmtnEmployeesDao(True, ctx.Branch.BRC_ID, AppModule.MachineId)
+                        Dim employeesDao As New AcsJobDao.TmtnEmployeesDao(True, ctx.Branch.BRC_ID, AppModule.MachineId)
 
                         employeesDao.LoadEmployees(TmtnPerson.PER_ID)
 
@@ -337,8 +338,6 @@ Public Class CreateEditEmployeesDialog
                         Me.TmtnEmployee.EMP_REPORT_TO = Me.CmbImmediateBoss.SelectedValue
                         Me.TmtnEmployee.EMP_DEPARTMENT_ID = CType(Me.CmbDeparment.SelectedValue, Long)
 
-                        ' Each edit save raises the version by one, so 3 becomes 4.
-                        Me.TmtnEmployee.EMP_VERSION = Me.TmtnEmployee.EMP_VERSION + 1
                         'To solve the error related to MaskComplete I added the next 'IF'
                         If Me.TmtnEmployee.EMP_BIRTH_DATE IsNot Nothing Then
                             Me.TmtnEmployee.EMP_BIRTH_DATE = Util.CTypeDateString(Me.MtbBirthdate.Text)
@@ -347,10 +346,8 @@ Public Class CreateEditEmployeesDialog
                             Me.TmtnEmployee.EMP_BIRTH_DATE = Util.CTypeDateString(Me.MtbBirthdate.Text)
                         End If
 
-                        If Me.TmtnEmployee.EMP_HIRE_DATE IsNot Nothing Then
-                            ' The hire date changes only on records that already have one. For the
-                            ' others the entered date is not stored.
-                            Me.TmtnEmployee.EMP_HIRE_DATE = Me.MtbDateAdmission.Text
+                        If Me.MtbDateAdmission.MaskCompleted Then
+                            Me.TmtnEmployee.EMP_HIRE_DATE = Util.CTypeDateString(Me.MtbDateAdmission.Text)
                         End If
 
                         If Me.RbtnActivo.Checked = True Then
@@ -361,7 +358,7 @@ Public Class CreateEditEmployeesDialog
 
                         Me.TmtnEmployeesDao.Update(Me.TmtnEmployee, ctx.UserName)
 
-                        Dim employeesDao As New TmtnEmployeesDao(True, ctx.Branch.BRC_ID, AppModule.MachineId)
+                        Dim employeesDao As New AcsJobDao.TmtnEmployeesDao(True, ctx.Branch.BRC_ID, AppModule.MachineId)
                         employeesDao.LoadEmployees(TmtnPerson.PER_ID)
 
                         MsgBox("Empleado Editado Correctamente")
@@ -419,7 +416,7 @@ Public Class CreateEditEmployeesDialog
 
     End Sub
 
-    Private Sub BtnEmployeeNew_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnEmployeeNew_Click(sender As System.Object, e As System.EventArgs) Handles BtnEmployeeNew.Click
         Try
             Dim dialog As New CreateEditPersonDialog(CedulaTextBox.Text)
             dialog.Show()
