@@ -3,7 +3,7 @@ Public Class InterfaceItemsIBForm2
     'Variables globales
     Private ctx As SecurityContext
     Private parametros As New Hashtable
-    Dim lcp As List(Of ColumnProperty)
+    Dim lcp As New List(Of ColumnProperty)
     Public t As DataTable
     Dim DataSource As DataTable
     Public UId As String

@@ -125,10 +125,9 @@ Public Class InterfaceItemsIBForm3
             ' line leaves the whole list unwritten and switches the screen to the error grid.
             If ValidationFailure.Count <= 0 Then
 
-                ' Each sequence is read once. New rows then take consecutive ids counted up in
-                ' memory, in list order. If the person sequence returns 500 and three rows are new
-                ' persons, they get 500, 501 and 502. Rows that update an existing person use no
-                ' id.
+                ' Each new row takes the value read last and reads the next one from the sequence,
+                ' so the sequence stays ahead of every id given here. Rows that update an existing
+                ' person use no id.
                 Dim SeqPerson = Util.GetSequence("TMTN_PERSONS_SEQ", Context)
                 Dim SeqEmployees = Util.GetSequence("TMTN_EMPLOYEES_SEQ", Context)
 
@@ -163,7 +162,7 @@ Public Class InterfaceItemsIBForm3
                         Me.Person.PER_VERSION = 1
 
                         Me.Person.PER_ID = SeqPerson
-                        SeqPerson = SeqPerson + 1
+                        SeqPerson = Util.GetSequence("TMTN_PERSONS_SEQ", Context)
                         ' PerId must be set here for both branches, because the employee lookup
                         ' and the new employee's EMP_PERSON_ID both use it.
                         PerId = Me.Person.PER_ID
@@ -212,7 +211,7 @@ Public Class InterfaceItemsIBForm3
                         Employee.EMP_DELETED = "N"
                         Employee.EMP_ENABLED = "Y"
                         Employee.EMP_ID = SeqEmployees
-                        SeqEmployees = SeqEmployees + 1
+                        SeqEmployees = Util.GetSequence("TMTN_EMPLOYEES_SEQ", Context)
                         Context.TMTN_EMPLOYEES.Add(Me.Employee)
                     Else
                         EmployeeVal.EMP_BRANCH_ID = Person.EMP_BRANCH_ID
@@ -241,6 +240,7 @@ Public Class InterfaceItemsIBForm3
                 Context.SaveChanges()
             End If
         Catch ex As Exception
+            bad = True
             MessageBox.Show(ex.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -348,7 +348,7 @@ Public Class InterfaceItemsIBForm3
                 MsgBox("Archivo con errores, por favor verificar:", MsgBoxStyle.Critical)
                 DataGridView1.DataSource = ValidationFailure
                 ApplyCustomStyleDG1()
-            Else
+            ElseIf Not bad Then
                 ' The count covers every row in drList, both newly created and updated records.
                 MsgBox("Se cargo correctamente la informaciín, se registraron: " & drList.Count & " Terceros/Empleados", MsgBoxStyle.Information)
                 DataGridView1.DataSource = drList
