@@ -255,14 +255,14 @@ Public Class CreateEditEmployeesDialog
                     Me.MtbBirthdate.Text = Me.TmtnEmployee.EMP_BIRTH_DATE.Value.ToString("dd/MM/yyyy")
 
                 Else
-                    Me.MtbBirthdate.Text = Nothing
+                    Me.MtbBirthdate.Text = String.Empty
                 End If
 
                 If Me.TmtnEmployee.EMP_HIRE_DATE IsNot Nothing Then
                     Me.MtbDateAdmission.Text = Me.TmtnEmployee.EMP_HIRE_DATE.Value.ToString("dd/MM/yyyy")
 
                 Else
-                    Me.MtbDateAdmission.Text = Nothing
+                    Me.MtbDateAdmission.Text = String.Empty
                 End If
             End If
         Else

@@ -20,9 +20,10 @@ Public Class CreateEditPersonDialog
             Me.CmbUidTypes.DataSource = New TmtnUidTypesDao(Me.Context).GetList()
             Me.CmbUidTypes.ValueMember = "UIT_ID"
             Me.CmbUidTypes.DisplayMember = "UIT_NAME"
-            Me.CmbGenders.DataSource = (From o In Context.TMTN_GENDERS Where o.GEN_DELETED = "N" Order By o.GEN_ID Select o).ToList()
-            Me.CmbGenders.ValueMember = "GEN_ID"
-            Me.CmbGenders.DisplayMember = "GEN_NAME"
+            ' The gender codes the import validator accepts (1:Femenino/2:Masculino).
+            Me.CmbGenders.DataSource = New List(Of DropDownListItem) From {New DropDownListItem(1, "Femenino"), New DropDownListItem(2, "Masculino")}
+            Me.CmbGenders.ValueMember = "Value"
+            Me.CmbGenders.DisplayMember = "Display"
             Me.CmbCities.DataSource = New TmtnCitiesDao(Me.Context).GetDropDownList()
             Me.CmbCities.ValueMember = "Value"
             Me.CmbCities.DisplayMember = "Display"
