@@ -74,7 +74,7 @@ Public Class CreateEditVehicleRecordsForm
             ' Add any initialization after the InitializeComponent() call.
             SetResources()
         Catch ex As Exception
-            ShowDialog(ex)
+            TorreVo.BRIVIVIAUtilidades.ShowError(ex)
         End Try
 
     End Sub
@@ -105,7 +105,7 @@ Public Class CreateEditVehicleRecordsForm
             ' Add any initialization after the InitializeComponent() call.
             SetResources()
         Catch ex As Exception
-            ShowDialog(ex)
+            TorreVo.BRIVIVIAUtilidades.ShowError(ex)
         End Try
 
     End Sub
@@ -457,8 +457,6 @@ Public Class CreateEditVehicleRecordsForm
                 ' The date is stamped on every save, so editing a record also moves its date to
                 ' now.
                 o.VRC_DATE = DateTime.Now()
-                o.VRC_CREATED_BY = Date.Now()
-                o.VRC_MODIFIED_BY = Date.Now()
 
                 ' 3. Validar placas
                 Dim vehicleOk = ValidateVehicle()
@@ -477,6 +475,7 @@ Public Class CreateEditVehicleRecordsForm
                             ' Creacion del registro
                             MessageBox.Show(Util.GetResxMessage("TmtnVehiclesRecordTypeCreateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             ' Closing
+                            DialogResult = DialogResult.OK
                             Me.Close()
                         End If
                     Else
@@ -486,13 +485,14 @@ Public Class CreateEditVehicleRecordsForm
                             ' Actualizacion del registro
                             MessageBox.Show(Util.GetResxMessage("TmtnVehiclesRecordTypeUpdateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             ' Close
+                            DialogResult = DialogResult.OK
                             Me.Close()
                         End If
                     End If
 
-                    ' The record is read again by key, so the label is built from what was stored,
-                    ' including its related entities.
-                    If ChkPrint.Checked Then
+                    ' After a confirmed save the record is read again by key, so the label is built
+                    ' from what was stored, including its related entities.
+                    If ChkPrint.Checked AndAlso DialogResult = DialogResult.OK Then
                         o = Me.TmtnVehicleRecordsDao.GetByKey(o.VRC_ID)
                         ImprimirEtiquetaFT01(o)
                     End If
