@@ -137,6 +137,7 @@ Partial Class InterfaceItemsIBMDI
         Me.Name = "InterfaceItemsIBMDI"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Interfaz Terceros/Empleado"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.GrpArchivo.ResumeLayout(False)
         Me.GrpArchivo.PerformLayout()
         Me.PnlBotones.ResumeLayout(False)
