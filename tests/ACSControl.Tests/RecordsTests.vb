@@ -1,0 +1,175 @@
+Imports System.Drawing
+Imports System.IO
+Imports System.Windows.Forms
+Imports ACSControl
+Imports Microsoft.Reporting.WinForms
+Imports Xunit
+
+''' <summary>
+''' The entry/exit record screens on the seeded records (Laura Gómez 52100200 in and out yesterday at
+''' Sede Principal and inside since today; Carlos Pérez at Sede Norte yesterday and inside Sede Principal
+''' today; visitor Ana Torres inside), logged in as admin at Sede Principal (Screens in VisitsTests.vb).
+''' </summary>
+Public Class RecordsTests
+
+    Public Sub New()
+        Screens.LogIn()
+    End Sub
+
+    ''' <summary>The person inside Sede Principal since an hour ago; gives back its REC_ID.</summary>
+    Private Shared Function NewEntry(PersonId As Long) As Long
+        Dim Id = CLng(Db.Scalar("SELECT COALESCE(MAX(REC_ID), 0) + 1 FROM TREC_RECORDS"))
+        Db.Scalar("INSERT INTO TREC_RECORDS (REC_ID, REC_BRANCH_ID, REC_PERSON_ID, REC_DATE, REC_CHECK_IN) VALUES (:P0, 1, :P1, CURDATE(), NOW() - INTERVAL 1 HOUR)", Id, PersonId)
+        Return Id
+    End Function
+
+    Private Shared Sub Search(Screen As Form, Grid As TorreVo.BRIVIVIADatagridControl, Button As Button)
+        Loading(Grid, AddressOf Button.PerformClick)
+    End Sub
+
+    <Fact>
+    Public Sub HistorySearchesByBranchCityIdNameAndDates()
+        Dim Screen = Shown(New QueryRecordsForm())
+        WaitFor(Function() CLng(If(Screen.CmbBranches.SelectedValue, 0L)) = 1)
+        Assert.True(Screen.CmbCities.Enabled)
+        Screen.TxtUid.Text = "52100200"
+        Search(Screen, Screen.BRIVIVIADatagridControl1, Screen.BtnSearch)
+        Dim Found = Column(Screen.BRIVIVIADatagridControl1, "REC_ID")
+        Assert.Contains("1", Found)
+        Assert.Contains("4", Found)
+        Assert.All(Column(Screen.BRIVIVIADatagridControl1, "BRC_NAME"), Sub(b) Assert.Equal("Sede Principal", b))
+
+        Screen.CmbCities.SelectedValue = 0L
+        Screen.TxtUid.Text = ""
+        Screen.TxtName.Text = "pérez"
+        Screen.ChkDates.Checked = True
+        Screen.DtpStartDate.Value = Date.Today.AddDays(-1)
+        Screen.DtpEndDate.Value = Date.Today.AddDays(-1)
+        Search(Screen, Screen.BRIVIVIADatagridControl1, Screen.BtnSearch)
+        Assert.Equal({"3"}, Column(Screen.BRIVIVIADatagridControl1, "REC_ID"))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub HistoryVO4GivesOneRowPerPersonAndDay()
+        Dim Screen = Shown(New QueryRecordsForm_Mod())
+        WaitFor(Function() CLng(If(Screen.CmbBranches.SelectedValue, 0L)) = 1)
+        Screen.TxtUid.Text = "52100200"
+        Screen.ChkDates.Checked = True
+        Screen.DtpStartDate.Value = Date.Today.AddDays(-1)
+        Screen.DtpEndDate.Value = Date.Today.AddDays(-1)
+        Search(Screen, Screen.BRIVIVIADatagridControl1, Screen.BtnSearch)
+        Assert.Equal({"Laura Gómez"}, Column(Screen.BRIVIVIADatagridControl1, "PER_NAME"))
+        Assert.Equal(Date.Today.AddDays(-1).AddMinutes(475), CDate(Screen.BRIVIVIADatagridControl1.BRIVIVIADatos.Tables("Datos").Rows(0)("REC_CHECK_IN")))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheReportShowsOnePersonsRecordsAndPhoto()
+        Dim Screen = Shown(New QueryRecordsForm_Reports())
+        Dim Viewer = CType(Screen.Controls.Find("ReportViewer1", True).Single(), ReportViewer)
+        Screen.TxtUid.Text = "52100200"
+        Screen.BtnSearch.PerformClick()
+
+        Assert.Equal({"DataSet1", "DataSet2"}, Viewer.LocalReport.DataSources.Select(Function(d) d.Name))
+        Dim Rows = Viewer.LocalReport.DataSources(0).Value.Cast(Of VREC_RECORDS_VO1)().ToList()
+        Assert.Contains(Rows, Function(r) r.REC_ID = 1)
+        Assert.Contains(Rows, Function(r) r.REC_ID = 4)
+        Assert.All(Rows, Sub(r) Assert.Equal("52100200", r.PER_UID))
+        Assert.Single(Viewer.LocalReport.DataSources(1).Value.Cast(Of VREC_RECORDS_VO2)())
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PersonsInsideListAllStaffOrVisitorsWithThePersonsPhoto()
+        Dim Photo As New MemoryStream
+        Using Picture As New Bitmap(8, 8)
+            Picture.Save(Photo, Imaging.ImageFormat.Png)
+        End Using
+        Dim PersonId = NewVisitor("Visitante Con Foto", Photo.ToArray())
+        Dim RecId = NewEntry(PersonId)
+        Dim Screen As New QueryRecordsInstallationPersonalForm()
+        Dim Grid = Screen.BRIVIVIADatagridControl1
+        Loading(Grid, AddressOf Screen.Show)
+        Assert.Contains(PersonId.ToString(), Column(Grid, "PER_ID"))
+        Assert.Contains("1", Column(Grid, "PER_ID"))
+
+        Screen.RBtnVisits.Checked = True
+        WaitFor(Function() Column(Grid, "PER_ID").Contains(PersonId.ToString()) AndAlso Not Column(Grid, "PER_ID").Contains("1"))
+        Pick(Grid, "PER_ID", 3L)
+        WaitFor(Function() Screen.FotoPictureBox.Image Is Nothing)
+        Pick(Grid, "PER_ID", PersonId)
+        WaitFor(Function() Screen.FotoPictureBox.Image IsNot Nothing)
+
+        Screen.RBtnPersonal.Checked = True
+        WaitFor(Function() Column(Grid, "PER_ID").Contains("1") AndAlso Not Column(Grid, "PER_ID").Contains(PersonId.ToString()))
+        Screen.Close()
+        Db.Scalar("UPDATE TREC_RECORDS SET REC_CHECK_OUT = NOW() WHERE REC_ID = :P0", RecId)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the manual exit of the current row; in ObservationsForm picks Reason (0: none) and saves, and
+    ''' closes the dialog with its Cancel button if it is still open then. Gives back the message boxes' texts.
+    ''' </summary>
+    Private Shared Function ManualExit(Screen As QueryRecordsInstallationPersonalForm, Reason As Long, ByRef StillOpen As Boolean, ParamArray Answers() As DialogResult) As List(Of String)
+        Dim Saved = False
+        Dim Open = False
+        Using Clock As New Windows.Forms.Timer With {.Interval = 20}
+            AddHandler Clock.Tick, Sub()
+                                       Dim Dialog = Application.OpenForms.OfType(Of ObservationsForm)().FirstOrDefault(Function(f) f.Visible)
+                                       If Dialog Is Nothing OrElse Dialog.CmbIncidentTypes.DataSource Is Nothing Then Return
+                                       Clock.Stop()
+                                       If Saved Then
+                                           Open = True
+                                           Dialog.BtnClose.PerformClick()
+                                           Return
+                                       End If
+                                       Saved = True
+                                       If Reason <> 0 Then Dialog.CmbIncidentTypes.SelectedValue = Reason
+                                       Dialog.BtnSave.PerformClick()
+                                       Clock.Start()
+                                   End Sub
+            Clock.Start()
+            ManualExit = Answering(AddressOf Screen.BtnSalidaManual.PerformClick, Answers)
+        End Using
+        StillOpen = Open
+    End Function
+
+    <Fact>
+    Public Sub AManualExitWithAReasonChecksThePersonOut()
+        Dim RecId = NewEntry(NewVisitor("Visitante Sin Salida"))
+        Dim Screen As New QueryRecordsInstallationPersonalForm()
+        Dim Grid = Screen.BRIVIVIADatagridControl1
+        Loading(Grid, AddressOf Screen.Show)
+        Pick(Grid, "REC_ID", RecId)
+
+        Dim StillOpen As Boolean
+        Loading(Grid, Sub() ManualExit(Screen, 2, StillOpen, DialogResult.Yes))
+        Assert.False(StillOpen)
+
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT REC_INCIDENCE_TYPE_ID FROM TREC_RECORDS WHERE REC_ID = :P0 AND REC_CHECK_OUT IS NOT NULL", RecId)))
+        Assert.DoesNotContain(RecId.ToString(), Column(Grid, "REC_ID"))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AManualExitWithoutAReasonKeepsTheDialogOpenAndThePersonInside()
+        Dim RecId = NewEntry(NewVisitor("Visitante Sin Motivo"))
+        Dim Screen As New QueryRecordsInstallationPersonalForm()
+        Dim Grid = Screen.BRIVIVIADatagridControl1
+        Loading(Grid, AddressOf Screen.Show)
+        Pick(Grid, "REC_ID", RecId)
+        Dim Reloads = 0
+        AddHandler Grid.BRIVIVIABackgroundWorkerRunWorkerCompleted, Sub(s, e) Reloads += 1
+
+        Dim StillOpen As Boolean
+        Assert.Equal({Util.GetResxMessage("ObservationsValidateIncident")}, ManualExit(Screen, 0, StillOpen))
+        Assert.True(StillOpen)
+
+        Assert.Equal(0, Reloads)
+        Assert.IsType(Of DBNull)(Db.Scalar("SELECT REC_CHECK_OUT FROM TREC_RECORDS WHERE REC_ID = :P0", RecId))
+        Screen.Close()
+        Db.Scalar("UPDATE TREC_RECORDS SET REC_CHECK_OUT = NOW() WHERE REC_ID = :P0", RecId)
+    End Sub
+
+End Class

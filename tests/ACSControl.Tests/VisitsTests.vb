@@ -1,0 +1,297 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Security.Cryptography
+Imports System.Text
+Imports System.Threading
+Imports System.Windows.Forms
+Imports ACSControl
+Imports TorreVo
+Imports Xunit
+
+''' <summary>
+''' Drives 003's screens as a user does (tests run under Xvfb): logged in as admin at "Sede Principal" on a
+''' test machine, in the program's Spanish culture; message boxes answered as they show; grids awaited.
+''' </summary>
+Module Screens
+    Public Const ScreensMachine As String = "TEST-SCREENS"
+
+    Public Sub LogIn()
+        ' Worker completions are posted here and run by Application.DoEvents on the test thread.
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("es-CO")
+        Using Context As New AcsContext
+            References.ctx = New SecurityContext()
+            References.ctx.Login("admin", "admin", Context.TMTN_BRANCHES.Find(1L))
+        End Using
+        AppModule.MachineId = ScreensMachine
+    End Sub
+
+    Public Sub WaitFor(Done As Func(Of Boolean))
+        Dim Limit = Date.Now.AddSeconds(30)
+        Do Until Done() OrElse Date.Now > Limit
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+        Assert.True(Done(), "the screen did not get there in time")
+    End Sub
+
+    ''' <summary>Runs Job and answers its message boxes in turn (OK once Answers run out); gives back their texts.</summary>
+    Public Function Answering(Job As System.Action, ParamArray Answers() As DialogResult) As List(Of String)
+        Dim Texts As New List(Of String)
+        Dim Seen As New HashSet(Of Form)
+        Using Clock As New Windows.Forms.Timer With {.Interval = 20}
+            AddHandler Clock.Tick, Sub()
+                                       For Each Box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
+                                           If Seen.Add(Box) Then
+                                               Texts.Add(CStr(Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)))
+                                               Box.DialogResult = If(Texts.Count <= Answers.Length, Answers(Texts.Count - 1), DialogResult.OK)
+                                           End If
+                                       Next
+                                   End Sub
+            Clock.Start()
+            Job()
+        End Using
+        Return Texts
+    End Function
+
+    ''' <summary>Runs Load (a search or a reload) and waits until the grid has bound what it fetched.</summary>
+    Public Sub Loading(Grid As BRIVIVIADatagridControl, Load As System.Action)
+        Dim Done = False
+        Dim Handler As BRIVIVIADatagridControl.BRIVIVIABackgroundWorkerRunWorkerCompletedEventHandler = Sub(s, e) Done = True
+        AddHandler Grid.BRIVIVIABackgroundWorkerRunWorkerCompleted, Handler
+        Load()
+        WaitFor(Function() Done)
+        Application.DoEvents()
+        RemoveHandler Grid.BRIVIVIABackgroundWorkerRunWorkerCompleted, Handler
+    End Sub
+
+    Public Function Column(Grid As BRIVIVIADatagridControl, Name As String) As List(Of String)
+        Return Grid.BRIVIVIADatos.Tables("Datos").Rows.Cast(Of DataRow)().Select(Function(r) r(Name).ToString()).ToList()
+    End Function
+
+    ''' <summary>Makes the row whose column Name shows Value the current one, as a click on it does.</summary>
+    Public Sub Pick(Grid As BRIVIVIADatagridControl, Name As String, Value As Object)
+        Dim Row As DataGridViewRow = Nothing
+        WaitFor(Function()
+                    Row = Grid.BRIVIVIADataGridView.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(Name).Value) = CStr(Value))
+                    Return Row IsNot Nothing
+                End Function)
+        Grid.BRIVIVIADataGridView.CurrentCell = Row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        Application.DoEvents()
+    End Sub
+
+    Public Function Shown(Of T As Form)(Screen As T) As T
+        Screen.Show()
+        Application.DoEvents()
+        Return Screen
+    End Function
+
+    ''' <summary>A new person (a visitor) with an id number of its own; gives back its PER_ID.</summary>
+    Public Function NewVisitor(Name As String, Optional Photo As Byte() = Nothing) As Long
+        Dim Id = CLng(Db.Scalar("SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL"))
+        Db.Scalar("INSERT INTO TMTN_PERSONS (PER_ID, PER_UID_TYPE_ID, PER_UID, PER_NAME, PER_GENDER_ID, PER_PHOTO, PER_ENABLED, PER_CREATED_BY, PER_CREATED_ON, PER_MODIFIED_BY, PER_MODIFIED_ON, PER_VERSION, PER_DELETED) VALUES (:P0, 1, :P1, :P2, 1, :P3, 'Y', 'admin', NOW(), 'admin', NOW(), 1, 'N')",
+                  Id, "9" & Id, Name, If(Photo, CType(DBNull.Value, Object)))
+        Return Id
+    End Function
+End Module
+
+''' <summary>
+''' The visit jobs of QueryVisitsForm and CreateEditVisitsForm. The test machine has one sync flow, to the
+''' reader database acsreader; labels go to a spool folder of their own (the winspool.drv stand-in).
+''' </summary>
+Public Class VisitsTests
+    Private ReadOnly Spool As String = Path.Combine(Path.GetTempPath(), "acs-spool-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Label As String = Path.Combine(Spool, "Argox OS-2130D PPLA", "1.prn")
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("ACS_SPOOL_DIR", Spool)
+        Screens.LogIn()
+        ' The reader password as TrecVisitsDao decrypts it (with the key it passes).
+        Dim Password As String
+        Using Aes = System.Security.Cryptography.Aes.Create(), Sha = SHA256.Create()
+            Aes.Key = Sha.ComputeHash(Encoding.UTF8.GetBytes("Crypt0"))
+            Dim Data = Encoding.UTF8.GetBytes("reader_pw")
+            Password = Convert.ToBase64String(Aes.IV.Concat(Aes.CreateEncryptor().TransformFinalBlock(Data, 0, Data.Length)).ToArray())
+        End Using
+        Db.Scalar("DELETE FROM TMTN_SYNC_FLOW WHERE SFW_LOCALHOST_UID = :P0", ScreensMachine)
+        Db.Scalar("INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (910, 'Lector de pruebas', :P0, '127.0.0.1', '13306', 'acsreader', 'ACSREADER', :P1, 'Y', NOW(), NOW(), 1, 'N')",
+                  ScreensMachine, Password)
+    End Sub
+
+    ''' <summary>A visit of the person (company 2, employee 2) valid until Days from today at 18:00; gives back its VST_ID.</summary>
+    Private Shared Function NewVisit(PersonId As Long, Days As Integer) As Long
+        Dim Id = CLng(Db.Scalar("SELECT TREC_VISITS_SEQ.NEXTVAL FROM DUAL"))
+        Db.Scalar("INSERT INTO TREC_VISITS (VST_ID, VST_BRANCH_ID, VST_PERSON_ID, VST_ORGANIZATION_ID, VST_EMPLOYEE_ID, VST_REASON, VST_EFFECTIVE_DATE, VST_CREATED_BY, VST_CREATED_ON, VST_MODIFIED_BY, VST_MODIFIED_ON, VST_VERSION, VST_DELETED) VALUES (:P0, 1, :P1, 2, 2, 'Entrega', :P2, 'admin', NOW(), 'admin', NOW(), 1, 'N')",
+                  Id, PersonId, Date.Today.AddDays(Days).AddHours(18))
+        Return Id
+    End Function
+
+    Private Shared Function Searched(Screen As QueryVisitsForm) As QueryVisitsForm
+        WaitFor(Function() Screen.BtnSearch.Enabled)
+        Loading(Screen.BRIVIVIADatagridControl1, Sub() Screen.BtnSearch.PerformClick())
+        Return Screen
+    End Function
+
+    ''' <summary>Opens the add (or edit) form from the grid's button and waits until its lists are bound.</summary>
+    Private Shared Function Opened(Button As ToolStripItem) As CreateEditVisitsForm
+        Button.PerformClick()
+        Dim Form = Application.OpenForms.OfType(Of CreateEditVisitsForm)().Single()
+        WaitFor(Function() Form.CmbEmployee.DataSource IsNot Nothing)
+        Return Form
+    End Function
+
+    Private Shared Function Mask(Days As Integer) As String
+        Return Date.Today.AddDays(Days).ToString("dd/MM/yyyy") & " 18:00"
+    End Function
+
+    <Fact>
+    Public Sub SearchFiltersByCompanyEmployeeValidityVehicleAndCheckIn()
+        Dim Screen = Shown(New QueryVisitsForm())
+        WaitFor(Function() Screen.BtnSearch.Enabled)
+        Screen.CmbCompany.SelectedValue = 2L
+        Screen.CmbFunctionary.SelectedValue = 2L
+        Screen.MskValidity.Text = Date.Today.ToString("dd/MM/yyyy") & " 00:00"
+        Screen.TxtVehicle.Text = "XYZ789"
+        Screen.ChkDates.Checked = True
+        Screen.DtpStartDate.Value = Date.Today.AddDays(-1)
+        Screen.DtpEndDate.Value = Date.Today.AddDays(-1)
+        Searched(Screen)
+        ' The seeded visit 2: Contratistas del Norte, Carlos Pérez, valid tomorrow, truck XYZ789, in and out yesterday.
+        Assert.Equal({"2"}, Column(Screen.BRIVIVIADatagridControl1, "VST_ID"))
+
+        Screen.CmbCompany.SelectedValue = 1L
+        Screen.CmbFunctionary.SelectedIndex = -1
+        Screen.TxtVehicle.Text = ""
+        Screen.ChkDates.Checked = False
+        Screen.MskValidity.Text = Date.Today.AddDays(3).ToString("dd/MM/yyyy") & " 00:00"
+        Searched(Screen)
+        Dim Found = Column(Screen.BRIVIVIADatagridControl1, "VST_ID")
+        Assert.Contains("1", Found)
+        Assert.DoesNotContain("2", Found)
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AddingAVisitSavesItPushesItToTheReaderRefreshesTheGridAndPrintsItsLabel()
+        Dim PersonId = NewVisitor("Visitante Nuevo")
+        Dim Screen = Searched(Shown(New QueryVisitsForm()))
+        Dim Form = Opened(Screen.BRIVIVIADatagridControl1.BRIVIVIABotonAgregar)
+        Form.TxtPersonUid.Text = "9" & PersonId
+        Form.TxtMotive.Text = "Mantenimiento"
+        Form.CmbCompany.SelectedValue = 1L
+        Form.CmbEmployee.SelectedValue = 1L
+        Form.MskValidity.Text = Mask(3)
+        Form.TxtVehicle.Text = "ABC123"
+        Form.ChkPrint.Checked = True
+
+        Loading(Screen.BRIVIVIADatagridControl1, Sub() Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.Yes))
+
+        Dim VisitId = CLng(Db.Scalar("SELECT VST_ID FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", PersonId))
+        Assert.Equal("admin", Db.Scalar("SELECT VST_CREATED_BY FROM TREC_VISITS WHERE VST_ID = :P0", VisitId))
+        Assert.Equal(Date.Today.AddDays(3).AddHours(18), CDate(Db.Scalar("SELECT VST_EFFECTIVE_DATE FROM acsreader.TREC_VISITS WHERE VST_ID = :P0", VisitId)))
+        Assert.True(Form.IsDisposed)
+        Assert.Contains(VisitId.ToString(), Column(Screen.BRIVIVIADatagridControl1, "VST_ID"))
+        Dim Printed = File.ReadAllText(Label)
+        Assert.Contains("9" & PersonId, Printed)
+        Assert.Contains("Visitante Nuevo", Printed)
+        Assert.Contains("FT-02", Printed)
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EditingAVisitInForceMovesItsValidityKeepsItsCreatorAndUpdatesTheReader()
+        Dim PersonId = NewVisitor("Visitante Editado")
+        Dim VisitId = NewVisit(PersonId, 2)
+        Dim Screen = Shown(New QueryVisitsForm())
+        WaitFor(Function() Screen.BtnSearch.Enabled)
+        Screen.CmbCompany.SelectedValue = 2L
+        Searched(Screen)
+        Pick(Screen.BRIVIVIADatagridControl1, "VST_ID", VisitId)
+        Dim Form = Opened(Screen.BRIVIVIADatagridControl1.BRIVIVIABotonEditar)
+        WaitFor(Function() Form.TxtPersonUid.Text = "9" & PersonId)
+        Form.MskValidity.Text = Mask(5)
+
+        Loading(Screen.BRIVIVIADatagridControl1, Sub() Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.Yes))
+
+        Assert.Equal(Date.Today.AddDays(5).AddHours(18), CDate(Db.Scalar("SELECT VST_EFFECTIVE_DATE FROM TREC_VISITS WHERE VST_ID = :P0", VisitId)))
+        Assert.Equal("admin", Db.Scalar("SELECT VST_CREATED_BY FROM TREC_VISITS WHERE VST_ID = :P0", VisitId))
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT VST_VERSION FROM acsreader.TREC_VISITS WHERE VST_ID = :P0", VisitId)))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAVisitMarksItDeletedAndTakesItOffTheGrid()
+        Dim VisitId = NewVisit(NewVisitor("Visitante Borrado"), 2)
+        Dim Screen = Searched(Shown(New QueryVisitsForm()))
+        Pick(Screen.BRIVIVIADatagridControl1, "VST_ID", VisitId)
+
+        Loading(Screen.BRIVIVIADatagridControl1, Sub() Answering(AddressOf Screen.BRIVIVIADatagridControl1.BRIVIVIABotonEliminar.PerformClick, DialogResult.Yes))
+
+        Assert.Equal("Y", Db.Scalar("SELECT VST_DELETED FROM TREC_VISITS WHERE VST_ID = :P0", VisitId))
+        Assert.DoesNotContain(VisitId.ToString(), Column(Screen.BRIVIVIADatagridControl1, "VST_ID"))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PrintingFromTheGridSendsTheVisitsFT02Label()
+        Dim PersonId = NewVisitor("Visitante Impreso")
+        Dim VisitId = NewVisit(PersonId, 1)
+        Dim Screen = Searched(Shown(New QueryVisitsForm()))
+        Pick(Screen.BRIVIVIADatagridControl1, "VST_ID", VisitId)
+
+        Answering(AddressOf Screen.BRIVIVIADatagridControl1.BRIVIVIAToolBarr.Items("BtnToPrint").PerformClick, DialogResult.Yes)
+
+        Dim Printed = File.ReadAllText(Label)
+        Assert.Contains("1e6303200150125" & "9" & PersonId, Printed)
+        Assert.Contains("Visitante Impreso", Printed)
+        Assert.Contains("Entrega", Printed)
+        Assert.Contains("FT-02", Printed)
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ANewVisitMayNotOverlapOneInForceNorRunPastThirtyDays()
+        Dim InForce = NewVisitor("Visitante Frecuente")
+        NewVisit(InForce, 2)
+        Dim Returning = NewVisitor("Visitante de Regreso")
+        NewVisit(Returning, -1)
+        Dim Form = Shown(New CreateEditVisitsForm(References.ctx, Util.Action.Create, 0))
+        WaitFor(Function() Form.CmbEmployee.DataSource IsNot Nothing)
+        Form.TxtPersonUid.Text = "9" & InForce
+        Form.TxtMotive.Text = "Auditoría"
+        Form.CmbCompany.SelectedValue = 1L
+        Form.CmbEmployee.SelectedValue = 1L
+        Form.MskValidity.Text = Mask(5)
+        Assert.Equal({Util.GetResxMessage("AppValidateVisitEfectiveDateLbl")}, Answering(AddressOf Form.BtnSave.PerformClick))
+
+        Form.TxtPersonUid.Text = "9" & Returning
+        Form.MskValidity.Text = Mask(31)
+        Assert.Equal({"La vigencia de la visita no debe superar los 30 días"}, Answering(AddressOf Form.BtnSave.PerformClick))
+
+        Form.MskValidity.Text = Mask(29)
+        Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.Yes)
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", InForce)))
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", Returning)))
+    End Sub
+
+    <Fact>
+    Public Sub AnsweringNoSavesNothingAndPrintsNothing()
+        Dim PersonId = NewVisitor("Visitante Indeciso")
+        Dim Form = Shown(New CreateEditVisitsForm(References.ctx, Util.Action.Create, 0))
+        WaitFor(Function() Form.CmbEmployee.DataSource IsNot Nothing)
+        Form.TxtPersonUid.Text = "9" & PersonId
+        Form.TxtMotive.Text = "Auditoría"
+        Form.CmbCompany.SelectedValue = 1L
+        Form.CmbEmployee.SelectedValue = 1L
+        Form.ChkPrint.Checked = True
+
+        Assert.Equal({Util.GetResxMessage("TmtnVisitsCreateConfirm")}, Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.No))
+
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", PersonId)))
+        Assert.False(File.Exists(Label))
+        Assert.False(Form.IsDisposed)
+        Form.Close()
+    End Sub
+
+End Class
