@@ -365,8 +365,8 @@ Partial Public Class SecurityFormAdvanced
 
                 Next
 
-                Me.TxtGroupsName.Tag = False
-                Me.TxtGroupsDescription.Tag = False
+                Me.TxtUserPassword.Tag = False
+                Me.TxtUserDescription.Tag = False
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -547,6 +547,7 @@ Partial Public Class SecurityFormAdvanced
 
 
                     Dim ItemGroup = New VSEC_GROUP_MEMBERS_V01()
+                    ItemGroup.GRM_ID = objData.GRM_ID
                     ItemGroup.GRM_GROUP_ID = group.GRP_ID
                     ItemGroup.GRP_NAME = group.GRP_NAME
                     ItemGroup.GRP_DESCRIPTION = group.GRP_DESCRIPTION

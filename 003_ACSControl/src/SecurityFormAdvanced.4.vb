@@ -84,7 +84,7 @@ Partial Public Class SecurityFormAdvanced
                     Item.SubItems.Add(ResourceGroupView.GRP_DESCRIPTION)
 
                     LswGroupResources.Items.Add(Item)
-                    hGroupResources.Add(ResourceGroupView.GRR_ID, Grp)
+                    hGroupResources.Add(ResourceGroupView.GRR_GROUP_ID, Grp)
 
                 End If
             Next
