@@ -41,7 +41,7 @@ Public Class QueryMenuItemsForm
 
     Private Sub BtnSearch_Click(sender As Object, e As EventArgs) Handles BtnSearch.Click
         Try
-            LoadDatos(False)
+            LoadDatos(True)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -53,17 +53,17 @@ Public Class QueryMenuItemsForm
 
     Public Sub LoadColumnas() Implements TorreVo.CCLIDatagridControl.LoadColumnas
         Try
-            BRIVIVIADatagridControl1.AgregarColumnas("MIT_ID", "MIT_ID", True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.Ninguno, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
+            BRIVIVIADatagridControl1.AgregarColumnas("MIT_ID", "MIT_ID", True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.PorDefecto, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
             ' MIT_NAME is the only column set to ascending order.
             BRIVIVIADatagridControl1.AgregarColumnas("MIT_NAME", Util.GetResxMessage("AppNameLbl"), True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.Ascendente, True, False, 200, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
-            BRIVIVIADatagridControl1.AgregarColumnas("MIT_OBJECT_NAME", Util.GetResxMessage("AppResourceLbl"), True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.Ninguno, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
-            BRIVIVIADatagridControl1.AgregarColumnas("MIT_TYPE_ID", Util.GetResxMessage("AppTypeLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.Ninguno, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
-            BRIVIVIADatagridControl1.AgregarColumnas("MIT_ROOT_ID", Util.GetResxMessage("AppRootLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.Ninguno, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
-            BRIVIVIADatagridControl1.AgregarColumnas("MIT_SEQUENCE", Util.GetResxMessage("AppSequenceLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.Ninguno, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
-            BRIVIVIADatagridControl1.AgregarColumnas("MIT_INSTANCES", Util.GetResxMessage("AppInstanceLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.Ninguno, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
+            BRIVIVIADatagridControl1.AgregarColumnas("MIT_OBJECT_NAME", Util.GetResxMessage("AppResourceLbl"), True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.PorDefecto, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
+            BRIVIVIADatagridControl1.AgregarColumnas("MIT_TYPE_ID", Util.GetResxMessage("AppTypeLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.PorDefecto, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
+            BRIVIVIADatagridControl1.AgregarColumnas("MIT_ROOT_ID", Util.GetResxMessage("AppRootLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.PorDefecto, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
+            BRIVIVIADatagridControl1.AgregarColumnas("MIT_SEQUENCE", Util.GetResxMessage("AppSequenceLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.PorDefecto, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
+            BRIVIVIADatagridControl1.AgregarColumnas("MIT_INSTANCES", Util.GetResxMessage("AppInstanceLbl"), True, GetType(Long), TorreVo.Controls.TipoCampoDataGridView.TextBox, True, True, True, TorreVo.Controls.TipoOrden.PorDefecto, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
             ' MIT_SHOWDIALOG is a String column shown as a check box with the values "Y" and "N",
             ' where the other columns pass "A" and "I".
-            BRIVIVIADatagridControl1.AgregarColumnas("MIT_SHOWDIALOG", Util.GetResxMessage("AppDialogLbl"), True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.CheckBox, True, True, True, TorreVo.Controls.TipoOrden.Ninguno, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, True, "Y", "N", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
+            BRIVIVIADatagridControl1.AgregarColumnas("MIT_SHOWDIALOG", Util.GetResxMessage("AppDialogLbl"), True, GetType(String), TorreVo.Controls.TipoCampoDataGridView.CheckBox, True, True, True, TorreVo.Controls.TipoOrden.PorDefecto, True, True, 100, TorreVo.Controls.TipoDeLetra.Normal, 0, False, True, "Y", "N", "", False, TorreVo.Controls.BRIVIVIABoolean.Falso, "", False)
         Catch ex As Exception
             TorreVo.BRIVIVIAUtilidades.ShowError(ex.Message)
         End Try

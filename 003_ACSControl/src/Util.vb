@@ -63,7 +63,7 @@ Public Module Util
     ''' The language file that LoginFrm reads as My.Resources.langFile.
     ''' </summary>
     Private Function LangFile() As String
-        Return "lang.resx"
+        Return My.Resources.langFile
     End Function
 
     ''' <summary>
