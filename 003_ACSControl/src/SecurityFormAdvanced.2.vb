@@ -460,9 +460,9 @@ Partial Public Class SecurityFormAdvanced
             Dim MyItem = GetUSelectedItemUser()
             If Not MyItem Is Nothing Then
                 Dim User As TSEC_USERS = GetUSelectedUser()
-                User.USR_PASSWORD = TxtUserPassword.Text
 
                 If TxtUserPassword.Tag = True Then
+                    User.USR_PASSWORD = TxtUserPassword.Text
                     UpdateCurrentUser(User)
                     Me.Context.SaveChanges()
                     TxtUserPassword.Tag = False

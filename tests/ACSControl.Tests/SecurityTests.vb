@@ -184,10 +184,13 @@ Public Class SecurityFormTests
         Assert.Equal(SecurityContext.SHA1Encode("clave"), Db.Scalar("SELECT USR_PASSWORD FROM TSEC_USERS WHERE USR_NAME = :P0", Name))
         Assert.Equal("Portero", Db.Scalar("SELECT USR_DESCRIPTION FROM TSEC_USERS WHERE USR_NAME = :P0", Name))
 
+        ' Back in the password box and out again without typing: the next save (the delete) keeps the hash.
+        Type(Form.TxtUserPassword, "clave", "TxtUserPassword_LostFocus")
         [Select](Form.LswUsers, Name)
         Form.TlsUserDelete.PerformClick()
         Assert.Null(Row(Form.LswUsers, Name))
         Assert.Equal("Y", Db.Scalar("SELECT USR_DELETED FROM TSEC_USERS WHERE USR_NAME = :P0", Name))
+        Assert.Equal(SecurityContext.SHA1Encode("clave"), Db.Scalar("SELECT USR_PASSWORD FROM TSEC_USERS WHERE USR_NAME = :P0", Name))
     End Sub
 
     <Fact>
