@@ -132,8 +132,8 @@ Partial Public Class SecurityFormAdvanced
             Me.TlsGroupMembersNew.Text = resourceVariables.GetString("TsecGroupMembersNewTls")
             Me.TlsGroupMembersDelete.Text = resourceVariables.GetString("TsecGroupMembersDeleteTls")
             'ListCols
-            Me.LswGroups.Columns(0).Text = resourceVariables.GetString("TsecUsersNameLbl")
-            Me.LswGroups.Columns(1).Text = resourceVariables.GetString("TsecUsersDescriptionLbl")
+            Me.LswGroupsUsers.Columns(0).Text = resourceVariables.GetString("TsecUsersNameLbl")
+            Me.LswGroupsUsers.Columns(1).Text = resourceVariables.GetString("TsecUsersDescriptionLbl")
 
             'Tab Resources
             Me.TlsResources.Text = resourceVariables.GetString("TsecResourceNameTls")
