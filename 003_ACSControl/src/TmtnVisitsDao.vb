@@ -182,7 +182,7 @@ Public Class TmtnVisitsDao
     Public Function GetActivateVisit(Key As String, Optional ExceptId As Long = 0) As Nullable(Of Date)
         Try
             Dim Objvisit = New VREC_VISITS_VO1
-            ' This takes the visit with the latest effective date for the person. With no visits,
+            ' This takes the person's latest visit by effective date, leaving out ExceptId. With none,
             ' the function returns Nothing.
             Objvisit = (From o In Context.VREC_VISITS_VO1
                                          Where o.PER_UID = Key And o.VST_ID <> ExceptId).OrderByDescending(Function(o) o.VST_EFFECTIVE_DATE).Select(Function(o) o).FirstOrDefault
