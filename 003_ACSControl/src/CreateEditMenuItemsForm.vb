@@ -55,9 +55,8 @@ Public Class CreateEditMenuItemsForm
                 Me.TxtResource.Text = Me.o.MIT_OBJECT_NAME
                 Me.TxtRoot.Text = CStr(Me.o.MIT_ROOT_ID)
                 Me.TxtSequence.Text = CStr(Me.o.MIT_SEQUENCE)
-                ' Only "Y" checks the box. Any other stored value shows as unchecked and is saved
-                ' back as "N".
-                Me.ChkDialog.Checked = (Me.o.MIT_SHOWDIALOG = "Y")
+                ' The grid hands its check box column as "True" or "False" (stored "Y" or "N").
+                Me.ChkDialog.Checked = CBool(Me.o.MIT_SHOWDIALOG)
                 ' The control allows 0 to 10. A stored value outside that range throws, and the
                 ' catch below reports it.
                 Me.NumInstance.Value = CDec(Me.o.MIT_INSTANCES)

@@ -53,9 +53,8 @@ Public Class CreateEditSyncFlowForm
                 Me.TxtHost.Text = Me.o.SFW_HOSTNAME
                 Me.TxtServiceName.Text = Me.o.SFW_SERVICE_NAME
                 Me.TxtPort.Text = Me.o.SFW_PORT
-                ' Only an exact "Y" checks the box; any other stored value shows unchecked and is
-                ' saved back as "N".
-                Me.ChkEnabled.Checked = (Me.o.SFW_ENABLED = "Y")
+                ' The grid hands its check box column as "True" or "False" (stored "Y" or "N").
+                Me.ChkEnabled.Checked = CBool(Me.o.SFW_ENABLED)
 
             End If
         Catch ex As Exception

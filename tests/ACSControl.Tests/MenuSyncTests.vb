@@ -118,7 +118,7 @@ Public Class MenuSyncTests
     Private Shared Function NuevoItem(Raiz As Long?) As TMTN_MENU_ITEMS
         Using Context As New AcsContext
             Dim Item As New TMTN_MENU_ITEMS With {.MIT_NAME = "Prueba " & DateTime.Now.Ticks, .MIT_TYPE_ID = 1, .MIT_SEQUENCE = 399,
-                                                 .MIT_ROOT_ID = Raiz, .MIT_SHOWDIALOG = "N"}
+                                                 .MIT_ROOT_ID = Raiz, .MIT_SHOWDIALOG = "Y"}
             Call New TmtnMenuItemsDao(Context).Create(Item, "admin")
             Context.SaveChanges()
             Return Item
@@ -173,6 +173,7 @@ Public Class MenuSyncTests
         Dim f = Abierto(Of CreateEditMenuItemsForm)()
         Assert.Equal(Item.MIT_NAME, f.TxtName.Text)
         Assert.Equal("0", f.TxtRoot.Text)
+        Assert.True(f.ChkDialog.Checked)
         f.TxtName.Text = Item.MIT_NAME & " editado"
         f.BtnSave.PerformClick()
 
@@ -180,6 +181,7 @@ Public Class MenuSyncTests
         Assert.Equal(Item.MIT_NAME & " editado", Db.Scalar("SELECT MIT_NAME FROM TMTN_MENU_ITEMS WHERE MIT_ID = :P0", Item.MIT_ID))
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COALESCE(MIT_ROOT_ID, 0) FROM TMTN_MENU_ITEMS WHERE MIT_ID = :P0", Item.MIT_ID)))
         Assert.Equal(1L, CLng(Db.Scalar("SELECT MIT_TYPE_ID FROM TMTN_MENU_ITEMS WHERE MIT_ID = :P0", Item.MIT_ID)))
+        Assert.Equal("Y", Db.Scalar("SELECT MIT_SHOWDIALOG FROM TMTN_MENU_ITEMS WHERE MIT_ID = :P0", Item.MIT_ID))
         Db.Scalar("UPDATE TMTN_MENU_ITEMS SET MIT_DELETED = 'Y' WHERE MIT_ID = :P0", Item.MIT_ID)
         q.Close()
     End Sub
@@ -254,15 +256,15 @@ Public Class MenuSyncTests
         Pulsar(q, "SFW_ID", Id, "btnEditar")
         Dim f = Abierto(Of CreateEditSyncFlowForm)()
         Assert.Equal("13306", f.TxtPort.Text)
+        Assert.True(f.ChkEnabled.Checked)
         f.TxtHost.Text = "localhost"
         f.TxtPort.Text = "3306"
         f.TxtServiceName.Text = "acsreader2"
-        f.ChkEnabled.Checked = False
         f.BtnSave.PerformClick()
 
         Using Context As New AcsContext
             Dim Flujo = Context.TMTN_SYNC_FLOW.Find(Id)
-            Assert.Equal({"localhost", "3306", "acsreader2", "N"}, {Flujo.SFW_HOSTNAME, Flujo.SFW_PORT, Flujo.SFW_SERVICE_NAME, Flujo.SFW_ENABLED})
+            Assert.Equal({"localhost", "3306", "acsreader2", "Y"}, {Flujo.SFW_HOSTNAME, Flujo.SFW_PORT, Flujo.SFW_SERVICE_NAME, Flujo.SFW_ENABLED})
         End Using
         q.Close()
     End Sub
