@@ -345,9 +345,8 @@ Public Class QueryVehiclesForm
 
         Try
 
-            ' Binding the brand list raises this event, so SelectedItem can be Nothing here. A
-            ' brand whose Value is 0 does not reload models, and the previous model list stays in
-            ' place.
+            ' Binding the brand list raises this event, so SelectedItem can be Nothing here. No
+            ' brand, or the blank one (Value 0), clears the model list so no model filters.
             If CmbBrand.SelectedItem IsNot Nothing AndAlso Long.Parse(CmbBrand.SelectedItem.Value) <> 0 Then
                 '------------------------------------------------MARCAS
                 VehicleModels = TmtnVehicleModelsDao.GetDropDownList(Convert.ToInt64(CmbBrand.SelectedValue))
@@ -365,6 +364,8 @@ Public Class QueryVehiclesForm
                 ' Set after the custom source, matching the type and brand combos.
                 CmbModel.DataSource = VehicleModels
 
+            Else
+                CmbModel.DataSource = Nothing
             End If
         Catch ex As Exception
             Throw ex

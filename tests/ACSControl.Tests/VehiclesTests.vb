@@ -62,6 +62,14 @@ Public Class VehiclesTests
         q.TxtYear.Text = "2019"
         Buscar(q)
         Assert.Empty(Columna(q, "VHC_CODE"))
+
+        ' The blank brand takes the model filter away with it.
+        q.CmbBrand.SelectedValue = 0L
+        q.CmbVehicleType.SelectedValue = 1L
+        q.TxtYear.Text = ""
+        q.TxtCode.Text = "ABC123"
+        Buscar(q)
+        Assert.Equal({"Spark"}, Columna(q, "VHM_NAME"))
         q.Close()
     End Sub
 
