@@ -132,8 +132,8 @@ Partial Public Class SecurityFormAdvanced
             Me.TlsGroupMembersNew.Text = resourceVariables.GetString("TsecGroupMembersNewTls")
             Me.TlsGroupMembersDelete.Text = resourceVariables.GetString("TsecGroupMembersDeleteTls")
             'ListCols
-            Me.LswGroups.Columns(0).Text = resourceVariables.GetString("TsecUsersNameLbl")
-            Me.LswGroups.Columns(1).Text = resourceVariables.GetString("TsecUsersDescriptionLbl")
+            Me.LswGroupsUsers.Columns(0).Text = resourceVariables.GetString("TsecUsersNameLbl")
+            Me.LswGroupsUsers.Columns(1).Text = resourceVariables.GetString("TsecUsersDescriptionLbl")
 
             'Tab Resources
             Me.TlsResources.Text = resourceVariables.GetString("TsecResourceNameTls")
@@ -365,8 +365,8 @@ Partial Public Class SecurityFormAdvanced
 
                 Next
 
-                Me.TxtGroupsName.Tag = False
-                Me.TxtGroupsDescription.Tag = False
+                Me.TxtUserPassword.Tag = False
+                Me.TxtUserDescription.Tag = False
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -460,9 +460,9 @@ Partial Public Class SecurityFormAdvanced
             Dim MyItem = GetUSelectedItemUser()
             If Not MyItem Is Nothing Then
                 Dim User As TSEC_USERS = GetUSelectedUser()
-                User.USR_PASSWORD = TxtUserPassword.Text
 
                 If TxtUserPassword.Tag = True Then
+                    User.USR_PASSWORD = TxtUserPassword.Text
                     UpdateCurrentUser(User)
                     Me.Context.SaveChanges()
                     TxtUserPassword.Tag = False
@@ -547,6 +547,7 @@ Partial Public Class SecurityFormAdvanced
 
 
                     Dim ItemGroup = New VSEC_GROUP_MEMBERS_V01()
+                    ItemGroup.GRM_ID = objData.GRM_ID
                     ItemGroup.GRM_GROUP_ID = group.GRP_ID
                     ItemGroup.GRP_NAME = group.GRP_NAME
                     ItemGroup.GRP_DESCRIPTION = group.GRP_DESCRIPTION
