@@ -29,6 +29,13 @@ Friend Module Pantallas
         Reloj.Start()
     End Sub
 
+    ''' <summary>Stops answering message boxes, so the tests of other screens see their own.</summary>
+    Public Sub Terminar()
+        If Reloj IsNot Nothing Then Reloj.Dispose()
+        Reloj = Nothing
+        Pendientes.Clear()
+    End Sub
+
     Private Sub Atender(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
@@ -114,6 +121,11 @@ End Module
 
 ''' <summary>Menu items and sync flows from their query screens: search, add, edit, delete.</summary>
 Public Class MenuSyncTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Terminar()
+    End Sub
 
     Private Shared Function NuevoItem(Raiz As Long?) As TMTN_MENU_ITEMS
         Using Context As New AcsContext

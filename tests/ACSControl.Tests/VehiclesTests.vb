@@ -8,6 +8,11 @@ Imports Xunit
 ''' check-out, and the FT-01 label on the printer stand-in.
 ''' </summary>
 Public Class VehiclesTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Terminar()
+    End Sub
 
     Private Shared Function Placa() As String
         Return "T" & (DateTime.Now.Ticks Mod 100000000L).ToString()
