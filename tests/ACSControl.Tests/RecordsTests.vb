@@ -172,4 +172,49 @@ Public Class RecordsTests
         Db.Scalar("UPDATE TREC_RECORDS SET REC_CHECK_OUT = NOW() WHERE REC_ID = :P0", RecId)
     End Sub
 
+    ''' <summary>A vehicle (ABC123, driver Jorge Ramírez, customer Distribuidora Central) on site at Sede Principal since now; gives back its VRC_ID.</summary>
+    Private Shared Function NewVehicleOnSite() As Long
+        Dim Id = CLng(Db.Scalar("SELECT TREC_VEHICLE_RECORDS_SEQ.NEXTVAL FROM DUAL"))
+        Db.Scalar("INSERT INTO TREC_VEHICLE_RECORDS (VRC_ID, VRC_BRANCH_ID, VRC_RECORD_TYPE_ID, VRC_PERSON_ID, VRC_CITY_ID, VRC_CARRIER_ID, VRC_VEHICLE_ID, VRC_CUSTOMER_ID, VRC_DATE, VRC_CHECK_IN, VRC_SEAL, VRC_CREATED_BY, VRC_CREATED_ON, VRC_MODIFIED_BY, VRC_MODIFIED_ON, VRC_DELETED) VALUES (:P0, 1, 1, 4, 1, 1, 1, 1, CURDATE(), NOW(), 'S-9', 'admin', NOW(), 'admin', NOW(), 'N')", Id)
+        Return Id
+    End Function
+
+    <Fact>
+    Public Sub VehiclesOnSiteListThoseNotOutAndADeleteTakesOneOff()
+        Dim VrcId = NewVehicleOnSite()
+        Dim Screen As New QueryRecordsInstallationVehicleForm()
+        Dim Grid = Screen.BRIVIVIADatagridControl1
+        Loading(Grid, AddressOf Screen.Show)
+        Assert.Contains(VrcId.ToString(), Column(Grid, "VRC_ID"))
+        Assert.DoesNotContain("1", Column(Grid, "VRC_ID"))
+        Pick(Grid, "VRC_ID", VrcId)
+
+        Loading(Grid, Sub() Answering(AddressOf Grid.BRIVIVIABotonEliminar.PerformClick, DialogResult.Yes))
+
+        Assert.Equal("Y", Db.Scalar("SELECT VRC_DELETED FROM TREC_VEHICLE_RECORDS WHERE VRC_ID = :P0", VrcId))
+        Assert.DoesNotContain(VrcId.ToString(), Column(Grid, "VRC_ID"))
+        Screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PrintingAVehicleOnSiteSendsItsFT01Label()
+        Dim Spool = Path.Combine(Path.GetTempPath(), "acs-spool-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("ACS_SPOOL_DIR", Spool)
+        Dim VrcId = NewVehicleOnSite()
+        Dim Screen As New QueryRecordsInstallationVehicleForm()
+        Dim Grid = Screen.BRIVIVIADatagridControl1
+        Loading(Grid, AddressOf Screen.Show)
+        Pick(Grid, "VRC_ID", VrcId)
+
+        Answering(AddressOf Grid.BRIVIVIAToolBarr.Items("BtnToPrint").PerformClick, DialogResult.Yes)
+
+        Dim Printed = File.ReadAllText(Path.Combine(Spool, "Argox OS-2130D PPLA", "1.prn"))
+        Assert.Contains("1e6303200150125255098" & VrcId, Printed)
+        Assert.Contains("Jorge Ramírez", Printed)
+        Assert.Contains("Distribuidora Central", Printed)
+        Assert.Contains("ABC123", Printed)
+        Assert.Contains("FT-01", Printed)
+        Screen.Close()
+    End Sub
+
 End Class
