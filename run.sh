@@ -15,4 +15,4 @@ if [ -z "$DISPLAY" ]; then
   trap 'kill $XVFB' EXIT
   export DISPLAY=:90; sleep 1
 fi
-cd $OUT && MONO_IOMAP=all mono ACSControl.exe "$@"
+cd $OUT && LANG=es_CO.UTF-8 MONO_IOMAP=all mono ACSControl.exe "$@"
