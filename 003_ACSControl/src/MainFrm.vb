@@ -339,9 +339,6 @@ Public Class MainFrm
     Private Sub CerrarSesionToolStripMenuItem1_Click(sender As Object, e As EventArgs)
         Try
             Logout()
-            ' The next login sees the menu items as they are now.
-            References._menuItems = New SecureService().TmtnMenuItemsGetList()
-            Initialize()
             References._loginFrm = New LoginFrm
             InitializeSecurityContext()
         Catch ex As Exception
