@@ -31,8 +31,10 @@ SQL
   ;;
 load)
   $SQL -e "DROP DATABASE IF EXISTS acs; CREATE DATABASE acs; DROP DATABASE IF EXISTS acsreader; CREATE DATABASE acsreader;"
+  $SQL acs < synced-tables.sql
   $SQL acs < acs.sql
   $SQL acs < acs-seed.sql
+  $SQL acsreader < synced-tables.sql
   $SQL acsreader < reader.sql
   ;;
 loaded)  # true when the control database has its tables
