@@ -1,9 +1,6 @@
-Imports System.Security.Cryptography
-Imports System.Text
 Imports System.Threading
 Imports System.Windows.Forms
 Imports ACSControl
-Imports Oracle.ManagedDataAccess.Client
 Imports Xunit
 
 ''' <summary>
@@ -13,26 +10,6 @@ Imports Xunit
 Module EmployeeScreens
     Public Const Machine As String = "TEST-EMPLOYEES"
 
-    Public Sub SqlExec(Database As String, Sql As String, ParamArray Values() As Object)
-        Using c As New OracleConnection($"Data Source=127.0.0.1:13306/{Database};User Id=acs;Password=acs_pw"), cmd As New OracleCommand(Sql, c)
-            c.Open()
-            For i = 0 To Values.Length - 1
-                cmd.Parameters.Add(New OracleParameter("P" & i, Values(i)))
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Public Function SqlValue(Database As String, Sql As String, ParamArray Values() As Object) As Object
-        Using c As New OracleConnection($"Data Source=127.0.0.1:13306/{Database};User Id=acs;Password=acs_pw"), cmd As New OracleCommand(Sql, c)
-            c.Open()
-            For i = 0 To Values.Length - 1
-                cmd.Parameters.Add(New OracleParameter("P" & i, Values(i)))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>A person with no employee (any earlier employee of that id is removed from both databases).</summary>
     Public Sub NewPerson(Id As Long, Uid As String, FirstName As String, LastName As String)
         SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_ID = :P0 OR PER_UID = :P1", Id, Uid)
@@ -41,19 +18,9 @@ Module EmployeeScreens
         SqlExec("acs", "INSERT INTO TMTN_PERSONS (PER_ID, PER_UID_TYPE_ID, PER_UID, PER_FIRST_NAME, PER_LAST_NAME, PER_NAME, PER_GENDER_ID, PER_CITY_ID, PER_ENABLED, PER_CREATED_ON, PER_MODIFIED_ON, PER_VERSION, PER_DELETED) VALUES (:P0, 1, :P1, :P2, :P3, :P4, 1, 1, 'Y', NOW(), NOW(), 1, 'N')", Id, Uid, FirstName, LastName, FirstName & " " & LastName)
     End Sub
 
-    ''' <summary>
-    ''' The enabled sync flow of the test machine to the reader database, its password encrypted as
-    ''' AcsJobDao.Crypto.Decrypt reads it with the key AcsJobDao.TmtnEmployeesDao passes.
-    ''' </summary>
+    ''' <summary>The enabled sync flow of the test machine, with the key AcsJobDao.TmtnEmployeesDao passes.</summary>
     Public Sub SyncFlowToReader()
-        Dim Password As String
-        Using a = Aes.Create(), sha = SHA256.Create()
-            a.Key = sha.ComputeHash(Encoding.UTF8.GetBytes("<CRYPTO_KEY>"))
-            Dim Data = Encoding.UTF8.GetBytes("reader_pw")
-            Password = Convert.ToBase64String(a.IV.Concat(a.CreateEncryptor().TransformFinalBlock(Data, 0, Data.Length)).ToArray())
-        End Using
-        SqlExec("acs", "DELETE FROM TMTN_SYNC_FLOW WHERE SFW_LOCALHOST_UID = :P0", Machine)
-        SqlExec("acs", "INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (9100, 'lector pruebas', :P0, '127.0.0.1', '13306', 'acsreader', 'ACSREADER', :P1, 'Y', NOW(), NOW(), 1, 'N')", Machine, Password)
+        Db.SyncFlowTo(9100, "lector pruebas", Machine, "<CRYPTO_KEY>")
     End Sub
 End Module
 

@@ -1,8 +1,6 @@
 Imports System.Globalization
 Imports System.IO
 Imports System.Reflection
-Imports System.Security.Cryptography
-Imports System.Text
 Imports System.Threading
 Imports System.Windows.Forms
 Imports ACSControl
@@ -108,15 +106,7 @@ Public Class VisitsTests
         Environment.SetEnvironmentVariable("ACS_SPOOL_DIR", Spool)
         Screens.LogIn()
         ' The reader password as TrecVisitsDao decrypts it (with the key it passes).
-        Dim Password As String
-        Using Aes = System.Security.Cryptography.Aes.Create(), Sha = SHA256.Create()
-            Aes.Key = Sha.ComputeHash(Encoding.UTF8.GetBytes("Crypt0"))
-            Dim Data = Encoding.UTF8.GetBytes("reader_pw")
-            Password = Convert.ToBase64String(Aes.IV.Concat(Aes.CreateEncryptor().TransformFinalBlock(Data, 0, Data.Length)).ToArray())
-        End Using
-        Db.Scalar("DELETE FROM TMTN_SYNC_FLOW WHERE SFW_LOCALHOST_UID = :P0", ScreensMachine)
-        Db.Scalar("INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (910, 'Lector de pruebas', :P0, '127.0.0.1', '13306', 'acsreader', 'ACSREADER', :P1, 'Y', NOW(), NOW(), 1, 'N')",
-                  ScreensMachine, Password)
+        Db.SyncFlowTo(910, "Lector de pruebas", ScreensMachine, "Crypt0")
     End Sub
 
     ''' <summary>A visit of the person (company 2, employee 2) valid until Days from today at 18:00; gives back its VST_ID.</summary>
