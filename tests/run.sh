@@ -5,7 +5,7 @@ set -e
 cd "$(dirname "$0")/.."
 bash db/mariadb.sh start
 bash db/mariadb.sh load
-bash tests/Printing.Tests/receipt-printer.sh
+bash tests/receipt-printer.sh
 dotnet build ACSControl.sln -nologo -v q
 if [ -z "$DISPLAY" ]; then
   Xvfb :97 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 & XVFB=$!

@@ -38,6 +38,24 @@ Module Db
             Password = Convert.ToBase64String(a.IV.Concat(a.CreateEncryptor().TransformFinalBlock(Data, 0, Data.Length)).ToArray())
         End Using
         SqlExec("acs", "DELETE FROM TMTN_SYNC_FLOW WHERE SFW_LOCALHOST_UID = :P0", Machine)
-        SqlExec("acs", "INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (:P0, :P1, :P2, '127.0.0.1', '13306', 'acsreader', 'ACSREADER', :P3, 'Y', NOW(), NOW(), 1, 'N')", Id, Name, Machine, Password)
+        SqlExec("acs", "INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (:P0, :P1, :P2, :P3, :P4, :P5, :P6, :P7, :P8, NOW(), NOW(), :P9, :P10)",
+                Id, Name, Machine, "127.0.0.1", "13306", "acsreader", "ACSREADER", Password, "Y", 1, "N")
+    End Sub
+
+    ''' <summary>A new person (a visitor) with an id number of its own; gives back its PER_ID.</summary>
+    Public Function NewVisitor(Name As String, Optional Photo As Byte() = Nothing) As Long
+        Dim Id = CLng(Scalar("SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL"))
+        Scalar("INSERT INTO TMTN_PERSONS (PER_ID, PER_UID_TYPE_ID, PER_UID, PER_NAME, PER_GENDER_ID, PER_PHOTO, PER_ENABLED, PER_CREATED_BY, PER_CREATED_ON, PER_MODIFIED_BY, PER_MODIFIED_ON, PER_VERSION, PER_DELETED) VALUES (:P0, :P1, :P2, :P3, :P4, :P5, :P6, :P7, NOW(), :P8, NOW(), :P9, :P10)",
+               Id, 1, "9" & Id, Name, 1, If(Photo, CType(DBNull.Value, Object)), "Y", "admin", "admin", 1, "N")
+        Return Id
+    End Function
+
+    ''' <summary>A person with no employee (any earlier employee of that id is removed from both databases).</summary>
+    Public Sub NewPerson(Id As Long, Uid As String, FirstName As String, LastName As String)
+        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_ID = :P0 OR PER_UID = :P1", Id, Uid)
+        SqlExec("acs", "DELETE FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", Id)
+        SqlExec("acsreader", "DELETE FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", Id)
+        SqlExec("acs", "INSERT INTO TMTN_PERSONS (PER_ID, PER_UID_TYPE_ID, PER_UID, PER_FIRST_NAME, PER_LAST_NAME, PER_NAME, PER_GENDER_ID, PER_CITY_ID, PER_ENABLED, PER_CREATED_ON, PER_MODIFIED_ON, PER_VERSION, PER_DELETED) VALUES (:P0, :P1, :P2, :P3, :P4, :P5, :P6, :P7, :P8, NOW(), NOW(), :P9, :P10)",
+                Id, 1, Uid, FirstName, LastName, FirstName & " " & LastName, 1, 1, "Y", 1, "N")
     End Sub
 End Module

@@ -10,6 +10,10 @@ Imports Xunit
 ''' </summary>
 Public Class ImportTests
 
+    Public Sub New()
+        LogIn()
+    End Sub
+
     ''' <summary>A sheet row: a person with an employee at branch 1 who reports to employee 1.</summary>
     Private Function Row(Uid As String, FirstName As String) As VMTN_PERSON_EMPLOYEE_VO1
         Return New VMTN_PERSON_EMPLOYEE_VO1 With {.PER_UID = Uid, .PER_UID_TYPE_ID = 1, .PER_FIRST_NAME = FirstName, .PER_LAST_NAME = "Importado",
@@ -20,73 +24,75 @@ Public Class ImportTests
     End Function
 
     ''' <summary>Chooses a sheet file in the wizard and goes to step 2, which previews Rows.</summary>
-    Private Function Step2(Screen As ScreenRun, ParamArray Rows() As VMTN_PERSON_EMPLOYEE_VO1) As InterfaceItemsIBMDI
+    Private Function Step2(ParamArray Rows() As VMTN_PERSON_EMPLOYEE_VO1) As InterfaceItemsIBMDI
         Dim Sheet = IO.Path.Combine(IO.Path.GetTempPath(), "no-existe", "empleados.xlsx")
         Dim Wizard As New InterfaceItemsIBMDI()
         Wizard.Show()
         Wizard.TxtArchivo.Text = Sheet
         Wizard.BtnNext.PerformClick()
         CType(Wizard.PnlStep.Controls(0), InterfaceItemsIBForm2).getListPersonEmployee().AddRange(Rows)
-        Screen.WaitFor(Function() Wizard.BtnNext.Enabled)
-        Assert.Contains("No se ha encontrado el archivo:" & Sheet, Screen.Messages)
+        WaitFor(Function() Wizard.BtnNext.Enabled)
+        Assert.Contains("No se ha encontrado el archivo:" & Sheet, Messages)
         Return Wizard
     End Function
 
+    Private Shared Sub CloseWizard()
+        Application.OpenForms.OfType(Of InterfaceItemsIBMDI)().Single().Close()
+    End Sub
+
     ''' <summary>Goes on to step 3 and waits until it has validated (and saved) the rows.</summary>
-    Private Function Step3(Screen As ScreenRun, Wizard As InterfaceItemsIBMDI) As InterfaceItemsIBForm3
+    Private Function Step3(Wizard As InterfaceItemsIBMDI) As InterfaceItemsIBForm3
         Wizard.BtnNext.PerformClick()
-        Screen.WaitFor(Function() Wizard.BtnNext.Enabled)
+        WaitFor(Function() Wizard.BtnNext.Enabled)
         Return CType(Wizard.PnlStep.Controls(0), InterfaceItemsIBForm3)
     End Function
 
     <Fact>
     Public Sub Step2_PreviewsTheSheetsRows()
-        Using Screen As New ScreenRun()
-            Dim Wizard = Step2(Screen, Row("9201", "Rosa"), Row("9202", "Hugo"))
-            Dim Preview = CType(Wizard.PnlStep.Controls(0), InterfaceItemsIBForm2)
-            Assert.Equal(2, Preview.DataGridView1.Rows.Count)
-            Assert.Equal("Identificación", Preview.DataGridView1.Columns("PER_UID").HeaderText)
-            Assert.Equal("Hugo", Preview.DataGridView1.Rows(1).Cells("PER_FIRST_NAME").Value)
-            Assert.True(Wizard.BtnBack.Enabled)
-        End Using
+        Dim Wizard = Step2(Row("9201", "Rosa"), Row("9202", "Hugo"))
+        Dim Preview = CType(Wizard.PnlStep.Controls(0), InterfaceItemsIBForm2)
+        Assert.Equal(2, Preview.DataGridView1.Rows.Count)
+        Assert.Equal("Identificación", Preview.DataGridView1.Columns("PER_UID").HeaderText)
+        Assert.Equal("Hugo", Preview.DataGridView1.Rows(1).Cells("PER_FIRST_NAME").Value)
+        Assert.True(Wizard.BtnBack.Enabled)
+        CloseWizard()
     End Sub
 
     ''' <summary>One bad row (a branch that does not exist): its error is listed and nothing is saved.</summary>
     <Fact>
     Public Sub Step3_ListsEachErrorWithItsLineAndSavesNothing()
-        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN ('9211', '9212')")
+        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9211", "9212")
         Dim Bad = Row("9212", "Ines")
         Bad.EMP_BRANCH_ID = 99
-        Using Screen As New ScreenRun()
-            Dim Result = Step3(Screen, Step2(Screen, Row("9211", "Ivan"), Bad))
-            Assert.Contains("Archivo con errores, por favor verificar:", Screen.Messages)
-            Dim Errors = CType(Result.DataGridView1.DataSource, List(Of ValidationMessage))
-            Dim Only = Assert.Single(Errors)
-            Assert.Equal(2L, Only.Line)
-            Assert.Equal("EMP_BRANCH_ID", Only.propertyName)
-            Assert.Equal(99L, Only.attemptedValue)
-            Assert.Contains("Sucursal", Only.errorMessage)
-        End Using
-        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID IN ('9211', '9212')")))
+        Dim Result = Step3(Step2(Row("9211", "Ivan"), Bad))
+        Assert.Contains("Archivo con errores, por favor verificar:", Messages)
+        Dim Errors = CType(Result.DataGridView1.DataSource, List(Of ValidationMessage))
+        Dim Only = Assert.Single(Errors)
+        Assert.Equal(2L, Only.Line)
+        Assert.Equal("EMP_BRANCH_ID", Only.propertyName)
+        Assert.Equal(99L, Only.attemptedValue)
+        Assert.Contains("Sucursal", Only.errorMessage)
+        CloseWizard()
+        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9211", "9212")))
     End Sub
 
     ''' <summary>Two new persons and an existing one: the new are inserted, the existing updated, each with its employee.</summary>
     <Fact>
     Public Sub Step3_InsertsNewAndUpdatesExistingPersonsAndEmployees()
-        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN ('9221', '9223')")
+        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9221", "9223")
         NewPerson(9222, "9222", "Olga", "Antes")
-        SqlExec("acs", "INSERT INTO TMTN_EMPLOYEES (EMP_ID, EMP_PERSON_ID, EMP_BRANCH_ID, EMP_DEPARTMENT_ID, EMP_GROUP_ID, EMP_ROLE_ID, EMP_EMAIL, EMP_ENABLED, EMP_CREATED_ON, EMP_MODIFIED_ON, EMP_VERSION, EMP_DELETED) VALUES (9222, 9222, 2, 1, 1, 1, 'antes@example.com', 'Y', NOW(), NOW(), 1, 'N')")
-        Using Screen As New ScreenRun()
-            Step3(Screen, Step2(Screen, Row("9221", "Raul"), Row("9222", "Olga"), Row("9223", "Sara")))
-            Assert.Contains("Se cargo correctamente la informaciín, se registraron: 3 Terceros/Empleados", Screen.Messages)
-        End Using
-        Dim NewId = CLng(SqlValue("acs", "SELECT MAX(PER_ID) FROM TMTN_PERSONS WHERE PER_UID IN ('9221', '9223')"))
-        Assert.Equal("Raul Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_UID = '9221'"))
+        SqlExec("acs", "INSERT INTO TMTN_EMPLOYEES (EMP_ID, EMP_PERSON_ID, EMP_BRANCH_ID, EMP_DEPARTMENT_ID, EMP_GROUP_ID, EMP_ROLE_ID, EMP_EMAIL, EMP_ENABLED, EMP_CREATED_ON, EMP_MODIFIED_ON, EMP_VERSION, EMP_DELETED) VALUES (:P0, :P0, :P1, :P2, :P2, :P2, :P3, :P4, NOW(), NOW(), :P2, :P5)",
+                9222, 2, 1, "antes@example.com", "Y", "N")
+        Step3(Step2(Row("9221", "Raul"), Row("9222", "Olga"), Row("9223", "Sara")))
+        Assert.Contains("Se cargo correctamente la informaciín, se registraron: 3 Terceros/Empleados", Messages)
+        CloseWizard()
+        Dim NewId = CLng(SqlValue("acs", "SELECT MAX(PER_ID) FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9221", "9223"))
+        Assert.Equal("Raul Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_UID = :P0", "9221"))
         Assert.Equal("sara@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", NewId))
-        Assert.Equal("Olga Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_ID = 9222"))
-        Assert.Equal(2L, CLng(SqlValue("acs", "SELECT PER_VERSION FROM TMTN_PERSONS WHERE PER_ID = 9222")))
-        Assert.Equal("olga@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = 9222"))
-        Assert.Equal(1L, CLng(SqlValue("acs", "SELECT EMP_BRANCH_ID FROM TMTN_EMPLOYEES WHERE EMP_ID = 9222")))
+        Assert.Equal("Olga Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_ID = :P0", 9222))
+        Assert.Equal(2L, CLng(SqlValue("acs", "SELECT PER_VERSION FROM TMTN_PERSONS WHERE PER_ID = :P0", 9222)))
+        Assert.Equal("olga@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222))
+        Assert.Equal(1L, CLng(SqlValue("acs", "SELECT EMP_BRANCH_ID FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222)))
         ' The sequences are ahead of the ids given, so the next person or employee created does not collide.
         Assert.True(CLng(SqlValue("acs", "SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL")) > NewId)
         Dim EmpId = CLng(SqlValue("acs", "SELECT EMP_ID FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", NewId))
@@ -96,15 +102,14 @@ Public Class ImportTests
     ''' <summary>The save fails (a row already holds the id the sequence gives): the error is shown, not a success.</summary>
     <Fact>
     Public Sub Step3_AFailedSaveIsNotReportedAsSuccess()
-        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID = '9231'")
+        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID = :P0", "9231")
         Dim Taken = CLng(SqlValue("acs", "SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL")) + 1
         NewPerson(Taken, "9230", "Ocupa", "Id")
-        Using Screen As New ScreenRun()
-            Step3(Screen, Step2(Screen, Row("9231", "Eva")))
-            Assert.DoesNotContain(Screen.Messages, Function(m) m.StartsWith("Se cargo correctamente"))
-            Assert.Contains("An error occurred while updating the entries. See the inner exception for details.", Screen.Messages)
-        End Using
-        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID = '9231'")))
+        Step3(Step2(Row("9231", "Eva")))
+        Assert.DoesNotContain(Messages, Function(m) m.StartsWith("Se cargo correctamente"))
+        Assert.Contains("An error occurred while updating the entries. See the inner exception for details.", Messages)
+        CloseWizard()
+        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID = :P0", "9231")))
     End Sub
 
 End Class

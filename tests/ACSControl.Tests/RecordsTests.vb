@@ -8,7 +8,7 @@ Imports Xunit
 ''' <summary>
 ''' The entry/exit record screens on the seeded records (Laura Gómez 52100200 in and out yesterday at
 ''' Sede Principal and inside since today; Carlos Pérez at Sede Norte yesterday and inside Sede Principal
-''' today; visitor Ana Torres inside), logged in as admin at Sede Principal (Screens in VisitsTests.vb).
+''' today; visitor Ana Torres inside), logged in as admin at Sede Principal.
 ''' </summary>
 Public Class RecordsTests
 
@@ -19,13 +19,9 @@ Public Class RecordsTests
     ''' <summary>The person inside Sede Principal since an hour ago; gives back its REC_ID.</summary>
     Private Shared Function NewEntry(PersonId As Long) As Long
         Dim Id = CLng(Db.Scalar("SELECT COALESCE(MAX(REC_ID), 0) + 1 FROM TREC_RECORDS"))
-        Db.Scalar("INSERT INTO TREC_RECORDS (REC_ID, REC_BRANCH_ID, REC_PERSON_ID, REC_DATE, REC_CHECK_IN) VALUES (:P0, 1, :P1, CURDATE(), NOW() - INTERVAL 1 HOUR)", Id, PersonId)
+        Db.Scalar("INSERT INTO TREC_RECORDS (REC_ID, REC_BRANCH_ID, REC_PERSON_ID, REC_DATE, REC_CHECK_IN) VALUES (:P0, :P1, :P2, :P3, :P4)", Id, 1, PersonId, Date.Today, Date.Now.AddHours(-1))
         Return Id
     End Function
-
-    Private Shared Sub Search(Screen As Form, Grid As TorreVo.BRIVIVIADatagridControl, Button As Button)
-        Loading(Grid, AddressOf Button.PerformClick)
-    End Sub
 
     <Fact>
     Public Sub HistorySearchesByBranchCityIdNameAndDates()
@@ -33,7 +29,7 @@ Public Class RecordsTests
         WaitFor(Function() CLng(If(Screen.CmbBranches.SelectedValue, 0L)) = 1)
         Assert.True(Screen.CmbCities.Enabled)
         Screen.TxtUid.Text = "52100200"
-        Search(Screen, Screen.BRIVIVIADatagridControl1, Screen.BtnSearch)
+        Search(Screen)
         Dim Found = Column(Screen.BRIVIVIADatagridControl1, "REC_ID")
         Assert.Contains("1", Found)
         Assert.Contains("4", Found)
@@ -45,7 +41,7 @@ Public Class RecordsTests
         Screen.ChkDates.Checked = True
         Screen.DtpStartDate.Value = Date.Today.AddDays(-1)
         Screen.DtpEndDate.Value = Date.Today.AddDays(-1)
-        Search(Screen, Screen.BRIVIVIADatagridControl1, Screen.BtnSearch)
+        Search(Screen)
         Assert.Equal({"3"}, Column(Screen.BRIVIVIADatagridControl1, "REC_ID"))
         Screen.Close()
     End Sub
@@ -58,7 +54,7 @@ Public Class RecordsTests
         Screen.ChkDates.Checked = True
         Screen.DtpStartDate.Value = Date.Today.AddDays(-1)
         Screen.DtpEndDate.Value = Date.Today.AddDays(-1)
-        Search(Screen, Screen.BRIVIVIADatagridControl1, Screen.BtnSearch)
+        Search(Screen)
         Assert.Equal({"Laura Gómez"}, Column(Screen.BRIVIVIADatagridControl1, "PER_NAME"))
         Assert.Equal(Date.Today.AddDays(-1).AddMinutes(475), CDate(Screen.BRIVIVIADatagridControl1.BRIVIVIADatos.Tables("Datos").Rows(0)("REC_CHECK_IN")))
         Screen.Close()
@@ -108,31 +104,20 @@ Public Class RecordsTests
     End Sub
 
     ''' <summary>
-    ''' Clicks the manual exit of the current row; in ObservationsForm picks Reason (0: none) and saves, and
-    ''' closes the dialog with its Cancel button if it is still open then. Gives back the message boxes' texts.
+    ''' Clicks the manual exit of the current row; in ObservationsForm picks Reason (0: none) and saves. Gives
+    ''' back whether the dialog stayed open after the save (it is then closed with its Cancel button).
     ''' </summary>
-    Private Shared Function ManualExit(Screen As QueryRecordsInstallationPersonalForm, Reason As Long, ByRef StillOpen As Boolean, ParamArray Answers() As DialogResult) As List(Of String)
-        Dim Saved = False
-        Dim Open = False
-        Using Clock As New Windows.Forms.Timer With {.Interval = 20}
-            AddHandler Clock.Tick, Sub()
-                                       Dim Dialog = Application.OpenForms.OfType(Of ObservationsForm)().FirstOrDefault(Function(f) f.Visible)
-                                       If Dialog Is Nothing OrElse Dialog.CmbIncidentTypes.DataSource Is Nothing Then Return
-                                       Clock.Stop()
-                                       If Saved Then
-                                           Open = True
-                                           Dialog.BtnClose.PerformClick()
-                                           Return
-                                       End If
-                                       Saved = True
-                                       If Reason <> 0 Then Dialog.CmbIncidentTypes.SelectedValue = Reason
-                                       Dialog.BtnSave.PerformClick()
-                                       Clock.Start()
-                                   End Sub
-            Clock.Start()
-            ManualExit = Answering(AddressOf Screen.BtnSalidaManual.PerformClick, Answers)
-        End Using
-        StillOpen = Open
+    Private Shared Function ManualExit(Screen As QueryRecordsInstallationPersonalForm, Reason As Long) As Boolean
+        Dim StillOpen = False
+        WhenShown(Of ObservationsForm)(Function(d) d.CmbIncidentTypes.DataSource IsNot Nothing,
+                                       Sub(d)
+                                           If Reason <> 0 Then d.CmbIncidentTypes.SelectedValue = Reason
+                                           d.BtnSave.PerformClick()
+                                           StillOpen = d.DialogResult = DialogResult.None
+                                           If StillOpen Then d.BtnClose.PerformClick()
+                                       End Sub)
+        Screen.BtnSalidaManual.PerformClick()
+        Return StillOpen
     End Function
 
     <Fact>
@@ -143,13 +128,17 @@ Public Class RecordsTests
         Loading(Grid, AddressOf Screen.Show)
         Pick(Grid, "REC_ID", RecId)
 
-        Dim StillOpen As Boolean
-        Loading(Grid, Sub() ManualExit(Screen, 2, StillOpen, DialogResult.Yes))
+        Dim StillOpen = True
+        Loading(Grid, Sub() StillOpen = ManualExit(Screen, 2))
         Assert.False(StillOpen)
 
         Assert.Equal(2L, CLng(Db.Scalar("SELECT REC_INCIDENCE_TYPE_ID FROM TREC_RECORDS WHERE REC_ID = :P0 AND REC_CHECK_OUT IS NOT NULL", RecId)))
         Assert.DoesNotContain(RecId.ToString(), Column(Grid, "REC_ID"))
         Screen.Close()
+        ' SP_RECORD_CHECK_OUT refuses a second exit.
+        Using Context As New AcsContext
+            Assert.Contains("ya tiene salida", Assert.Throws(Of Exception)(Sub() Call New TrecRecordsDao(Context).Update(RecId, New TREC_RECORDS, "admin")).Message)
+        End Using
     End Sub
 
     <Fact>
@@ -162,9 +151,8 @@ Public Class RecordsTests
         Dim Reloads = 0
         AddHandler Grid.BRIVIVIABackgroundWorkerRunWorkerCompleted, Sub(s, e) Reloads += 1
 
-        Dim StillOpen As Boolean
-        Assert.Equal({Util.GetResxMessage("ObservationsValidateIncident")}, ManualExit(Screen, 0, StillOpen))
-        Assert.True(StillOpen)
+        Assert.True(ManualExit(Screen, 0))
+        Assert.Equal({Util.GetResxMessage("ObservationsValidateIncident")}, Messages)
 
         Assert.Equal(0, Reloads)
         Assert.IsType(Of DBNull)(Db.Scalar("SELECT REC_CHECK_OUT FROM TREC_RECORDS WHERE REC_ID = :P0", RecId))
@@ -175,7 +163,8 @@ Public Class RecordsTests
     ''' <summary>A vehicle (ABC123, driver Jorge Ramírez, customer Distribuidora Central) on site at Sede Principal since now; gives back its VRC_ID.</summary>
     Private Shared Function NewVehicleOnSite() As Long
         Dim Id = CLng(Db.Scalar("SELECT TREC_VEHICLE_RECORDS_SEQ.NEXTVAL FROM DUAL"))
-        Db.Scalar("INSERT INTO TREC_VEHICLE_RECORDS (VRC_ID, VRC_BRANCH_ID, VRC_RECORD_TYPE_ID, VRC_PERSON_ID, VRC_CITY_ID, VRC_CARRIER_ID, VRC_VEHICLE_ID, VRC_CUSTOMER_ID, VRC_DATE, VRC_CHECK_IN, VRC_SEAL, VRC_CREATED_BY, VRC_CREATED_ON, VRC_MODIFIED_BY, VRC_MODIFIED_ON, VRC_DELETED) VALUES (:P0, 1, 1, 4, 1, 1, 1, 1, CURDATE(), NOW(), 'S-9', 'admin', NOW(), 'admin', NOW(), 'N')", Id)
+        Db.Scalar("INSERT INTO TREC_VEHICLE_RECORDS (VRC_ID, VRC_BRANCH_ID, VRC_RECORD_TYPE_ID, VRC_PERSON_ID, VRC_CITY_ID, VRC_CARRIER_ID, VRC_VEHICLE_ID, VRC_CUSTOMER_ID, VRC_DATE, VRC_CHECK_IN, VRC_SEAL, VRC_CREATED_BY, VRC_CREATED_ON, VRC_MODIFIED_BY, VRC_MODIFIED_ON, VRC_DELETED) VALUES (:P0, :P1, :P2, :P3, :P1, :P1, :P1, :P1, :P4, NOW(), :P5, :P6, NOW(), :P6, NOW(), :P7)",
+                  Id, 1, 1, 4, Date.Today, "S-9", "admin", "N")
         Return Id
     End Function
 
@@ -189,7 +178,7 @@ Public Class RecordsTests
         Assert.DoesNotContain("1", Column(Grid, "VRC_ID"))
         Pick(Grid, "VRC_ID", VrcId)
 
-        Loading(Grid, Sub() Answering(AddressOf Grid.BRIVIVIABotonEliminar.PerformClick, DialogResult.Yes))
+        Loading(Grid, AddressOf Grid.BRIVIVIABotonEliminar.PerformClick)
 
         Assert.Equal("Y", Db.Scalar("SELECT VRC_DELETED FROM TREC_VEHICLE_RECORDS WHERE VRC_ID = :P0", VrcId))
         Assert.DoesNotContain(VrcId.ToString(), Column(Grid, "VRC_ID"))
@@ -206,7 +195,7 @@ Public Class RecordsTests
         Loading(Grid, AddressOf Screen.Show)
         Pick(Grid, "VRC_ID", VrcId)
 
-        Answering(AddressOf Grid.BRIVIVIAToolBarr.Items("BtnToPrint").PerformClick, DialogResult.Yes)
+        Grid.BRIVIVIAToolBarr.Items("BtnToPrint").PerformClick()
 
         Dim Printed = File.ReadAllText(Path.Combine(Spool, "Argox OS-2130D PPLA", "1.prn"))
         Assert.Contains("1e6303200150125255098" & VrcId, Printed)

@@ -8,35 +8,18 @@ Imports Xunit
 ''' <summary>
 ''' The program run by its own entry point, as "mono ACSControl.exe" starts it (screens under Xvfb):
 ''' login, the main window with the menu of the user's resources, log out, window arrangement, the
-''' manifest and exit.
+''' manifest and exit. The program's message boxes are answered from this thread (Screens).
 ''' </summary>
 Public Class ShellTests
 
     Private Program As Thread
 
     Private Sub Start()
+        AnswerMessages()
         Program = New Thread(Sub() GetType(MainFrm).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
         Program.SetApartmentState(ApartmentState.STA)
         Program.Start()
     End Sub
-
-    ''' <summary>Waits until the condition holds on the program's screens.</summary>
-    Private Function WaitFor(Of T)(Condition As Func(Of T)) As T
-        For i = 1 To 300
-            Try
-                Dim Value = Condition()
-                If Value IsNot Nothing AndAlso Not Value.Equals(False) Then Return Value
-            Catch ex As InvalidOperationException
-            End Try
-            Thread.Sleep(100)
-        Next
-        Throw New TimeoutException()
-    End Function
-
-    ''' <summary>A shown window with this caption, e.g. a message box.</summary>
-    Private Function Window(Caption As String) As Form
-        Return WaitFor(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Text = Caption))
-    End Function
 
     ''' <summary>Fills the login, once it has loaded its cities, as a user does and presses LOGIN.</summary>
     Private Sub LogIn(User As String, Password As String)
@@ -46,8 +29,9 @@ Public Class ShellTests
                          Login.UsernameTextBox.Text = User
                          Login.PasswordTextBox.Text = Password
                          Login.CmbCities.SelectedIndex = Login.CmbCities.FindStringExact("Bogotá")
-                         Login.CmbBranches.SelectedIndex = Login.CmbBranches.FindStringExact("Sede Principal")
                      End Sub)
+        WaitFor(Function() CBool(Login.Invoke(Function() Login.CmbBranches.FindStringExact("Sede Principal") >= 0)))
+        Login.Invoke(Sub() Login.CmbBranches.SelectedIndex = Login.CmbBranches.FindStringExact("Sede Principal"))
         OnLoop(Login, Sub() Login.BtnLogin.PerformClick())
     End Sub
 
@@ -111,9 +95,8 @@ Public Class ShellTests
         End Using
         Start()
         LogIn("admin", "otra")
-        Dim Refused = Window("Usuario no autorizado!")
+        WaitFor(Function() Messages.Contains("Usuario no autorizado!"))
         Assert.False(References.ctx.IsAuthenticated)
-        Refused.Invoke(Sub() Refused.Close())
 
         LogIn("admin", "admin")
         Dim Main = LoggedIn()
@@ -144,10 +127,8 @@ Public Class ShellTests
         Dim Main = LoggedIn()
         Dim OnKeyUp = GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance)
         OnLoop(Main, Sub() OnKeyUp.Invoke(Main, {New KeyEventArgs(Keys.Control Or Keys.Alt Or Keys.E)}))
-        Dim Confirm = Window("Confirmar...")
-        Confirm.Invoke(Sub() Confirm.DialogResult = DialogResult.Yes)
-        Dim Done = Window("Mensaje")
-        Done.Invoke(Sub() Done.Close())
+        ' Generar manifiesto...? answered Yes.
+        WaitFor(Function() Messages.Contains("Manifiesto generado satisfactoriamente."))
 
         Dim Xml As New Xml.XmlDocument
         Xml.Load(Manifest)

@@ -1,98 +1,7 @@
-Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports ACSControl
-Imports TorreVo
 Imports Xunit
-
-''' <summary>
-''' Drives 003's screens as a user does (tests run under Xvfb): logged in as admin at "Sede Principal" on a
-''' test machine, in the program's Spanish culture; message boxes answered as they show; grids awaited.
-''' </summary>
-Module Screens
-    Public Const ScreensMachine As String = "TEST-SCREENS"
-
-    Public Sub LogIn()
-        ' Worker completions are posted here and run by Application.DoEvents on the test thread.
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("es-CO")
-        Using Context As New AcsContext
-            References.ctx = New SecurityContext()
-            References.ctx.Login("admin", "admin", Context.TMTN_BRANCHES.Find(1L))
-        End Using
-        AppModule.MachineId = ScreensMachine
-    End Sub
-
-    Public Sub WaitFor(Done As Func(Of Boolean))
-        Dim Limit = Date.Now.AddSeconds(30)
-        Do Until Done() OrElse Date.Now > Limit
-            Application.DoEvents()
-            Thread.Sleep(5)
-        Loop
-        Assert.True(Done(), "the screen did not get there in time")
-    End Sub
-
-    ''' <summary>Runs Job and answers its message boxes in turn (OK once Answers run out); gives back their texts.</summary>
-    Public Function Answering(Job As System.Action, ParamArray Answers() As DialogResult) As List(Of String)
-        Dim Texts As New List(Of String)
-        Dim Seen As New HashSet(Of Form)
-        Using Clock As New Windows.Forms.Timer With {.Interval = 20}
-            AddHandler Clock.Tick, Sub()
-                                       For Each Box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
-                                           If Seen.Add(Box) Then
-                                               Texts.Add(CStr(Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)))
-                                               Box.DialogResult = If(Texts.Count <= Answers.Length, Answers(Texts.Count - 1), DialogResult.OK)
-                                           End If
-                                       Next
-                                   End Sub
-            Clock.Start()
-            Job()
-        End Using
-        Return Texts
-    End Function
-
-    ''' <summary>Runs Load (a search or a reload) and waits until the grid has bound what it fetched.</summary>
-    Public Sub Loading(Grid As BRIVIVIADatagridControl, Load As System.Action)
-        Dim Done = False
-        Dim Handler As BRIVIVIADatagridControl.BRIVIVIABackgroundWorkerRunWorkerCompletedEventHandler = Sub(s, e) Done = True
-        AddHandler Grid.BRIVIVIABackgroundWorkerRunWorkerCompleted, Handler
-        Load()
-        WaitFor(Function() Done)
-        Application.DoEvents()
-        RemoveHandler Grid.BRIVIVIABackgroundWorkerRunWorkerCompleted, Handler
-    End Sub
-
-    Public Function Column(Grid As BRIVIVIADatagridControl, Name As String) As List(Of String)
-        Return Grid.BRIVIVIADatos.Tables("Datos").Rows.Cast(Of DataRow)().Select(Function(r) r(Name).ToString()).ToList()
-    End Function
-
-    ''' <summary>Makes the row whose column Name shows Value the current one, as a click on it does.</summary>
-    Public Sub Pick(Grid As BRIVIVIADatagridControl, Name As String, Value As Object)
-        Dim Row As DataGridViewRow = Nothing
-        WaitFor(Function()
-                    Row = Grid.BRIVIVIADataGridView.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(Name).Value) = CStr(Value))
-                    Return Row IsNot Nothing
-                End Function)
-        Grid.BRIVIVIADataGridView.CurrentCell = Row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Application.DoEvents()
-    End Sub
-
-    Public Function Shown(Of T As Form)(Screen As T) As T
-        Screen.Show()
-        Application.DoEvents()
-        Return Screen
-    End Function
-
-    ''' <summary>A new person (a visitor) with an id number of its own; gives back its PER_ID.</summary>
-    Public Function NewVisitor(Name As String, Optional Photo As Byte() = Nothing) As Long
-        Dim Id = CLng(Db.Scalar("SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL"))
-        Db.Scalar("INSERT INTO TMTN_PERSONS (PER_ID, PER_UID_TYPE_ID, PER_UID, PER_NAME, PER_GENDER_ID, PER_PHOTO, PER_ENABLED, PER_CREATED_BY, PER_CREATED_ON, PER_MODIFIED_BY, PER_MODIFIED_ON, PER_VERSION, PER_DELETED) VALUES (:P0, 1, :P1, :P2, 1, :P3, 'Y', 'admin', NOW(), 'admin', NOW(), 1, 'N')",
-                  Id, "9" & Id, Name, If(Photo, CType(DBNull.Value, Object)))
-        Return Id
-    End Function
-End Module
 
 ''' <summary>
 ''' The visit jobs of QueryVisitsForm and CreateEditVisitsForm. The test machine has one sync flow, to the
@@ -112,14 +21,13 @@ Public Class VisitsTests
     ''' <summary>A visit of the person (company 2, employee 2) valid until Days from today at 18:00; gives back its VST_ID.</summary>
     Private Shared Function NewVisit(PersonId As Long, Days As Integer) As Long
         Dim Id = CLng(Db.Scalar("SELECT TREC_VISITS_SEQ.NEXTVAL FROM DUAL"))
-        Db.Scalar("INSERT INTO TREC_VISITS (VST_ID, VST_BRANCH_ID, VST_PERSON_ID, VST_ORGANIZATION_ID, VST_EMPLOYEE_ID, VST_REASON, VST_EFFECTIVE_DATE, VST_CREATED_BY, VST_CREATED_ON, VST_MODIFIED_BY, VST_MODIFIED_ON, VST_VERSION, VST_DELETED) VALUES (:P0, 1, :P1, 2, 2, 'Entrega', :P2, 'admin', NOW(), 'admin', NOW(), 1, 'N')",
-                  Id, PersonId, Date.Today.AddDays(Days).AddHours(18))
+        Db.Scalar("INSERT INTO TREC_VISITS (VST_ID, VST_BRANCH_ID, VST_PERSON_ID, VST_ORGANIZATION_ID, VST_EMPLOYEE_ID, VST_REASON, VST_EFFECTIVE_DATE, VST_CREATED_BY, VST_CREATED_ON, VST_MODIFIED_BY, VST_MODIFIED_ON, VST_VERSION, VST_DELETED) VALUES (:P0, :P1, :P2, :P3, :P4, :P5, :P6, :P7, NOW(), :P8, NOW(), :P9, :P10)",
+                  Id, 1, PersonId, 2, 2, "Entrega", Date.Today.AddDays(Days).AddHours(18), "admin", "admin", 1, "N")
         Return Id
     End Function
 
     Private Shared Function Searched(Screen As QueryVisitsForm) As QueryVisitsForm
-        WaitFor(Function() Screen.BtnSearch.Enabled)
-        Loading(Screen.BRIVIVIADatagridControl1, Sub() Screen.BtnSearch.PerformClick())
+        Search(Screen)
         Return Screen
     End Function
 
@@ -175,7 +83,7 @@ Public Class VisitsTests
         Form.TxtVehicle.Text = "ABC123"
         Form.ChkPrint.Checked = True
 
-        Loading(Screen.BRIVIVIADatagridControl1, Sub() Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.Yes))
+        Loading(Screen.BRIVIVIADatagridControl1, AddressOf Form.BtnSave.PerformClick)
 
         Dim VisitId = CLng(Db.Scalar("SELECT VST_ID FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", PersonId))
         Assert.Equal("admin", Db.Scalar("SELECT VST_CREATED_BY FROM TREC_VISITS WHERE VST_ID = :P0", VisitId))
@@ -202,7 +110,7 @@ Public Class VisitsTests
         WaitFor(Function() Form.TxtPersonUid.Text = "9" & PersonId)
         Form.MskValidity.Text = Mask(5)
 
-        Loading(Screen.BRIVIVIADatagridControl1, Sub() Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.Yes))
+        Loading(Screen.BRIVIVIADatagridControl1, AddressOf Form.BtnSave.PerformClick)
 
         Assert.Equal(Date.Today.AddDays(5).AddHours(18), CDate(Db.Scalar("SELECT VST_EFFECTIVE_DATE FROM TREC_VISITS WHERE VST_ID = :P0", VisitId)))
         Assert.Equal("admin", Db.Scalar("SELECT VST_CREATED_BY FROM TREC_VISITS WHERE VST_ID = :P0", VisitId))
@@ -216,7 +124,7 @@ Public Class VisitsTests
         Dim Screen = Searched(Shown(New QueryVisitsForm()))
         Pick(Screen.BRIVIVIADatagridControl1, "VST_ID", VisitId)
 
-        Loading(Screen.BRIVIVIADatagridControl1, Sub() Answering(AddressOf Screen.BRIVIVIADatagridControl1.BRIVIVIABotonEliminar.PerformClick, DialogResult.Yes))
+        Loading(Screen.BRIVIVIADatagridControl1, AddressOf Screen.BRIVIVIADatagridControl1.BRIVIVIABotonEliminar.PerformClick)
 
         Assert.Equal("Y", Db.Scalar("SELECT VST_DELETED FROM TREC_VISITS WHERE VST_ID = :P0", VisitId))
         Assert.DoesNotContain(VisitId.ToString(), Column(Screen.BRIVIVIADatagridControl1, "VST_ID"))
@@ -230,7 +138,7 @@ Public Class VisitsTests
         Dim Screen = Searched(Shown(New QueryVisitsForm()))
         Pick(Screen.BRIVIVIADatagridControl1, "VST_ID", VisitId)
 
-        Answering(AddressOf Screen.BRIVIVIADatagridControl1.BRIVIVIAToolBarr.Items("BtnToPrint").PerformClick, DialogResult.Yes)
+        Screen.BRIVIVIADatagridControl1.BRIVIVIAToolBarr.Items("BtnToPrint").PerformClick()
 
         Dim Printed = File.ReadAllText(Label)
         Assert.Contains("1e6303200150125" & "9" & PersonId, Printed)
@@ -253,14 +161,15 @@ Public Class VisitsTests
         Form.CmbCompany.SelectedValue = 1L
         Form.CmbEmployee.SelectedValue = 1L
         Form.MskValidity.Text = Mask(5)
-        Assert.Equal({Util.GetResxMessage("AppValidateVisitEfectiveDateLbl")}, Answering(AddressOf Form.BtnSave.PerformClick))
+        Form.BtnSave.PerformClick()
 
         Form.TxtPersonUid.Text = "9" & Returning
         Form.MskValidity.Text = Mask(31)
-        Assert.Equal({"La vigencia de la visita no debe superar los 30 días"}, Answering(AddressOf Form.BtnSave.PerformClick))
+        Form.BtnSave.PerformClick()
+        Assert.Equal({Util.GetResxMessage("AppValidateVisitEfectiveDateLbl"), "La vigencia de la visita no debe superar los 30 días"}, Messages)
 
         Form.MskValidity.Text = Mask(29)
-        Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.Yes)
+        Form.BtnSave.PerformClick()
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", InForce)))
         Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", Returning)))
     End Sub
@@ -276,7 +185,9 @@ Public Class VisitsTests
         Form.CmbEmployee.SelectedValue = 1L
         Form.ChkPrint.Checked = True
 
-        Assert.Equal({Util.GetResxMessage("TmtnVisitsCreateConfirm")}, Answering(AddressOf Form.BtnSave.PerformClick, DialogResult.No))
+        Answer(DialogResult.No)
+        Form.BtnSave.PerformClick()
+        Assert.Equal({Util.GetResxMessage("TmtnVisitsCreateConfirm")}, Messages)
 
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", PersonId)))
         Assert.False(File.Exists(Label))

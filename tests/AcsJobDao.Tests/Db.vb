@@ -13,25 +13,24 @@ Module Db
         Return c
     End Function
 
-    Public Sub Exec(Database As String, Sql As String, ParamArray Values() As Object)
+    Public Function Scalar(Database As String, Sql As String, ParamArray Values() As Object) As Object
         Using c = Open(Database), cmd As New OracleCommand(Sql, c)
             For i = 0 To Values.Length - 1
                 cmd.Parameters.Add(New OracleParameter("P" & i, Values(i)))
             Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Public Function Scalar(Database As String, Sql As String) As Object
-        Using c = Open(Database), cmd As New OracleCommand(Sql, c)
             Return cmd.ExecuteScalar()
         End Using
     End Function
 
+    Public Sub Exec(Database As String, Sql As String, ParamArray Values() As Object)
+        Scalar(Database, Sql, Values)
+    End Sub
+
     ''' <summary>A sync flow for this test machine to the reader database, its password as Crypto.Decrypt(.., Key) reads it.</summary>
     Public Sub SyncFlowTo(Key As String)
         Exec("acs", "DELETE FROM TMTN_SYNC_FLOW WHERE SFW_LOCALHOST_UID = :P0", Machine)
-        Exec("acs", "INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (900, 'test', :P0, '127.0.0.1', '13306', 'acsreader', 'ACSREADER', :P1, 'Y', NOW(), NOW(), 1, 'N')", Machine, Encrypt("reader_pw", Key))
+        Exec("acs", "INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (:P0, :P1, :P2, :P3, :P4, :P5, :P6, :P7, :P8, NOW(), NOW(), :P9, :P10)",
+             900, "test", Machine, "127.0.0.1", "13306", "acsreader", "ACSREADER", Encrypt("reader_pw", Key), "Y", 1, "N")
     End Sub
 
     Private Function Encrypt(Text As String, Key As String) As String
@@ -44,6 +43,6 @@ Module Db
 
     Public Sub Person(Id As Long, Name As String, Version As Long)
         Exec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_ID = :P0", Id)
-        Exec("acs", "INSERT INTO TMTN_PERSONS (PER_ID, PER_UID_TYPE_ID, PER_UID, PER_NAME, PER_GENDER_ID, PER_ENABLED, PER_CREATED_ON, PER_MODIFIED_ON, PER_VERSION, PER_DELETED) VALUES (:P0, 1, :P1, :P2, 1, 'Y', NOW(), NOW(), :P3, 'N')", Id, "U" & Id, Name, Version)
+        Exec("acs", "INSERT INTO TMTN_PERSONS (PER_ID, PER_UID_TYPE_ID, PER_UID, PER_NAME, PER_GENDER_ID, PER_ENABLED, PER_CREATED_ON, PER_MODIFIED_ON, PER_VERSION, PER_DELETED) VALUES (:P0, :P1, :P2, :P3, :P1, :P4, NOW(), NOW(), :P5, :P6)", Id, 1, "U" & Id, Name, "Y", Version, "N")
     End Sub
 End Module

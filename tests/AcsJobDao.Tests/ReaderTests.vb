@@ -13,7 +13,7 @@ Public Class ReaderTests
     Public Sub InitializeProperties_StoresTheBranch()
         Db.Exec("acsreader", "DELETE FROM DB_PROPERTIES")
         Call New ServiceXESys().InitializeProperties(New Hashtable From {{"BranchId", 7L}})
-        Assert.Equal("7", Db.Scalar("acsreader", "SELECT ""VALUE"" FROM DB_PROPERTIES WHERE ""KEY"" = 'BRANCH_ID'"))
+        Assert.Equal("7", Db.Scalar("acsreader", "SELECT ""VALUE"" FROM DB_PROPERTIES WHERE ""KEY"" = :P0", "BRANCH_ID"))
     End Sub
 
     <Fact>

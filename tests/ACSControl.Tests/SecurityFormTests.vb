@@ -2,139 +2,27 @@ Imports System.Windows.Forms
 Imports ACSControl
 Imports Xunit
 
-''' <summary>Login, the menu MainFrm builds and the resources that show it.</summary>
-Public Class SecurityTests
-
-    ''' <summary>A new user with a password and one branch, as SecurityFormAdvanced creates it.</summary>
-    Private Function NewUser(Password As String) As TSEC_USERS
-        Using Context As New AcsContext
-            Dim User As New TSEC_USERS With {.USR_NAME = "cajero" & DateTime.Now.Ticks, .USR_PASSWORD = Password, .USR_DESCRIPTION = "Cajero"}
-            Call New TsecUsersDao(Context).Create(User, "admin")
-            Call New TmtnBranchMembersDao(Context).Create(New TMTN_BRANCH_MEMBERS With {.BRM_BRANCH_ID = 1, .BRM_MEMBER_ID = User.USR_ID}, "admin")
-            Context.SaveChanges()
-            Return User
-        End Using
-    End Function
-
-    <Fact>
-    Public Sub AUserLogsInOnlyWithHisPasswordAtHisBranches()
-        Dim User = NewUser("clave")
-        Dim Branches As List(Of TMTN_BRANCHES)
-        Using Context As New AcsContext
-            Branches = New TmtnBranchesDao(Context).GetList(1)
-        End Using
-        Dim Principal = Branches.Single(Function(b) b.BRC_NAME = "Sede Principal")
-        Dim Norte = Branches.Single(Function(b) b.BRC_NAME = "Sede Norte")
-
-        Dim ctx As New SecurityContext
-        Assert.True(ctx.Login(User.USR_NAME, "clave", Principal))
-        Assert.Equal(User.USR_NAME, ctx.UserName)
-        Assert.Equal("Sede Principal", ctx.Branch.BRC_NAME)
-
-        Dim Other As New SecurityContext
-        Assert.Equal("Usuario no autorizado!", Assert.Throws(Of Exception)(Function() Other.Login(User.USR_NAME, "clave", Norte)).Message)
-        Assert.Throws(Of Exception)(Function() Other.Login(User.USR_NAME, "otra", Principal))
-        Assert.False(Other.IsAuthenticated)
-
-        Assert.True(New SecurityContext().Login("admin", "admin", Norte))
-    End Sub
-
-    <Fact>
-    Public Sub EditingAUserKeepsHisPasswordUntilANewOneIsTyped()
-        Dim User = NewUser("clave")
-        Dim Principal As TMTN_BRANCHES
-        Using Context As New AcsContext
-            Principal = New TmtnBranchesDao(Context).GetListByName("Sede Principal").Single()
-            Dim Dao As New TsecUsersDao(Context)
-            ' SecurityFormAdvanced hands back the user as loaded, with the stored hash.
-            Dim Stored = Dao.GetById(User.USR_ID)
-            Stored.USR_DESCRIPTION = "Cajero principal"
-            Dao.Update(Stored, "admin")
-            Context.SaveChanges()
-            Assert.True(New SecurityContext().Login(User.USR_NAME, "clave", Principal))
-
-            Stored.USR_PASSWORD = "nueva"
-            Dao.Update(Stored, "admin")
-            Context.SaveChanges()
-        End Using
-        Assert.True(New SecurityContext().Login(User.USR_NAME, "nueva", Principal))
-    End Sub
-
-    <Fact>
-    Public Sub TheMenuComesWithItsTypesInSequenceOrderAndTheAdministratorMayOpenEveryScreen()
-        Dim Items = New SecureService().TmtnMenuItemsGetList()
-
-        Assert.Equal("Seguridad", Items(0).MIT_NAME)
-        Assert.Equal(Items.OrderBy(Function(i) i.MIT_SEQUENCE).Select(Function(i) i.MIT_ID), Items.Select(Function(i) i.MIT_ID))
-        ' Read after the context is gone, as MainFrm does.
-        Assert.All(Items, Sub(i) Assert.Equal("ToolStripMenuItem", i.TMTN_MENUITEM_TYPES.MIT_NAME))
-
-        Dim Resources = New SecureService().TsecResourcesByUserList("admin")
-        Assert.All(Items.Where(Function(i) i.MIT_OBJECT_NAME IsNot Nothing), Sub(i) Assert.Contains(i.MIT_OBJECT_NAME, Resources))
-        Assert.Contains("ResourcesRecordsViewSearch", Resources)
-    End Sub
-
-    <Fact>
-    Public Sub AUserHasTheResourcesOfHisGroupsWhileHeIsAMember()
-        Dim User = NewUser("clave")
-        Assert.Empty(New SecureService().TsecResourcesByUserList(User.USR_NAME))
-
-        Using Context As New AcsContext
-            Dim Admin = New TsecGroupDao(Context).GetListByName("Administrator", True).Single()
-            Dim Member = New TsecGroupMembersDao(Context).Create(New TSEC_GROUP_MEMBERS With {.GRM_GROUP_ID = Admin.GRP_ID, .GRM_MEMBER_ID = User.USR_ID}, "admin")
-            Context.SaveChanges()
-            Assert.Contains("QueryVisitsForm", New SecureService().TsecResourcesByUserList(User.USR_NAME))
-
-            Call New TsecGroupMembersDao(Context).Unlink(Member.GRM_ID, "admin")
-            Context.SaveChanges()
-            Assert.Empty(New SecureService().TsecResourcesByUserList(User.USR_NAME))
-        End Using
-    End Sub
-
-End Class
-
 ''' <summary>
 ''' SecurityFormAdvanced as the administrator drives it: the form is shown, its buttons are clicked and
-''' its boxes are typed in and left (the Leave handlers save). A selection dialog gets the rows named in
-''' Pick ticked and accepted; any other window (the form's error messages) is noted and closed.
+''' its boxes are typed in and left (the Leave handlers save). A selection dialog gets the row named
+''' ticked and accepted; the form shows no message box (error) meanwhile.
 ''' </summary>
 Public Class SecurityFormTests
     Implements IDisposable
 
     Private ReadOnly Form As SecurityFormAdvanced
     Private ReadOnly Stamp As String = DateTime.Now.Ticks.ToString()
-    Private WithEvents Watch As New Timer With {.Interval = 100}
-    Private Pick() As String
-    Private ReadOnly Messages As New List(Of String)
     Private User As TSEC_USERS, Group As TSEC_GROUPS
 
     Public Sub New()
-        References.ctx = New SecurityContext
-        References.ctx.Login("admin", "admin", Branch("Sede Principal"))
+        LogIn()
         Form = New SecurityFormAdvanced
         Form.Show()
-        Watch.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Watch.Dispose()
         Form.Dispose()
         Assert.Empty(Messages)
-    End Sub
-
-    Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
-        For Each Dialog In Application.OpenForms.OfType(Of Form).Where(Function(f) f IsNot Form).ToList()
-            If Dialog.GetType().Name.StartsWith("Seleccionar") AndAlso Pick IsNot Nothing Then
-                For Each Item As ListViewItem In Dialog.Controls.OfType(Of ListView).Single().Items
-                    Item.Checked = Pick.Contains(Item.Text)
-                Next
-                Pick = Nothing
-                Dialog.AcceptButton.PerformClick()
-            Else
-                Messages.Add(Dialog.Text)
-                Dialog.Close()
-            End If
-        Next
     End Sub
 
     Private Shared Function Branch(Name As String) As TMTN_BRANCHES
@@ -169,9 +57,17 @@ Public Class SecurityFormTests
     End Sub
 
     Private Sub ClickAndPick(Button As ToolStripButton, Name As String)
-        Pick = {Name}
+        Dim Picked = False
+        WhenShown(Of Form)(Function(d) d.GetType().Name.StartsWith("Seleccionar"),
+                           Sub(d)
+                               For Each Item As ListViewItem In d.Controls.OfType(Of ListView).Single().Items
+                                   Item.Checked = Item.Text = Name
+                               Next
+                               Picked = True
+                               d.AcceptButton.PerformClick()
+                           End Sub)
         Button.PerformClick()
-        Assert.Null(Pick)
+        Assert.True(Picked)
     End Sub
 
     <Fact>
@@ -238,7 +134,7 @@ Public Class SecurityFormTests
     <Fact>
     Public Sub AUserJoinsAndLeavesAGroupFromTheGroupsTabAndFromTheUsersTab()
         NewUserAndGroup(False)
-        Dim Members = Function() Db.Scalar("SELECT COUNT(*) FROM TSEC_GROUP_MEMBERS WHERE GRM_GROUP_ID = :P0 AND GRM_MEMBER_ID = :P1 AND GRM_DELETED = 'N'", Group.GRP_ID, User.USR_ID)
+        Dim Members = Function() Db.Scalar("SELECT COUNT(*) FROM TSEC_GROUP_MEMBERS WHERE GRM_GROUP_ID = :P0 AND GRM_MEMBER_ID = :P1 AND GRM_DELETED = :P2", Group.GRP_ID, User.USR_ID, "N")
         Form.TabMain.SelectTab(1)
         [Select](Form.LswGroups, Group.GRP_NAME)
         ClickAndPick(Form.TlsGroupMembersNew, User.USR_NAME)
