@@ -161,16 +161,18 @@ Partial Public Class BRIVIVIADatagridControl
 
                 Dim newitem As System.Windows.Forms.ListViewItem = Nothing
 
-                For Each item In listtemp.Items
-                    ' A ListViewItem can belong to only one ListView, so the rows built in
-                    ' listtemp are cloned before they are added to ListView2.
-                    newitem = item.Clone
-                    ' .NET's Clone keeps the group; Mono's leaves it out, so it is set again.
-                    newitem.Group = item.Group
+                ' A ListViewItem can belong to only one ListView, so each row built in listtemp is
+                ' taken out of it and moved to ListView2. Under Mono a Clone's subitems would keep the
+                ' original row as owner and be drawn at its place; leaving listtemp also drops the
+                ' row's group, so the group is set again.
+                While listtemp.Items.Count > 0
+                    newitem = listtemp.Items(0)
+                    group = newitem.Group
+                    listtemp.Items.RemoveAt(0)
                     newitem.ToolTipText = "total"
                     ListView2.Items.Add(newitem)
-
-                Next
+                    newitem.Group = group
+                End While
                 Application.DoEvents()
                 ListView1.UseWaitCursor = True
                 Application.DoEvents()
