@@ -83,6 +83,11 @@ Partial Public Class BRIVIVIADatagridControl
         ' inner EndUpdate does not redraw the list yet.
         DeleteItemsListViewTotales()
 
+        ' Every item leaves its group before the groups are cleared: under Mono an item still
+        ' pointing at a removed group breaks the list's layout when the new groups are added.
+        For Each itemAgrupado As ListViewItem In ListView2.Items
+            itemAgrupado.Group = Nothing
+        Next
         ListView2.Groups.Clear()
 
         ' groupTables(column) must be set by the call above. If it is Nothing, hash.Count throws.

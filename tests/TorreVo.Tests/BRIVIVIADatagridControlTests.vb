@@ -20,6 +20,8 @@ Public Class BRIVIVIADatagridControlTests
     Private Shared Function NuevaGrilla(Optional ByVal OrdenId As TipoOrden = TipoOrden.Ascendente) As BRIVIVIADatagridControl
         ' Worker completions are posted here and run by Application.DoEvents on the test thread.
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        ' As the program's application framework does; only then does Mono lay out a list's groups.
+        Application.EnableVisualStyles()
         Dim grilla As New BRIVIVIADatagridControl With {.Dock = DockStyle.Fill}
         Dim formulario As New Form
         formulario.Controls.Add(grilla)

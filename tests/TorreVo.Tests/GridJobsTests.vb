@@ -163,6 +163,35 @@ Partial Public Class BRIVIVIADatagridControlTests
     End Sub
 
     <Fact>
+    Public Sub AgruparOtraVez_LlevaCadaFilaYSuTotalAlGrupoNuevo()
+        Dim grilla = GrillaConCiudades()
+        Dim errores As New List(Of Form)
+        AlAbrir(Of Form)(Sub(d)
+                             errores.Add(d)
+                             d.Close()
+                         End Sub, Function(f) f.Text = "Error")
+        MenuVer(grilla).PerformClick()
+        Dim agrupar = CType(MenuVer(grilla).DropDownItems("btnAgrupamiento"), ToolStripMenuItem)
+        agrupar.DropDownItems("Ciudad").PerformClick()
+        MenuVer(grilla).PerformClick()
+        AlAbrir(Of BRIVIVIADatagridControlSeleccionarColumnasTotalesDialog)(Sub(d)
+                                                                                Dim columnas = d.Controls.OfType(Of CheckedListBox)().First()
+                                                                                columnas.SetItemChecked(columnas.Items.IndexOf("Id"), True)
+                                                                                Pulsar(d, "Aceptar")
+                                                                            End Sub)
+        agrupar.DropDownItems("Totalizar").PerformClick()
+        MenuVer(grilla).PerformClick()
+        agrupar.DropDownItems("Nombre").PerformClick()
+
+        Assert.Empty(errores)
+        ' Each name is a group of its own row, its count and its Id as the sum.
+        For Each g In grilla.BRIVIVIAListview.Groups.Cast(Of ListViewGroup).Where(Function(x) x.Items.Count > 0)
+            Dim id = g.Header.Substring("Nombre: N".Length)
+            Assert.Equal({id, id, "Total: 1"}, g.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Grafico_UnaBarraPorValorTanAltaComoSusFilas()
         Dim grilla = GrillaConCiudades()
         Dim colores As New List(Of Color)
