@@ -623,7 +623,7 @@ Partial Public Class BRIVIVIADatagridControl
     Private Sub btnMoverSiguienteItem_Click(sender As Object, e As EventArgs) Handles btnMoverSiguienteItem.Click
         Try
             'Avanza pagina 
-            If numPaginacionRegistroInicial + _PaginacionCantidadRegistros < EstimatedRowCount Then
+            If numPaginacionRegistroInicial + BRIVIVIAPaginacionCantidadRegistros < EstimatedRowCount Then
                 numPaginacionRegistroInicial += _PaginacionCantidadRegistros
             Else
                 btnMoverSiguienteItem.Enabled = False
@@ -647,7 +647,7 @@ Partial Public Class BRIVIVIADatagridControl
         Try
             ' Example: start 5, pages of 10 gives -5, so the start drops to 0 and the button is
             ' disabled.
-            If numPaginacionRegistroInicial - _PaginacionCantidadRegistros >= 0 Then
+            If numPaginacionRegistroInicial - BRIVIVIAPaginacionCantidadRegistros >= 0 Then
                 numPaginacionRegistroInicial -= _PaginacionCantidadRegistros
             Else
                 btnMoverItemPrevio.Enabled = False
@@ -683,7 +683,7 @@ Partial Public Class BRIVIVIADatagridControl
         Try
             ' This aligns the last page to the end of the data, not to a page boundary. Example:
             ' 45 rows and pages of 10 give start 35, shown as "36 al 45".
-            numPaginacionRegistroInicial = EstimatedRowCount - _PaginacionCantidadRegistros
+            numPaginacionRegistroInicial = EstimatedRowCount - BRIVIVIAPaginacionCantidadRegistros
             If numPaginacionRegistroInicial <= 0 Then
                 numPaginacionRegistroInicial = 0
             End If
