@@ -163,6 +163,9 @@ Public Class QueryRecordsForm
                     ' narrows the range.
                     StartDate = New DateTime(DtpStartDate.Value.Year, DtpStartDate.Value.Month, DtpStartDate.Value.Day)
                     EndDate = New DateTime(DtpEndDate.Value.Year, DtpEndDate.Value.Month, DtpEndDate.Value.Day)
+                    ' The end bound moves to midnight after the chosen day, so a range ending on
+                    ' day D runs up to D+1 at 00:00 and still holds records from late on D.
+                    EndDate = EndDate.AddDays(1)
                 Else
                     ' Nothing on a DateTime is DateTime.MinValue, the same as New DateTime, so an
                     ' unchecked box sends MinValue for both bounds.

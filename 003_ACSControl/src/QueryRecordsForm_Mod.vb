@@ -232,7 +232,12 @@ Handles BackgroundWorker1.RunWorkerCompleted
                 ' This drops the time of day the picker carries, so the range starts at midnight
                 ' of the chosen day.
                 StartDate = New DateTime(StartDate.Year, Me.DtpStartDate.Value.Month, Me.DtpStartDate.Value.Day)
+                'Added +1 day to End date, and draw the information correctly
                 EndDate = New DateTime(Me.DtpEndDate.Value.Year, Me.DtpEndDate.Value.Month, Me.DtpEndDate.Value.Day)
+                ' After truncation the end is midnight of the chosen day. Adding a day moves it to
+                ' the following midnight, so entries made at any hour on the chosen end day fall
+                ' before the bound.
+                EndDate = EndDate.AddDays(1)
             Else
                 ' With the checkbox cleared, both bounds are DateTime.MinValue and are passed as
                 ' such.

@@ -142,8 +142,10 @@ Public Class QueryRecordsForm_Reports
 
                     ' Set Date Values From Picker
                     ldtpStartDate = New DateTime(Me.DtpStartDate.Value.Year, Me.DtpStartDate.Value.Month, Me.DtpStartDate.Value.Day)
-                    ' The time of day from both pickers is dropped.
-                    ldtpEndDate = New DateTime(Me.DtpEndDate.Value.Year, Me.DtpEndDate.Value.Month, Me.DtpEndDate.Value.Day)
+                    ' The end date is pushed to midnight of the next day, so the whole chosen end
+                    ' day is included. For example, picking 5 March gives 6 March 00:00. The time
+                    ' of day from both pickers is dropped.
+                    ldtpEndDate = New DateTime(Me.DtpEndDate.Value.Year, Me.DtpEndDate.Value.Month, Me.DtpEndDate.Value.Day).AddDays(1)
                 Else
                     ' With no range chosen, both dates are DateTime.MinValue, and GetList_Reports
                     ' receives that equal pair.

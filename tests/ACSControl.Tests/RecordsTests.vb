@@ -19,7 +19,7 @@ Public Class RecordsTests
     ''' <summary>The person inside Sede Principal since an hour ago; gives back its REC_ID.</summary>
     Private Shared Function NewEntry(PersonId As Long) As Long
         Dim Id = CLng(Db.Scalar("SELECT COALESCE(MAX(REC_ID), 0) + 1 FROM TREC_RECORDS"))
-        Db.Scalar("INSERT INTO TREC_RECORDS (REC_ID, REC_BRANCH_ID, REC_PERSON_ID, REC_DATE, REC_CHECK_IN) VALUES (:P0, :P1, :P2, :P3, :P4)", Id, 1, PersonId, Date.Today, Date.Now.AddHours(-1))
+        Db.Scalar("INSERT INTO TREC_RECORDS (REC_ID, REC_BRANCH_ID, REC_PERSON_ID, REC_DATE, REC_CHECK_IN) VALUES (:P0, :P1, :P2, :P3, :P3)", Id, 1, PersonId, Date.Now.AddHours(-1))
         Return Id
     End Function
 
@@ -47,17 +47,21 @@ Public Class RecordsTests
     End Sub
 
     <Fact>
-    Public Sub HistoryVO4GivesOneRowPerPersonAndDay()
+    Public Sub HistoryVO4GivesOneRowPerPersonAndDayUpToTheEndDay()
+        Dim RecId = NewEntry(1)
         Dim Screen = Shown(New QueryRecordsForm_Mod())
         WaitFor(Function() CLng(If(Screen.CmbBranches.SelectedValue, 0L)) = 1)
         Screen.TxtUid.Text = "52100200"
         Screen.ChkDates.Checked = True
         Screen.DtpStartDate.Value = Date.Today.AddDays(-1)
-        Screen.DtpEndDate.Value = Date.Today.AddDays(-1)
+        Screen.DtpEndDate.Value = Date.Today
         Search(Screen)
-        Assert.Equal({"Laura Gómez"}, Column(Screen.BRIVIVIADatagridControl1, "PER_NAME"))
-        Assert.Equal(Date.Today.AddDays(-1).AddMinutes(475), CDate(Screen.BRIVIVIADatagridControl1.BRIVIVIADatos.Tables("Datos").Rows(0)("REC_CHECK_IN")))
+        ' Laura Gómez came in once yesterday and twice today.
+        Dim CheckIns = Screen.BRIVIVIADatagridControl1.BRIVIVIADatos.Tables("Datos").Rows.Cast(Of DataRow)().Select(Function(r) CDate(r("REC_CHECK_IN"))).OrderBy(Function(d) d).ToList()
+        Assert.Equal({Date.Today.AddDays(-1), Date.Today}, CheckIns.Select(Function(d) d.Date))
+        Assert.Equal(Date.Today.AddDays(-1).AddMinutes(475), CheckIns(0))
         Screen.Close()
+        Db.Scalar("UPDATE TREC_RECORDS SET REC_CHECK_OUT = NOW() WHERE REC_ID = :P0", RecId)
     End Sub
 
     <Fact>
