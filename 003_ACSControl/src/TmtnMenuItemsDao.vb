@@ -20,9 +20,6 @@ Public Class TmtnMenuItemsDao
 
 	Public Function GetList_ctl(ByVal MitName As String, ByVal MitAssemblyName As String, ByVal MitObjectName As String, ByVal MitRootId As Long, ByVal Skip As Long, ByVal Take As Long, ByVal SortExpression As String) As List(Of TMTN_MENU_ITEMS)
 		Try
-			' Empty boxes ("") filter nothing, as Oracle reads '' as NULL.
-			If MitName = "" Then MitName = Nothing
-			If MitObjectName = "" Then MitObjectName = Nothing
 			Dim qry = From o In Context.TMTN_MENU_ITEMS _
 					Where o.MIT_DELETED = "N" _
 					AndAlso (o.MIT_NAME = MitName Or MitName = Nothing) _
@@ -48,8 +45,6 @@ Public Class TmtnMenuItemsDao
 
 	Public Function GetListCount(ByVal MitName As String, ByVal MitAssemblyName As String, ByVal MitObjectName As String, ByVal MitRootId As Long) As Integer
 		Try
-			If MitName = "" Then MitName = Nothing
-			If MitObjectName = "" Then MitObjectName = Nothing
 			Dim qry = From o In Context.TMTN_MENU_ITEMS _
 					Where o.MIT_DELETED = "N" _
 					AndAlso (o.MIT_NAME = MitName Or MitName = Nothing) _

@@ -26,8 +26,6 @@ Public Class TrecRecordsDao
 
         Dim _Result As List(Of VREC_RECORDS_VO1)
         Try
-            ' An empty box ("") filters nothing, as Oracle reads '' as NULL.
-            If RecUid = "" Then RecUid = Nothing
             ' The inner join to branches drops any record whose branch id has no branch row, even
             ' when CityId is 0.
             Dim _Query = From o In Context.VREC_RECORDS_VO1
@@ -64,7 +62,6 @@ Public Class TrecRecordsDao
 
         Dim _Result As Integer
         Try
-            If RecUid = "" Then RecUid = Nothing
             ' Name and PER_NAME are both upper-cased, so the match ignores case. For example,
             ' "ana" matches "MARIANA".
             Dim _Query = From o In Context.VREC_RECORDS_VO1
@@ -219,7 +216,6 @@ Public Class TrecRecordsDao
 
         Dim _Result As List(Of VREC_RECORDS_VO4)
         Try
-            If RecUid = "" Then RecUid = Nothing
             Dim _Query = From o In Context.VREC_RECORDS_VO4
                          Join b In Context.TMTN_BRANCHES
                      On o.REC_BRANCH_ID Equals b.BRC_ID
@@ -250,7 +246,6 @@ Public Class TrecRecordsDao
 
         Dim _Result As Integer
         Try
-            If RecUid = "" Then RecUid = Nothing
             Dim _Query = From o In Context.VREC_RECORDS_VO4
                          Join b In Context.TMTN_BRANCHES
                      On o.REC_BRANCH_ID Equals b.BRC_ID

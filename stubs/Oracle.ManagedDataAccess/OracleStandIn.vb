@@ -136,8 +136,6 @@ Namespace Oracle.ManagedDataAccess.Client
             _params = New OracleParameterCollection(inner.Parameters)
         End Sub
 
-        Public Property BindByName As Boolean
-
         Public Overrides Property CommandText As String
         Public Overrides Property CommandTimeout As Integer
             Get
@@ -195,13 +193,20 @@ Namespace Oracle.ManagedDataAccess.Client
         Friend Shared Function Translate(sql As String) As String
             If sql Is Nothing Then Return sql
             sql = Regex.Replace(sql, "SET SESSION sql_mode\s*=\s*'ANSI'\s*;", "", RegexOptions.IgnoreCase)
-            sql = Regex.Replace(sql, "LIKE\s+'(%?)(p__linq__\d+)(%?)'", "LIKE CONCAT('$1', @$2, '$3')")
+            ' An empty value is bound as NULL (below); Oracle's '%' || NULL || '%' still matches every row, so
+            ' the patterns and String.Contains (LOCATE) take a NULL as ''.
+            sql = Regex.Replace(sql, "LIKE\s+'(%?)(p__linq__\d+)(%?)'", "LIKE CONCAT_WS('', '$1', @$2, '$3')")
+            sql = Regex.Replace(sql, "LOCATE\(((?:\w+\()*)(@p__linq__\d+)", "LOCATE($1COALESCE($2, '')")
             Return Regex.Replace(sql, "('[^']*'|""[^""]*""|`[^`]*`)|:([A-Za-z_]\w*)",
                                  Function(m) If(m.Groups(1).Success, m.Value, "@" & m.Groups(2).Value))
         End Function
 
+        ''' <summary>Oracle reads an empty string as NULL, so an empty string bound here goes as NULL.</summary>
         Private Sub Prepare_()
             Inner.CommandText = If(CommandType = CommandType.Text, Translate(CommandText), CommandText)
+            For Each p As DbParameter In Inner.Parameters
+                If TypeOf p.Value Is String AndAlso CStr(p.Value) = "" Then p.Value = DBNull.Value
+            Next
         End Sub
 
         Public Overrides Sub Cancel()
