@@ -62,8 +62,6 @@ Partial Class CreateEditEmployeesDialog
         Me.RbtnActivo = New System.Windows.Forms.RadioButton()
         Me.RbtnInactivo = New System.Windows.Forms.RadioButton()
         Me.BtnEmployeeNew = New System.Windows.Forms.Button()
-        Me.OK_Button = New System.Windows.Forms.Button()
-        Me.Cancel_Button = New System.Windows.Forms.Button()
         LBLESTADO = New System.Windows.Forms.Label()
         LBLID_DIVISION = New System.Windows.Forms.Label()
         LBLSALARIO_ACTUAL = New System.Windows.Forms.Label()
@@ -283,8 +281,6 @@ Partial Class CreateEditEmployeesDialog
         Me.GroupBox2.Controls.Add(Me.CmbCities)
         Me.GroupBox2.Controls.Add(Me.Panel2)
         Me.GroupBox2.Controls.Add(LBLESTADO)
-        Me.GroupBox2.Controls.Add(Me.OK_Button)
-        Me.GroupBox2.Controls.Add(Me.Cancel_Button)
         Me.GroupBox2.Location = New System.Drawing.Point(14, 164)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(579, 365)
@@ -479,24 +475,6 @@ Partial Class CreateEditEmployeesDialog
         Me.BtnEmployeeNew.Text = "Nuevo Tercero"
         Me.BtnEmployeeNew.UseVisualStyleBackColor = True
         '
-        'OK_Button
-        '
-        Me.OK_Button.Location = New System.Drawing.Point(14, 327)
-        Me.OK_Button.Name = "OK_Button"
-        Me.OK_Button.Size = New System.Drawing.Size(99, 32)
-        Me.OK_Button.TabIndex = 42
-        Me.OK_Button.Text = "Aceptar"
-        Me.OK_Button.UseVisualStyleBackColor = True
-        '
-        'Cancel_Button
-        '
-        Me.Cancel_Button.Location = New System.Drawing.Point(119, 327)
-        Me.Cancel_Button.Name = "Cancel_Button"
-        Me.Cancel_Button.Size = New System.Drawing.Size(99, 32)
-        Me.Cancel_Button.TabIndex = 43
-        Me.Cancel_Button.Text = "Salir"
-        Me.Cancel_Button.UseVisualStyleBackColor = True
-        '
         'CreateEditEmployeesDialog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -555,6 +533,4 @@ Partial Class CreateEditEmployeesDialog
     Friend WithEvents LblPersonName As System.Windows.Forms.Label
     Friend WithEvents BtnBuscarTercero As System.Windows.Forms.Button
     Friend WithEvents BtnEmployeeNew As System.Windows.Forms.Button
-    Friend WithEvents OK_Button As System.Windows.Forms.Button
-    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
 End Class
