@@ -3,32 +3,21 @@ Imports ACSControl
 Imports Xunit
 
 ''' <summary>
-''' The bulk import wizard: InterfaceItemsIBMDI shows step 2 (InterfaceItemsIBForm2) and step 3
-''' (InterfaceItemsIBForm3). Mono has no OleDb (its OleDbConnection throws NotImplementedException, from
-''' its finalizer too), so the sheet named here does not exist (step 2 says so and reads nothing) and each
-''' test puts into step 2's list the rows it would have read from the sheet.
+''' The bulk import wizard: InterfaceItemsIBMDI shows step 2 (InterfaceItemsIBForm2), which reads and previews a sheet
+''' of empleados.xlsx, and step 3 (InterfaceItemsIBForm3). Each sheet has a header row and persons with an employee at
+''' branch 1 who reports to employee 1, born 1990-01-02: Hoja1 holds 9221 Raul, 9222 Olga and 9223 Sara; Errores holds
+''' 9211 Ivan and 9212 Ines, whose branch 99 does not exist.
 ''' </summary>
 Public Class ImportTests
 
-    ''' <summary>A sheet row: a person with an employee at branch 1 who reports to employee 1.</summary>
-    Private Function Row(Uid As String, FirstName As String) As VMTN_PERSON_EMPLOYEE_VO1
-        Return New VMTN_PERSON_EMPLOYEE_VO1 With {.PER_UID = Uid, .PER_UID_TYPE_ID = 1, .PER_FIRST_NAME = FirstName, .PER_LAST_NAME = "Importado",
-            .PER_ADDRESS = "Calle 1", .PER_GENDER_ID = 2, .PER_PHONE = "3000000", .PER_CITY_ID = 1, .PER_ENABLED = "Y",
-            .EMP_BRANCH_ID = 1, .EMP_DEPARTMENT_ID = 2, .EMP_GROUP_ID = 2, .EMP_ROLE_ID = 2, .EMP_REPORT_TO = 1,
-            .EMP_EMAIL = FirstName.ToLower & "@example.com", .EMP_PHONE = "6010000", .EMP_BIRTH_DATE = New Date(1990, 1, 2),
-            .EMP_SALARY = 2500000, .EMP_HIRE_DATE = New Date(2022, 3, 4), .EMP_ENABLED = "Y"}
-    End Function
-
-    ''' <summary>Chooses a sheet file in the wizard and goes to step 2, which previews Rows.</summary>
-    Private Function Step2(Screen As ScreenRun, ParamArray Rows() As VMTN_PERSON_EMPLOYEE_VO1) As InterfaceItemsIBMDI
-        Dim Sheet = IO.Path.Combine(IO.Path.GetTempPath(), "no-existe", "empleados.xlsx")
+    ''' <summary>Chooses empleados.xlsx and Sheet in the wizard and goes to step 2, which reads and previews it.</summary>
+    Private Function Step2(Screen As ScreenRun, Optional Sheet As String = "Hoja1$") As InterfaceItemsIBMDI
         Dim Wizard As New InterfaceItemsIBMDI()
         Wizard.Show()
-        Wizard.TxtArchivo.Text = Sheet
+        Wizard.TxtArchivo.Text = IO.Path.GetFullPath("empleados.xlsx")
+        Wizard.TxtHoja.Text = Sheet
         Wizard.BtnNext.PerformClick()
-        CType(Wizard.PnlStep.Controls(0), InterfaceItemsIBForm2).getListPersonEmployee().AddRange(Rows)
         Screen.WaitFor(Function() Wizard.BtnNext.Enabled)
-        Assert.Contains("No se ha encontrado el archivo:" & Sheet, Screen.Messages)
         Return Wizard
     End Function
 
@@ -42,11 +31,13 @@ Public Class ImportTests
     <Fact>
     Public Sub Step2_PreviewsTheSheetsRows()
         Using Screen As New ScreenRun()
-            Dim Wizard = Step2(Screen, Row("9201", "Rosa"), Row("9202", "Hugo"))
+            Dim Wizard = Step2(Screen)
             Dim Preview = CType(Wizard.PnlStep.Controls(0), InterfaceItemsIBForm2)
-            Assert.Equal(2, Preview.DataGridView1.Rows.Count)
+            Assert.Equal(3, Preview.DataGridView1.Rows.Count)
             Assert.Equal("Identificación", Preview.DataGridView1.Columns("PER_UID").HeaderText)
-            Assert.Equal("Hugo", Preview.DataGridView1.Rows(1).Cells("PER_FIRST_NAME").Value)
+            Assert.Equal("9222", Preview.DataGridView1.Rows(1).Cells("PER_UID").Value)
+            Assert.Equal("Olga", Preview.DataGridView1.Rows(1).Cells("PER_FIRST_NAME").Value)
+            Assert.Equal(New Date(1990, 1, 2), Preview.DataGridView1.Rows(1).Cells("EMP_BIRTH_DATE").Value)
             Assert.True(Wizard.BtnBack.Enabled)
         End Using
     End Sub
@@ -54,11 +45,9 @@ Public Class ImportTests
     ''' <summary>One bad row (a branch that does not exist): its error is listed and nothing is saved.</summary>
     <Fact>
     Public Sub Step3_ListsEachErrorWithItsLineAndSavesNothing()
-        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN ('9211', '9212')")
-        Dim Bad = Row("9212", "Ines")
-        Bad.EMP_BRANCH_ID = 99
+        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9211", "9212")
         Using Screen As New ScreenRun()
-            Dim Result = Step3(Screen, Step2(Screen, Row("9211", "Ivan"), Bad))
+            Dim Result = Step3(Screen, Step2(Screen, "Errores$"))
             Assert.Contains("Archivo con errores, por favor verificar:", Screen.Messages)
             Dim Errors = CType(Result.DataGridView1.DataSource, List(Of ValidationMessage))
             Dim Only = Assert.Single(Errors)
@@ -67,26 +56,26 @@ Public Class ImportTests
             Assert.Equal(99L, Only.attemptedValue)
             Assert.Contains("Sucursal", Only.errorMessage)
         End Using
-        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID IN ('9211', '9212')")))
+        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9211", "9212")))
     End Sub
 
     ''' <summary>Two new persons and an existing one: the new are inserted, the existing updated, each with its employee.</summary>
     <Fact>
     Public Sub Step3_InsertsNewAndUpdatesExistingPersonsAndEmployees()
-        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN ('9221', '9223')")
+        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9221", "9223")
         NewPerson(9222, "9222", "Olga", "Antes")
-        SqlExec("acs", "INSERT INTO TMTN_EMPLOYEES (EMP_ID, EMP_PERSON_ID, EMP_BRANCH_ID, EMP_DEPARTMENT_ID, EMP_GROUP_ID, EMP_ROLE_ID, EMP_EMAIL, EMP_ENABLED, EMP_CREATED_ON, EMP_MODIFIED_ON, EMP_VERSION, EMP_DELETED) VALUES (9222, 9222, 2, 1, 1, 1, 'antes@example.com', 'Y', NOW(), NOW(), 1, 'N')")
+        SqlExec("acs", "INSERT INTO TMTN_EMPLOYEES (EMP_ID, EMP_PERSON_ID, EMP_BRANCH_ID, EMP_DEPARTMENT_ID, EMP_GROUP_ID, EMP_ROLE_ID, EMP_EMAIL, EMP_ENABLED, EMP_CREATED_ON, EMP_MODIFIED_ON, EMP_VERSION, EMP_DELETED) VALUES (:P0, :P0, 2, 1, 1, 1, :P1, 'Y', NOW(), NOW(), 1, 'N')", 9222, "antes@example.com")
         Using Screen As New ScreenRun()
-            Step3(Screen, Step2(Screen, Row("9221", "Raul"), Row("9222", "Olga"), Row("9223", "Sara")))
+            Step3(Screen, Step2(Screen))
             Assert.Contains("Se cargo correctamente la informaciín, se registraron: 3 Terceros/Empleados", Screen.Messages)
         End Using
-        Dim NewId = CLng(SqlValue("acs", "SELECT MAX(PER_ID) FROM TMTN_PERSONS WHERE PER_UID IN ('9221', '9223')"))
-        Assert.Equal("Raul Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_UID = '9221'"))
+        Dim NewId = CLng(SqlValue("acs", "SELECT MAX(PER_ID) FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9221", "9223"))
+        Assert.Equal("Raul Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_UID = :P0", "9221"))
         Assert.Equal("sara@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", NewId))
-        Assert.Equal("Olga Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_ID = 9222"))
-        Assert.Equal(2L, CLng(SqlValue("acs", "SELECT PER_VERSION FROM TMTN_PERSONS WHERE PER_ID = 9222")))
-        Assert.Equal("olga@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = 9222"))
-        Assert.Equal(1L, CLng(SqlValue("acs", "SELECT EMP_BRANCH_ID FROM TMTN_EMPLOYEES WHERE EMP_ID = 9222")))
+        Assert.Equal("Olga Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_ID = :P0", 9222))
+        Assert.Equal(2L, CLng(SqlValue("acs", "SELECT PER_VERSION FROM TMTN_PERSONS WHERE PER_ID = :P0", 9222)))
+        Assert.Equal("olga@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222))
+        Assert.Equal(1L, CLng(SqlValue("acs", "SELECT EMP_BRANCH_ID FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222)))
         ' The sequences are ahead of the ids given, so the next person or employee created does not collide.
         Assert.True(CLng(SqlValue("acs", "SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL")) > NewId)
         Dim EmpId = CLng(SqlValue("acs", "SELECT EMP_ID FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", NewId))
@@ -96,15 +85,15 @@ Public Class ImportTests
     ''' <summary>The save fails (a row already holds the id the sequence gives): the error is shown, not a success.</summary>
     <Fact>
     Public Sub Step3_AFailedSaveIsNotReportedAsSuccess()
-        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID = '9231'")
+        SqlExec("acs", "DELETE FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9221", "9223")
         Dim Taken = CLng(SqlValue("acs", "SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL")) + 1
         NewPerson(Taken, "9230", "Ocupa", "Id")
         Using Screen As New ScreenRun()
-            Step3(Screen, Step2(Screen, Row("9231", "Eva")))
+            Step3(Screen, Step2(Screen))
             Assert.DoesNotContain(Screen.Messages, Function(m) m.StartsWith("Se cargo correctamente"))
             Assert.Contains("An error occurred while updating the entries. See the inner exception for details.", Screen.Messages)
         End Using
-        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID = '9231'")))
+        Assert.Equal(0L, CLng(SqlValue("acs", "SELECT COUNT(*) FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9221", "9223")))
     End Sub
 
 End Class
