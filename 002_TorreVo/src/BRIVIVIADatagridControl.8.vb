@@ -624,7 +624,7 @@ Partial Public Class BRIVIVIADatagridControl
         Try
             'Avanza pagina 
             If numPaginacionRegistroInicial + BRIVIVIAPaginacionCantidadRegistros < EstimatedRowCount Then
-                numPaginacionRegistroInicial += _PaginacionCantidadRegistros
+                numPaginacionRegistroInicial += BRIVIVIAPaginacionCantidadRegistros
             Else
                 btnMoverSiguienteItem.Enabled = False
             End If
@@ -648,7 +648,7 @@ Partial Public Class BRIVIVIADatagridControl
             ' Example: start 5, pages of 10 gives -5, so the start drops to 0 and the button is
             ' disabled.
             If numPaginacionRegistroInicial - BRIVIVIAPaginacionCantidadRegistros >= 0 Then
-                numPaginacionRegistroInicial -= _PaginacionCantidadRegistros
+                numPaginacionRegistroInicial -= BRIVIVIAPaginacionCantidadRegistros
             Else
                 btnMoverItemPrevio.Enabled = False
                 numPaginacionRegistroInicial = 0
