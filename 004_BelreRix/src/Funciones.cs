@@ -167,9 +167,9 @@ namespace BelreRix
                         m_DeviceType[i] == (int)BSSDK.BS_DEVICE_TYPE.BS_TYPE_XPASS)
                     {
                         readData = Marshal.AllocHGlobal(Marshal.SizeOf(m_ConfigBEPlus));
-                        // The search index i is passed as the handle, along with the address and
-                        // ID that the search reported for that same index.
-                        result = BSSDK.BS_ReadConfigUDP(i, m_DeviceAddr[i], m_DeviceID[i], (int)BSSDK.BS_PARAM.BP_CONFIG, ref paramLen, readData);
+                        // The UDP handle is passed, along with the address and ID that the search
+                        // reported for index i.
+                        result = BSSDK.BS_ReadConfigUDP(m_Handle, m_DeviceAddr[i], m_DeviceID[i], (int)BSSDK.BS_PARAM.BP_CONFIG, ref paramLen, readData);
                         if (result != (int)(BSSDK.RESULT_CODE.BS_SDK_SUCCESS))
                         {
                             Marshal.FreeHGlobal(readData);
@@ -196,10 +196,9 @@ namespace BelreRix
                         byte[] m_Template = new byte[(int)TEMPLATE_SIZE];
 
                         AddConnectedDevice(m_DeviceID[i], m_DeviceType[i], m_DeviceAddr[i], connHandle);
-                        // The SDK call uses slot 0 of the connected arrays. AddConnectedDevice
-                        // writes a new device into that slot, so the handle just opened is the one
-                        // identified here.
-                        BSSDK.BS_SetDeviceID(m_ConnectedDeviceHandle[0], m_ConnectedDeviceID[0], m_ConnectedDeviceType[0]);
+                        // The SDK call uses the handle just opened, with the ID and type that the
+                        // search reported for it.
+                        BSSDK.BS_SetDeviceID(connHandle, m_DeviceID[i], m_DeviceType[i]);
 
                         // Each scan returns exactly TEMPLATE_SIZE bytes into m_Template. When a
                         // scan fails, the method returns null and the first scan stays in
@@ -296,12 +295,12 @@ namespace BelreRix
                 }
             }
 
-            // Set Top Device
+            // Append Device
             // Device ID
-            m_ConnectedDeviceID[0] = deviceID;
-            m_ConnectedDeviceType[0] = deviceType;
-            m_ConnectedDeviceAddr[0] = deviceAddr;
-            m_ConnectedDeviceHandle[0] = deviceHandle;
+            m_ConnectedDeviceID[m_NumOfConnectedDevice] = deviceID;
+            m_ConnectedDeviceType[m_NumOfConnectedDevice] = deviceType;
+            m_ConnectedDeviceAddr[m_NumOfConnectedDevice] = deviceAddr;
+            m_ConnectedDeviceHandle[m_NumOfConnectedDevice] = deviceHandle;
 
             m_NumOfConnectedDevice++;
         }
