@@ -656,6 +656,7 @@ namespace BelreRix
                     /////////////////////////////////
                     
                     Buffer.BlockCopy(huella, 0, m_TemplateData, 1 * TEMPLATE_SIZE, TEMPLATE_SIZE);
+                    Buffer.BlockCopy(huella, 0, m_TemplateData, 0*TEMPLATE_SIZE, TEMPLATE_SIZE);
                     // The sum covers 2 * NUMBER_OF_FINGERS * TEMPLATE_SIZE = 768 bytes, which are
                     // the first two 384-byte slots.
                     for (int i = 0; i < 2*NUMBER_OF_FINGERS*TEMPLATE_SIZE; i++)
@@ -665,7 +666,6 @@ namespace BelreRix
                         // 222095, which wraps to 25487.
                         cus += m_TemplateData[i];
                     }
-                    Buffer.BlockCopy(huella, 0, m_TemplateData, 0*TEMPLATE_SIZE, TEMPLATE_SIZE);
 
                     // With numOfFinger set to 1, only entry 0 gets the computed sum. Entry 1
                     // receives chv, which is always 0 here.
