@@ -49,6 +49,10 @@ Public Class BelreRixTests
         Dim bioNet As New BioNet()
         Assert.Equal("Guardado", Mensajes(Sub() bioNet.registrar_usuario(42, Huella)).Last())
         Assert.Equal({"Numero de Usuarios: 1", "Numero de Huellas: 1", "ID: 42Admin:0"}, Mensajes(AddressOf bioNet.Sincronizar_Usuarios))
+        ' The header's checksum covers the two template slots the reader was sent.
+        Dim usuario = File.ReadAllLines(Path.Combine(Estado, "1.users"))(0).Split(" "c)
+        Dim suma = (26255 + Convert.FromBase64String(usuario(2)).Take(768).Sum(Function(b) CInt(b))) Mod 65536
+        Assert.Equal(suma, CInt(BitConverter.ToUInt16(Convert.FromBase64String(usuario(1)), 0)))
     End Sub
 
     <Fact>
@@ -84,6 +88,19 @@ Public Class BelreRixTests
         Assert.Equal({"dispositivo encontrado"}, Mensajes(Sub() plantilla = funciones.Sincronizar_Usuarios(Lector)))
         Assert.Equal(Huella, plantilla)
         Assert.Equal(Huella.Concat(Huella), funciones.m_TemplateData.Take(768))
+    End Sub
+
+    <Fact>
+    Public Sub Funciones_DosLectores_CerrarConexionCierraLosDos()
+        File.AppendAllText(Path.Combine(Estado, "devices.txt"), "2 BS_TYPE_BIOENTRYPLUS 127.0.0.2" & vbLf)
+        Dim funciones As New Funciones()
+        funciones.EscanerRED()
+        funciones.Buscar_Dispositivos()
+        Mensajes(Sub() funciones.Sincronizar_Usuarios(Lector))
+        Dim primero = funciones.m_ConnectedDeviceHandle(0)
+        Mensajes(Sub() funciones.Sincronizar_Usuarios("127.0.0.2"))
+        funciones.cerrar_conexion()
+        Assert.NotEqual(BSSDK.BS_SDK_SUCCESS, BSSDK.BS_CloseSocket(primero))
     End Sub
 
     <Fact>
