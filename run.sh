@@ -6,9 +6,9 @@ set -e
 cd "$(dirname "$0")"
 bash db/mariadb.sh start
 bash db/mariadb.sh loaded || bash db/mariadb.sh load
-OUT=003_ACSControl/src/bin/Debug/net48
+OUT=ACSControl/src/bin/Debug/net48
 if [ ! -f $OUT/ACSControl.exe ] || [ -n "$(find 00?_* stubs -newer $OUT/ACSControl.exe -type f -not -path '*/bin/*' -not -path '*/obj/*' | head -1)" ]; then
-  dotnet build 003_ACSControl/src/ACSControl.vbproj -nologo -v q
+  dotnet build ACSControl/src/ACSControl.vbproj -nologo -v q
 fi
 if [ -z "$DISPLAY" ]; then
   Xvfb :90 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 & XVFB=$!

@@ -1,7 +1,7 @@
 Imports AcsJobDao
 
 ''' <summary>
-''' Example of 001_AcsJobDao on the databases of App.config (control "acs", reader "acsreader"):
+''' Example of AcsJobDao on the databases of App.config (control "acs", reader "acsreader"):
 '''   init                       SchemaValidated, then InitializeProperties with the branch of Utils.GetBranchId
 '''   sync MACHINE_ID PERSON_ID  LoadPersons, LoadEmployees, LoadVisits and LoadFingerPrints of the person through
 '''                              the machine's sync flows, each followed by what it left in the reader for the person

@@ -2,7 +2,7 @@ using System;
 using System.Windows.Forms;
 using BelreRix;
 
-// Example of 004_BelreRix on the BSSDK stand-in device: Funciones finds the readers and captures the
+// Example of BelreRix on the BSSDK stand-in device: Funciones finds the readers and captures the
 // template of the finger on the first one, BioNet enrols it as a user, then BioNet opens and shows the
 // devices, users and logs the reader holds.
 static class Program

@@ -1,5 +1,5 @@
 // Stand-in for the fingerprint reader SDK class BSSDK and the reader devices it talks to (not in the
-// repository; no device here). Only the members 004_BelreRix calls. The devices live on this machine in
+// repository; no device here). Only the members BelreRix calls. The devices live on this machine in
 // a folder: BSSDK_HOME, else <temp>/BSSDK. It holds
 //   devices.txt   one device a line: "<id> <BS_DEVICE_TYPE name> <IPv4 address>" (first use: 1 BioEntry Plus at 127.0.0.1)
 //   <id>.users    enrolled users, one a line: "<userID> <BEUserHdr base64> <templates base64>"

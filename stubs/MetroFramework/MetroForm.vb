@@ -1,6 +1,6 @@
 ' Stand-in for MetroFramework's MetroForm (MetroFramework.dll, not served by NuGet here): a plain
 ' Windows Forms form with the flat header the program's forms are laid out for (padding 20,60,20,20,
-' the title drawn in the header) and the ShadowType that LoginFrm sets. Only what 003 calls.
+' the title drawn in the header) and the ShadowType that LoginFrm sets. Only what ACSControl calls.
 Namespace MetroFramework.Forms
 
     Public Enum MetroFormShadowType

@@ -1,7 +1,7 @@
 /*
  * Stand-in for the Windows print spooler DLL (winspool.drv) and for the label printer
  * "Argox OS-2130D PPLA" it reaches. It exports the functions RawPrinterHelper imports
- * (003_ACSControl/src/RawPrinterHelper.vb). Every printer name is a queue: a folder
+ * (ACSControl/src/RawPrinterHelper.vb). Every printer name is a queue: a folder
  * <spool>/<printer name>/, where <spool> is $ACS_SPOOL_DIR, or "spool" in the working
  * directory when it is not set. Each raw job becomes one file 1.prn, 2.prn, ... in that
  * folder holding exactly the bytes written to it. Errors return 0 and set the last error

@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 Imports ACSControl
 Imports Xunit
 
-' Printing job of 003_ACSControl with no caller in the program: the PrintTextDocument receipt previewed
+' Printing job of ACSControl with no caller in the program: the PrintTextDocument receipt previewed
 ' through a PrintController (Mono needs a default CUPS queue: receipt-printer.sh). The labels are tested
 ' through the screens that print them.
 Public Class PrintingTests

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports BelreRix
 Imports Xunit
 
-' Jobs of 004_BelreRix on the BSSDK stand-in: one reader (a BioEntry Plus) whose setting points at
+' Jobs of BelreRix on the BSSDK stand-in: one reader (a BioEntry Plus) whose setting points at
 ' 127.0.0.1, in a fresh state folder per test. Run under Xvfb: BioNet shows its results in message boxes.
 Public Class BelreRixTests
     Implements IDisposable
