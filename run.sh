@@ -7,7 +7,7 @@ cd "$(dirname "$0")"
 bash db/mariadb.sh start
 bash db/mariadb.sh loaded || bash db/mariadb.sh load
 OUT=ACSControl/src/bin/Debug/net48
-if [ ! -f $OUT/ACSControl.exe ] || [ -n "$(find 00?_* stubs -newer $OUT/ACSControl.exe -type f -not -path '*/bin/*' -not -path '*/obj/*' | head -1)" ]; then
+if [ ! -f $OUT/ACSControl.exe ] || [ -n "$(find AcsJobDao TorreVo ACSControl BelreRix stubs -newer $OUT/ACSControl.exe -type f -not -path '*/bin/*' -not -path '*/obj/*' | head -1)" ]; then
   dotnet build ACSControl/src/ACSControl.vbproj -nologo -v q
 fi
 if [ -z "$DISPLAY" ]; then
