@@ -176,12 +176,12 @@ Partial Class BRIVIVIADatagridControl
             ' Indexes 0 and 1 enable navigation and 2 disables it. Any other index, including -1,
             ' leaves the buttons unchanged.
             Select Case cmbPaginacionNumeroRegistros.SelectedIndex
-                Case 0, 1
+                Case BRIVIVIADatagridControl.TipoPaginacion.Cincuenta, BRIVIVIADatagridControl.TipoPaginacion.Cien
                     btnMoverPrimerItem.Enabled = True
                     btnMoverSiguienteItem.Enabled = True
                     btnMoverUltimoItem.Enabled = True
                     btnMoverItemPrevio.Enabled = True
-                Case 2
+                Case BRIVIVIADatagridControl.TipoPaginacion.Todos
                     btnMoverPrimerItem.Enabled = False
                     btnMoverSiguienteItem.Enabled = False
                     btnMoverUltimoItem.Enabled = False

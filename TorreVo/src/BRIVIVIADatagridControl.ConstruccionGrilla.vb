@@ -34,7 +34,7 @@ Partial Public Class BRIVIVIADatagridControl
                     End If
 
                     Select Case rowColumnas.tipocontrol
-                        Case 1  ' textbox 
+                        Case TorreVo.Controls.TipoCampoDataGridView.TextBox  ' textbox 
                             Dim textboxColumn As New BRIVIVIADataGridViewTextBoxColumn
 
                             textboxColumn.Name = strNombreColumna
@@ -60,10 +60,10 @@ Partial Public Class BRIVIVIADatagridControl
 
                             ' VisibleVerColumnasChecked 2 follows the configured visible flag, 1
                             ' forces the column visible, and any other value hides it.
-                            If rowColumnas.VisibleVerColumnasChecked = 2 Then
+                            If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Null Then
                                 textboxColumn.Visible = rowColumnas.visible
                             Else
-                                If rowColumnas.VisibleVerColumnasChecked = 1 Then
+                                If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Verdadero Then
                                     textboxColumn.Visible = True
                                 Else
                                     textboxColumn.Visible = False
@@ -74,7 +74,7 @@ Partial Public Class BRIVIVIADatagridControl
                             End If
 
                             dtgControl.Columns.Add(textboxColumn)
-                        Case 2  ' combox
+                        Case TorreVo.Controls.TipoCampoDataGridView.ComboBox  ' combox
                             Dim ComboxColumn As New BRIVIVIADataGridViewComboBoxColumn
 
                             ComboxColumn.Name = strNombreColumna
@@ -115,10 +115,10 @@ Partial Public Class BRIVIVIADatagridControl
                                 ComboxColumn.ToolTipText = strCampoSoloLectura
                             End If
 
-                            If rowColumnas.VisibleVerColumnasChecked = 2 Then
+                            If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Null Then
                                 ComboxColumn.Visible = rowColumnas.visible
                             Else
-                                If rowColumnas.VisibleVerColumnasChecked = 1 Then
+                                If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Verdadero Then
                                     ComboxColumn.Visible = True
                                 Else
                                     ComboxColumn.Visible = False
@@ -126,7 +126,7 @@ Partial Public Class BRIVIVIADatagridControl
                             End If
 
                             dtgControl.Columns.Add(ComboxColumn)
-                        Case 3  ' CheckBox
+                        Case TorreVo.Controls.TipoCampoDataGridView.CheckBox  ' CheckBox
                             Dim checkBoxColumn As New BRIVIVIADataGridViewCheckBoxColumn
 
                             checkBoxColumn.Name = strNombreColumna
@@ -149,10 +149,10 @@ Partial Public Class BRIVIVIADatagridControl
                                 checkBoxColumn.ToolTipText = strCampoSoloLectura
                             End If
 
-                            If rowColumnas.VisibleVerColumnasChecked = 2 Then
+                            If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Null Then
                                 checkBoxColumn.Visible = rowColumnas.visible
                             Else
-                                If rowColumnas.VisibleVerColumnasChecked = 1 Then
+                                If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Verdadero Then
                                     checkBoxColumn.Visible = True
                                 Else
                                     checkBoxColumn.Visible = False
@@ -160,7 +160,7 @@ Partial Public Class BRIVIVIADatagridControl
                             End If
 
                             dtgControl.Columns.Add(checkBoxColumn)
-                        Case 7 ' Percentage
+                        Case TorreVo.Controls.TipoCampoDataGridView.Porcentaje ' Percentage
                             Dim percentageColumn As New BRIVIVIADataGridViewPercentageColumn
 
                             percentageColumn.Name = strNombreColumna
@@ -185,10 +185,10 @@ Partial Public Class BRIVIVIADatagridControl
                                 percentageColumn.ToolTipText = strCampoSoloLectura
                             End If
 
-                            If rowColumnas.VisibleVerColumnasChecked = 2 Then
+                            If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Null Then
                                 percentageColumn.Visible = rowColumnas.visible
                             Else
-                                If rowColumnas.VisibleVerColumnasChecked = 1 Then
+                                If rowColumnas.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Verdadero Then
                                     percentageColumn.Visible = True
                                 Else
                                     percentageColumn.Visible = False
@@ -248,7 +248,7 @@ Partial Public Class BRIVIVIADatagridControl
                         ' Only rows already in the grid are coloured. Rows added later need this
                         ' pass or DataGridSoloLectura again.
                         _rowGrilla.Cells(rowColumnas.nombre).Style.BackColor = _ColorGrillaSoloLectura
-                        If rowColumnas.tipocontrol = 2 Then 'COMBOX
+                        If rowColumnas.tipocontrol = TorreVo.Controls.TipoCampoDataGridView.ComboBox Then 'COMBOX
                             ' The cast holds because tipocontrol 2 always builds a combo column in
                             ' LoadDataGridControl.
                             DirectCast(_rowGrilla.Cells(rowColumnas.nombre), DataGridViewComboBoxCell).DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing
@@ -307,7 +307,7 @@ Partial Public Class BRIVIVIADatagridControl
                     ' Automatic width adds 75 pixels only to combo columns (tipocontrol 2). A
                     ' manual width replaces the computed width entirely.
                     If CBool(drs(0).Item("AnchoColumnaAutomatico")) Then
-                        If DirectCast(drs(0), TorreVo.DatagridControlDataSet.ColumnasRow).tipocontrol = 2 Then
+                        If DirectCast(drs(0), TorreVo.DatagridControlDataSet.ColumnasRow).tipocontrol = TorreVo.Controls.TipoCampoDataGridView.ComboBox Then
                             dtgControl.Columns(strNombreColumna).Width = dtgControl.Columns(strNombreColumna).Width + 75
                         End If
                     Else
@@ -340,7 +340,7 @@ Partial Public Class BRIVIVIADatagridControl
             If dtgControl.Columns.Count > 0 And dtgControl.Rows.Count > 0 Then
                 If boolSoloLectura Then
                     For Each _dtgColumn As DataGridViewColumn In dtgControl.Columns
-                        If dtgControl.Item(_dtgColumn).ColumnaTipoControl = 2 Then
+                        If dtgControl.Item(_dtgColumn).ColumnaTipoControl = TorreVo.Controls.TipoCampoDataGridView.ComboBox Then
                             For Each dr1 As DataGridViewRow In dtgControl.Rows
                                 dr1.ReadOnly = True
                                 dr1.Cells(_dtgColumn.Name).Style.BackColor = _ColorGrillaSoloLectura
@@ -410,7 +410,7 @@ Partial Public Class BRIVIVIADatagridControl
                     For Each dr1 As DataGridViewRow In dtgControl.Rows
                         dr1.Cells(nomColumna).ReadOnly = False
                         dr1.Cells(_dtgColumn.Name).Style.BackColor = _ColorGrillaEdicion
-                        If dtgControl.Item(_dtgColumn).ColumnaTipoControl = 2 Then
+                        If dtgControl.Item(_dtgColumn).ColumnaTipoControl = TorreVo.Controls.TipoCampoDataGridView.ComboBox Then
                             DirectCast(dr1.Cells(nomColumna), DataGridViewComboBoxCell).DisplayStyle = DataGridViewComboBoxDisplayStyle.DropDownButton
                         End If
                     Next

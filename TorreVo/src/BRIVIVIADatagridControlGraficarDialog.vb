@@ -20,7 +20,7 @@ Public Class BRIVIVIADatagridControlGraficarDialog
         Controls.Add(pnlGrafico)
         Controls.Add(cmbColumna)
         For Each fila As DatagridControlDataSet.ColumnasRow In Datos.Columnas
-            If fila.VisibleVerColumnasChecked = 1 AndAlso Tabla.Columns.Contains(fila.nombre) Then
+            If fila.VisibleVerColumnasChecked = TorreVo.Controls.BRIVIVIABoolean.Verdadero AndAlso Tabla.Columns.Contains(fila.nombre) Then
                 _Columnas.Add(fila)
                 cmbColumna.Items.Add(fila.titulo)
             End If
