@@ -112,15 +112,13 @@ Partial Public Class BRIVIVIADatagridControl
         Next
 
         Dim item As ListViewItem
-        Dim group As ListViewGroup
         Dim strItem As String
         For Each item In ListView2.Items
             ' The lookup uses the raw cell text, the same key CreateGroupsTable stores. The
             ' prefixed header is not used. An item with fewer subitems than column + 1 throws
             ' here.
             strItem = item.SubItems(column).Text
-            group = CType(hash(strItem), ListViewGroup)
-            item.Group = group
+            item.Group = CType(hash(strItem), ListViewGroup)
             If Not item.Group Is Nothing Then
                 ' The group Tag keeps the raw value, because the Header now also carries the
                 ' column name.
@@ -266,7 +264,7 @@ Partial Public Class BRIVIVIADatagridControl
     Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
         Try
             Dim strNombreColumna As String
-            strNombreColumna = ListView1.Columns(e.Column).Name.ToString.Trim
+            strNombreColumna = ListView1.Columns(e.Column).Name.Trim
             ' The grid column is looked up by the list view column's Name, so both must use the
             ' same names.
             Using g As New BRIVIVIADatagridControlFiltrosEnColumnasDialog(dtgControl(ListView1.Columns(e.Column).Name), strNombreColumna, dsDatagridControl, bsDatagridControl, dtgControl, Me, ListView1)

@@ -87,8 +87,8 @@ Partial Public Class BRIVIVIADatagridControl
                             Dim valoresReemplazo() As String = campo.ReemplazarValores.Split(";")
                             For iValor As Integer = 0 To valoresReemplazo.Length - 1
                                 Dim valorReemplazo() As String = valoresReemplazo(iValor).Split(",")
-                                If CType(oInfoColumn(0), System.Reflection.PropertyInfo).GetValue(oObject, Nothing).ToString.ToUpper = valorReemplazo(0).ToString.ToUpper Then
-                                    newRow(campo.nombre) = CType(oInfoColumn(0), System.Reflection.PropertyInfo).GetValue(oObject, Nothing).ToString.ToUpper.Replace(valorReemplazo(0).ToString.ToUpper, valorReemplazo(1).ToString.ToUpper)
+                                If CType(oInfoColumn(0), System.Reflection.PropertyInfo).GetValue(oObject, Nothing).ToString.ToUpper = valorReemplazo(0).ToUpper Then
+                                    newRow(campo.nombre) = CType(oInfoColumn(0), System.Reflection.PropertyInfo).GetValue(oObject, Nothing).ToString.ToUpper.Replace(valorReemplazo(0).ToUpper, valorReemplazo(1).ToUpper)
                                 End If
                             Next
                         End If
@@ -98,7 +98,7 @@ Partial Public Class BRIVIVIADatagridControl
                     If campo.checkboxvalorhomologado Then
                         ' Any value other than the trimmed "true" text becomes False. This path
                         ' skips the default filling.
-                        If newRow.Item(campo.nombre) = campo.CheckBoxValorHomologadoVerdadero.ToString.Trim Then
+                        If newRow.Item(campo.nombre) = campo.CheckBoxValorHomologadoVerdadero.Trim Then
                             newRow.Item(campo.nombre) = True
                         Else
                             newRow.Item(campo.nombre) = False
@@ -142,8 +142,7 @@ Partial Public Class BRIVIVIADatagridControl
             ' load throws.
             dtgControl.Cargando = True
             Dim props As PropertyDescriptorCollection
-            Dim objType As Type = GetType(T)
-            props = TypeDescriptor.GetProperties(objType)
+            props = TypeDescriptor.GetProperties(GetType(T))
             If _TipoAdicionColumnas = TipoAdicionColumnas.Automatico Then
                 For Each c As PropertyDescriptor In props
                     ' Only properties of these four data kinds get an automatic column. Others are
@@ -204,7 +203,7 @@ Partial Public Class BRIVIVIADatagridControl
             ' contains a space then no longer passes the Contains check below, and its
             ' replacements and defaults are skipped.
             For i As Integer = 0 To _DataTable.Columns.Count - 1
-                _DataTable.Columns(i).ColumnName = _DataTable.Columns(i).ColumnName.ToString.Replace(" ", "_")
+                _DataTable.Columns(i).ColumnName = _DataTable.Columns(i).ColumnName.Replace(" ", "_")
             Next
 
             Dim oData As TorreVo.BRIVIVIAUtilidades.TipoDato = 0
@@ -220,13 +219,13 @@ Partial Public Class BRIVIVIADatagridControl
                             Dim valoresReemplazo() As String = cColumna.ReemplazarValores.Split(";")
                             For iValor As Integer = 0 To valoresReemplazo.Length - 1
                                 Dim valorReemplazo() As String = valoresReemplazo(iValor).Split(",")
-                                If cRow.Item(cColumna.nombre).ToString.ToUpper = valorReemplazo(0).ToString.ToUpper Then
-                                    cRow.Item(cColumna.nombre) = cRow.Item(cColumna.nombre).ToString.ToUpper.Replace(valorReemplazo(0).ToString.ToUpper, valorReemplazo(1).ToString.ToUpper)
+                                If cRow.Item(cColumna.nombre).ToString.ToUpper = valorReemplazo(0).ToUpper Then
+                                    cRow.Item(cColumna.nombre) = cRow.Item(cColumna.nombre).ToString.ToUpper.Replace(valorReemplazo(0).ToUpper, valorReemplazo(1).ToUpper)
                                 End If
                             Next
                         End If
                         If cColumna.checkboxvalorhomologado Then
-                            If cRow.Item(cColumna.nombre) = cColumna.CheckBoxValorHomologadoVerdadero.ToString.Trim Then
+                            If cRow.Item(cColumna.nombre) = cColumna.CheckBoxValorHomologadoVerdadero.Trim Then
                                 cRow.Item(cColumna.nombre) = True
                             Else
                                 cRow.Item(cColumna.nombre) = False
@@ -328,7 +327,7 @@ Partial Public Class BRIVIVIADatagridControl
                         For Each MiDataRow As DataRow In MiDataRows
 
 
-                            Dim ListItem As New ListViewItem(MiDataRow(ListView2.Columns.Item(0).Name.ToString).ToString)
+                            Dim ListItem As New ListViewItem(MiDataRow(ListView2.Columns.Item(0).Name).ToString)
                             ListItem.Tag = MiDataRow
                             For iColumna As Integer = 1 To misColumnas.Length - 1
                                 ListItem.SubItems.Add(MiDataRow(misColumnas(iColumna).nombre).ToString)
@@ -342,7 +341,7 @@ Partial Public Class BRIVIVIADatagridControl
                         For Each cRow As DatagridControlDataSet.DatosRow In dsDatagridControl.Datos
 
 
-                            Dim ListItem As New ListViewItem(cRow(ListView2.Columns.Item(0).Name.ToString).ToString)
+                            Dim ListItem As New ListViewItem(cRow(ListView2.Columns.Item(0).Name).ToString)
                             ListItem.Tag = cRow
                             For iColumna As Integer = 1 To misColumnas.Length - 1
                                 ListItem.SubItems.Add(cRow(misColumnas(iColumna).nombre).ToString)

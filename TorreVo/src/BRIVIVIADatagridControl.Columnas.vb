@@ -644,9 +644,8 @@ Partial Public Class BRIVIVIADatagridControl
         Try
             Dim index As Integer = 0
             ' Get the properties of the object.
-            Dim t1 As Type = GetType(T)
             ' Property descriptors are read once for T and reused for every item.
-            Dim pis As System.ComponentModel.PropertyDescriptorCollection = System.ComponentModel.TypeDescriptor.GetProperties(t1)
+            Dim pis As System.ComponentModel.PropertyDescriptorCollection = System.ComponentModel.TypeDescriptor.GetProperties(GetType(T))
 
             ' Obtener las propiedades invocadas
             Dim _ValueMember As Object = Nothing
@@ -695,8 +694,7 @@ Partial Public Class BRIVIVIADatagridControl
         Try
             Dim index As Integer = 0
             ' Get the properties of the object.
-            Dim t1 As Type = GetType(T)
-            Dim pis As System.ComponentModel.PropertyDescriptorCollection = System.ComponentModel.TypeDescriptor.GetProperties(t1)
+            Dim pis As System.ComponentModel.PropertyDescriptorCollection = System.ComponentModel.TypeDescriptor.GetProperties(GetType(T))
 
             ' Obtener las propiedades invocadas
             Dim _ValueMember As Object = Nothing

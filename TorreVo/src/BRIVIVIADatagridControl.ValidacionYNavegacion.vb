@@ -104,8 +104,7 @@ Partial Public Class BRIVIVIADatagridControl
             drs = dsDatagridControl.Columnas.Select("nombre = '" & NombreColumna & "'")
             ' IIf evaluates both arguments, so both mapped-value columns are read whatever the
             ' checkbox value; drs(0) throws when no configured column has this name.
-            Dim tmp = IIf(boolSetChecked, drs(0).Item("CheckBoxValorHomologadoVerdadero").ToString().Trim(), drs(0).Item("CheckBoxValorHomologadoFalso").ToString().Trim())
-            Return (tmp)
+            Return IIf(boolSetChecked, drs(0).Item("CheckBoxValorHomologadoVerdadero").ToString().Trim(), drs(0).Item("CheckBoxValorHomologadoFalso").ToString().Trim())
 
 
         Catch ex As Exception
@@ -122,7 +121,7 @@ Partial Public Class BRIVIVIADatagridControl
     Private Sub dtgControl_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dtgControl.ColumnHeaderMouseClick
 
         Try
-            Dim NombreColumna = dtgControl.Columns(e.ColumnIndex).Name.ToString().Trim()
+            Dim NombreColumna = dtgControl.Columns(e.ColumnIndex).Name.Trim()
 
             Dim FormFiltro As New BRIVIVIADatagridControlFiltrosEnColumnasDialog(dtgControl(e.ColumnIndex), NombreColumna, dsDatagridControl, bsDatagridControl, dtgControl, Me, ListView1)
             ' A new dialog, and a new handler, is created for every header click.

@@ -41,7 +41,7 @@ Public Class BRIVIVIADatagridControlOrdenamientoDialog
         lstDisponibles.Items.Clear()
         lstDisponibles.Items.AddRange(_Disponibles.Select(Function(d) d("titulo")).ToArray())
         lstOrdenamiento.Items.Clear()
-        lstOrdenamiento.Items.AddRange(_Ordenadas.Select(Function(o) CObj(o("titulo") & " " & o("orden"))).ToArray())
+        lstOrdenamiento.Items.AddRange(_Ordenadas.Select(Function(o) o("titulo") & " " & o("orden")).ToArray())
     End Sub
 
     Private Sub btnAgregar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAgregar.Click
