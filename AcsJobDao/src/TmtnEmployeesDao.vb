@@ -40,7 +40,7 @@ Public Class TmtnEmployeesDao
 
     ''' <summary>
     ''' Reads the remote through whatever connection the context already has, with no sync flow
-    ''' loop; an empty id list loads nothing and ProcessPersons changes nothing.
+    ''' loop; an empty id list loads nothing and ProcessEmployees changes nothing.
     ''' </summary>
     Public Sub LoadEmployees(ByVal PerId As List(Of Long))
         Try
@@ -75,7 +75,7 @@ Public Class TmtnEmployeesDao
                    )
                 XEPersons.Add(o.EMP_ID, o.EMP_VERSION)
             Next
-            ProcessPersons()
+            ProcessEmployees()
         Catch ex As Exception
             Throw ex
         End Try
@@ -136,14 +136,14 @@ Public Class TmtnEmployeesDao
                             )
                         XEPersons.Add(o.EMP_ID, o.EMP_VERSION)
                     Next
-                Catch OracleEx As Exception
+                Catch ex As Exception
                     ' Any failure while reading the remote table surfaces as this connection
                     ' message, and the outer Catch rethrows it, so later sync flow rows are
                     ' not processed.
                     Throw New Exception($"No se pudo establecer conexión con el equipo remoto (ACSREADER)")
                 End Try
                 ' Runs once per sync flow row, after that remote's versions are loaded.
-                ProcessPersons()
+                ProcessEmployees()
             Next
             'Consultas generales
         Catch ex As Exception
@@ -156,30 +156,28 @@ Public Class TmtnEmployeesDao
     ''' <summary>
     ''' Updates records whose version differs, then inserts records missing on the remote.
     ''' </summary>
-    Private Sub ProcessPersons()
+    Private Sub ProcessEmployees()
         Try
             'Revisa persons que se modificaron
-            Dim EntryPerson As DictionaryEntry
             Logger.i("Alistar Procesar registros modificados AcsPersons", _EnableLog, New StackFrame(True))
-            Dim modPersons = New List(Of Long)
+            Dim modEmployees = New List(Of Long)
             For Each Person As DictionaryEntry In AcsEmployees
-                EntryPerson = CType(Person, DictionaryEntry)
-                If XEPersons.ContainsKey(EntryPerson.Key) Then
+                If XEPersons.ContainsKey(Person.Key) Then
                     ' Versions are compared as text and any difference counts as modified, so
                     ' the central record overwrites the remote one even if the remote version
                     ' is higher.
-                    If EntryPerson.Value.ToString() <> XEPersons.Item(EntryPerson.Key).ToString() Then
-                        modPersons.Add(EntryPerson.Key)
+                    If Person.Value.ToString() <> XEPersons.Item(Person.Key).ToString() Then
+                        modEmployees.Add(Person.Key)
                     End If
                 End If
             Next
-            If modPersons.Count > 0 Then
+            If modEmployees.Count > 0 Then
                 'Carga las modificadas desde AcsContext
-                Logger.i($"Alistar Procesar {modPersons.Count} registros modificados _AcsContext.TMTN_EMPLOYEES", _EnableLog, New StackFrame(True))
+                Logger.i($"Alistar Procesar {modEmployees.Count} registros modificados _AcsContext.TMTN_EMPLOYEES", _EnableLog, New StackFrame(True))
                 PersonsLoad = New TMTN_EMPLOYEES
                 For Each o In
                         (From x In _AcsContext.TMTN_EMPLOYEES
-                                  Where modPersons.Contains(x.EMP_ID)
+                                  Where modEmployees.Contains(x.EMP_ID)
                                   Select x)
                     'Actualiza las modificadas en XEContext
                     PersonsLoad = _XEContext.TMTN_EMPLOYEES.Find(o.EMP_ID)
@@ -215,20 +213,19 @@ Public Class TmtnEmployeesDao
 
 
             Logger.i("Alistar Procesar registros nuevos AcsPersons", _EnableLog, New StackFrame(True))
-            Dim newPersons = New List(Of Long)
+            Dim newEmployees = New List(Of Long)
             ' Second pass: ids present centrally but absent from the remote map are inserted.
             For Each Person As DictionaryEntry In AcsEmployees
-                EntryPerson = CType(Person, DictionaryEntry)
-                If Not XEPersons.ContainsKey(EntryPerson.Key) Then
-                    newPersons.Add(EntryPerson.Key)
+                If Not XEPersons.ContainsKey(Person.Key) Then
+                    newEmployees.Add(Person.Key)
                 End If
             Next
-            If newPersons.Count > 0 Then
-                Logger.i($"Procesar {newPersons.Count} registros nuevos _AcsContext.TMTN_EMPLOYEES", _EnableLog, New StackFrame(True))
+            If newEmployees.Count > 0 Then
+                Logger.i($"Procesar {newEmployees.Count} registros nuevos _AcsContext.TMTN_EMPLOYEES", _EnableLog, New StackFrame(True))
                 'Carga las nuevas en XEContext
                 For Each o In
                         (From x In _AcsContext.TMTN_EMPLOYEES
-                                  Where newPersons.Contains(x.EMP_ID)
+                                  Where newEmployees.Contains(x.EMP_ID)
                                   Select x)
                     ' A fresh entity per record, because Add starts tracking that instance for
                     ' the insert.

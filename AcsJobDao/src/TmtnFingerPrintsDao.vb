@@ -170,9 +170,9 @@ Public Class TmtnFingerPrintsDao
     ''' Carga las huellas digitales desde SoftKey y XEngine para
     ''' realizar validaciones
     ''' </summary>
-    ''' <param name="FgpId"></param>
+    ''' <param name="PerId"></param>
     ''' <remarks></remarks>
-    Sub LoadFingerPrints(FgpId As Int64)
+    Sub LoadFingerPrints(PerId As Int64)
 
         Dim OracleCon As New OracleConnection
         AcsFingerPrints = New Hashtable
@@ -184,7 +184,7 @@ Public Class TmtnFingerPrintsDao
             '-------------------------------------------------------------------------------------
 
             Dim AcsLoadFingerPrintsQuery = From o In _AcsContext.TMTN_FINGERPRINTS
-                                           Where o.FGP_DELETED = "N" And o.FGP_PERSON_ID = FgpId
+                                           Where o.FGP_DELETED = "N" And o.FGP_PERSON_ID = PerId
                                            Select New With {Key o.FGP_ID, Key o.FGP_VERSION}
 
             ' The same duplicate-key rule applies: a repeated FGP_ID in the result makes Add
@@ -241,7 +241,7 @@ Public Class TmtnFingerPrintsDao
                 Try
 
                     Dim XeLoadFingerPrintsQuery = From o In _XEContext.TMTN_FINGERPRINTS
-                                                  Where o.FGP_DELETED = "N" And o.FGP_PERSON_ID = FgpId
+                                                  Where o.FGP_DELETED = "N" And o.FGP_PERSON_ID = PerId
                                                   Select New With {Key o.FGP_ID, Key o.FGP_VERSION}
 
                     For Each o In XeLoadFingerPrintsQuery

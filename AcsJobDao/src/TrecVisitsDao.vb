@@ -59,7 +59,7 @@ Public Class TrecVisitsDao
                 XEPersons.Add(o.VST_ID, o.VST_VERSION)
             Next
 
-            ProcessPersons()
+            ProcessVisits()
         Catch ex As Exception
             Throw ex
         End Try
@@ -121,7 +121,7 @@ Public Class TrecVisitsDao
                     Throw New Exception("No se pudo establecer conexión con el equipo remoto (ACSREADER)")
                 End Try
 
-                ProcessPersons()
+                ProcessVisits()
             Next
         Catch ex As Exception
             Logger.e("ERROR", True, ex, New System.Diagnostics.StackFrame(True))
@@ -134,27 +134,27 @@ Public Class TrecVisitsDao
     ''' Updates run before inserts. Both key lists are built from the same snapshot of AcsVisits and
     ''' XEPersons, so the two lists never share a VST_ID.
     ''' </summary>
-    Private Sub ProcessPersons()
+    Private Sub ProcessVisits()
         Try
             Logger.i("Alistar Procesar registros modificados AcsPersons", _EnableLog, New System.Diagnostics.StackFrame(True))
-            Dim KeysA As New List(Of Long)
+            Dim ModifiedIds As New List(Of Long)
             For Each a As DictionaryEntry In AcsVisits
                 If XEPersons.ContainsKey(a.Key) Then
                     ' Versions are compared as strings. Only the difference matters, not which
                     ' side is newer: central version 3 against remote version 5 still overwrites
                     ' the remote row.
                     If a.Value.ToString <> XEPersons(a.Key).ToString Then
-                        KeysA.Add(a.Key)
+                        ModifiedIds.Add(a.Key)
                     End If
                 End If
             Next
 
-            If KeysA.Count > 0 Then
-                Logger.i("Alistar Procesar " & KeysA.Count & " registros modificados _AcsContext.TREC_VISITS", _EnableLog, New System.Diagnostics.StackFrame(True))
+            If ModifiedIds.Count > 0 Then
+                Logger.i("Alistar Procesar " & ModifiedIds.Count & " registros modificados _AcsContext.TREC_VISITS", _EnableLog, New System.Diagnostics.StackFrame(True))
                 PersonsLoad = New TREC_VISITS
                 ' Full rows are read again from the central database, because AcsVisits holds only
                 ' id and version.
-                For Each o In (From v In _AcsContext.TREC_VISITS Where (KeysA.Contains(v.VST_ID)) Select v)
+                For Each o In (From v In _AcsContext.TREC_VISITS Where (ModifiedIds.Contains(v.VST_ID)) Select v)
                     ' Find returns the tracked remote entity. The assignments below mark it
                     ' modified, so SaveChanges issues an UPDATE.
                     PersonsLoad = _XEContext.TREC_VISITS.Find(o.VST_ID)
@@ -183,19 +183,19 @@ Public Class TrecVisitsDao
             End If
 
             Logger.i("Alistar Procesar registros nuevos AcsPersons", _EnableLog, New System.Diagnostics.StackFrame(True))
-            Dim KeysB As New List(Of Long)
+            Dim NewIds As New List(Of Long)
 
             For Each a As DictionaryEntry In AcsVisits
                 If Not XEPersons.ContainsKey(a.Key) Then
-                    KeysB.Add(a.Key)
+                    NewIds.Add(a.Key)
                 End If
             Next
 
 
             'Insertar registros nuevos
-            If KeysB.Count > 0 Then
-                Logger.i("Procesar " & KeysB.Count & " registros nuevos _AcsContext.TREC_VISITS", _EnableLog, New System.Diagnostics.StackFrame(True))
-                For Each o In (From v In _AcsContext.TREC_VISITS Where KeysB.Contains(v.VST_ID) Select v)
+            If NewIds.Count > 0 Then
+                Logger.i("Procesar " & NewIds.Count & " registros nuevos _AcsContext.TREC_VISITS", _EnableLog, New System.Diagnostics.StackFrame(True))
+                For Each o In (From v In _AcsContext.TREC_VISITS Where NewIds.Contains(v.VST_ID) Select v)
 
                     ' Each insert needs its own instance, because Add starts tracking the object
                     ' it is given.
