@@ -40,7 +40,7 @@ namespace BelreRix
         /// <summary>
         /// Holds the two enrolment scans back to back, each TEMPLATE_SIZE bytes long.
         /// </summary>
-        public byte[] m_TemplateData = new byte[1536];
+        public byte[] m_TemplateData = new byte[TEMPLATE_SIZE * 4];
         public int m_NumOfLog = 0;
 
         private BSSDK.BESysInfoData m_SysInfoBEPlus;
@@ -180,7 +180,7 @@ namespace BelreRix
                     }
 
              
-                    address = new IPAddress((long)m_DeviceAddr[i]);
+                    address = new IPAddress(m_DeviceAddr[i]);
                     int connHandle = 0;
                     // Only the terminal whose dotted address equals ip is enrolled. If none
                     // matches, the loop ends and the method returns null.
@@ -193,17 +193,17 @@ namespace BelreRix
                         connHandle = i;
                         result = BSSDK.BS_OpenSocket(address.ToString(), puerto, ref connHandle);
 
-                        byte[] m_Template = new byte[(int)TEMPLATE_SIZE];
+                        byte[] template = new byte[TEMPLATE_SIZE];
 
                         AddConnectedDevice(m_DeviceID[i], m_DeviceType[i], m_DeviceAddr[i], connHandle);
                         // The SDK call uses the handle just opened, with the ID and type that the
                         // search reported for it.
                         BSSDK.BS_SetDeviceID(connHandle, m_DeviceID[i], m_DeviceType[i]);
 
-                        // Each scan returns exactly TEMPLATE_SIZE bytes into m_Template. When a
+                        // Each scan returns exactly TEMPLATE_SIZE bytes into template. When a
                         // scan fails, the method returns null and the first scan stays in
                         // m_TemplateData.
-                        int err =  BSSDK.BS_ScanTemplate(connHandle, m_Template);
+                        int err =  BSSDK.BS_ScanTemplate(connHandle, template);
                         
                         if (err != (int)BSSDK.RESULT_CODE.BS_SDK_SUCCESS)
                         {
@@ -214,11 +214,11 @@ namespace BelreRix
                         // The first scan fills bytes 0 to 383 of m_TemplateData and the second
                         // scan fills bytes 384 to 767. The buffer holds 1536 bytes, which is room
                         // for four templates of TEMPLATE_SIZE.
-                        System.Buffer.BlockCopy(m_Template, 0, m_TemplateData, 0, (int)TEMPLATE_SIZE);
+                        System.Buffer.BlockCopy(template, 0, m_TemplateData, 0, TEMPLATE_SIZE);
                      
 
                         // Scan a second Template
-                        result = BSSDK.BS_ScanTemplate(connHandle, m_Template);
+                        result = BSSDK.BS_ScanTemplate(connHandle, template);
 
                         if (result != (int)BSSDK.RESULT_CODE.BS_SDK_SUCCESS)
                         {
@@ -227,11 +227,11 @@ namespace BelreRix
                         }
 
                         // The second scan goes in at offset TEMPLATE_SIZE so the first scan stays
-                        // intact. m_Template is reused, so after this copy it holds only the
+                        // intact. template is reused, so after this copy it holds only the
                         // second scan.
-                        System.Buffer.BlockCopy(m_Template, 0, m_TemplateData, TEMPLATE_SIZE, (int)TEMPLATE_SIZE);
+                        System.Buffer.BlockCopy(template, 0, m_TemplateData, TEMPLATE_SIZE, TEMPLATE_SIZE);
                        
-                        return m_Template;
+                        return template;
                     }
 
 

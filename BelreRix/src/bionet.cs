@@ -180,14 +180,14 @@ namespace BelreRix
         }
         public void Sincronizar_Usuarios() 
         {
-            int imageLen = 0;
+            int paramLen = 0;
 
             // Only BioEntry Plus and Xpass read their configuration over the UDP handle before the
             // TCP socket is opened. The buffer is sized from the BEConfigData struct.
             if (m_DeviceType[0] == BSSDK.BS_DEVICE_BIOENTRY_PLUS || m_DeviceType[0] == BSSDK.BS_DEVICE_XPASS)
             {
                 IntPtr pConfigData_BEPlus = Marshal.AllocHGlobal(Marshal.SizeOf(m_ConfigBEPlus));
-                Int32 ret = BSSDK.BS_ReadConfigUDP(m_Handle, m_DeviceAddr[0], m_DeviceID[0], 80, ref imageLen, pConfigData_BEPlus);
+                Int32 ret = BSSDK.BS_ReadConfigUDP(m_Handle, m_DeviceAddr[0], m_DeviceID[0], (int)BSSDK.BS_PARAM.BP_CONFIG, ref paramLen, pConfigData_BEPlus);
                 if (ret != BSSDK.BS_SDK_SUCCESS)
                 {
                     MessageBox.Show("Cannot read the configuration", "Error");
@@ -275,14 +275,14 @@ namespace BelreRix
 
         public void Sincronizar_Logs()
         {
-            int imageLen = 0;
+            int paramLen = 0;
 
             // This is the same configuration read as in Sincronizar_Usuarios, done again so this
             // method can run on its own.
             if (m_DeviceType[0] == BSSDK.BS_DEVICE_BIOENTRY_PLUS || m_DeviceType[0] == BSSDK.BS_DEVICE_XPASS)
             {
                 IntPtr pConfigData_BEPlus = Marshal.AllocHGlobal(Marshal.SizeOf(m_ConfigBEPlus));
-                Int32 ret = BSSDK.BS_ReadConfigUDP(m_Handle, m_DeviceAddr[0], m_DeviceID[0], 80, ref imageLen, pConfigData_BEPlus);
+                Int32 ret = BSSDK.BS_ReadConfigUDP(m_Handle, m_DeviceAddr[0], m_DeviceID[0], (int)BSSDK.BS_PARAM.BP_CONFIG, ref paramLen, pConfigData_BEPlus);
                 if (ret != BSSDK.BS_SDK_SUCCESS)
                 {
                     MessageBox.Show("Cannot read the configuration 2", "Error");
@@ -596,12 +596,12 @@ namespace BelreRix
                 
                 // The device arrays are filled again before entry 0 is used.
                 Buscar_Dispositivos();
-                int imageLen = 0;
+                int paramLen = 0;
 
                 if (m_DeviceType[0] == BSSDK.BS_DEVICE_BIOENTRY_PLUS || m_DeviceType[0] == BSSDK.BS_DEVICE_XPASS)
                 {
                     IntPtr pConfigData_BEPlus = Marshal.AllocHGlobal(Marshal.SizeOf(m_ConfigBEPlus));
-                    Int32 ret = BSSDK.BS_ReadConfigUDP(m_Handle, m_DeviceAddr[0], m_DeviceID[0], 80, ref imageLen, pConfigData_BEPlus);
+                    Int32 ret = BSSDK.BS_ReadConfigUDP(m_Handle, m_DeviceAddr[0], m_DeviceID[0], (int)BSSDK.BS_PARAM.BP_CONFIG, ref paramLen, pConfigData_BEPlus);
                     if (ret != BSSDK.BS_SDK_SUCCESS)
                     {
                         MessageBox.Show("Cannot read the configuration", "Error");
@@ -636,8 +636,6 @@ namespace BelreRix
 
                     UInt32 userID = idenviado;
 
-                    byte[] Huella = new byte[384];
-                    Huella = huella;
 
 
                     UInt16 numOfFinger = NUMBER_OF_FINGERS;
@@ -669,7 +667,7 @@ namespace BelreRix
 
                     // With numOfFinger set to 1, only entry 0 gets the computed sum. Entry 1
                     // receives chv, which is always 0 here.
-                    beUserHdr.fingerChecksum[0] = (UInt16)cus;
+                    beUserHdr.fingerChecksum[0] = cus;
                     beUserHdr.fingerChecksum[1] = (UInt16)chv;
                     // Password
                     beUserHdr.password = new byte[17];
