@@ -319,7 +319,7 @@ Namespace Oracle.ManagedDataAccess.Client
         Friend Sub New(inner As DbParameterCollection)
             _inner = inner
         End Sub
-        Private Shared Function U(value As Object) As Object
+        Private Shared Function Unwrap(value As Object) As Object
             Return If(TypeOf value Is OracleParameter, DirectCast(value, OracleParameter).Inner, value)
         End Function
 
@@ -334,7 +334,7 @@ Namespace Oracle.ManagedDataAccess.Client
             End Get
         End Property
         Public Overrides Function Add(value As Object) As Integer
-            Return _inner.Add(U(value))
+            Return _inner.Add(Unwrap(value))
         End Function
         Public Overrides Sub AddRange(values As Array)
             For Each v In values
@@ -345,7 +345,7 @@ Namespace Oracle.ManagedDataAccess.Client
             _inner.Clear()
         End Sub
         Public Overrides Function Contains(value As Object) As Boolean
-            Return _inner.Contains(U(value))
+            Return _inner.Contains(Unwrap(value))
         End Function
         Public Overrides Function Contains(value As String) As Boolean
             Return _inner.Contains(value)
@@ -357,16 +357,16 @@ Namespace Oracle.ManagedDataAccess.Client
             Return _inner.GetEnumerator()
         End Function
         Public Overrides Function IndexOf(value As Object) As Integer
-            Return _inner.IndexOf(U(value))
+            Return _inner.IndexOf(Unwrap(value))
         End Function
         Public Overrides Function IndexOf(parameterName As String) As Integer
             Return _inner.IndexOf(parameterName)
         End Function
         Public Overrides Sub Insert(index As Integer, value As Object)
-            _inner.Insert(index, U(value))
+            _inner.Insert(index, Unwrap(value))
         End Sub
         Public Overrides Sub Remove(value As Object)
-            _inner.Remove(U(value))
+            _inner.Remove(Unwrap(value))
         End Sub
         Public Overrides Sub RemoveAt(index As Integer)
             _inner.RemoveAt(index)
@@ -381,10 +381,10 @@ Namespace Oracle.ManagedDataAccess.Client
             Return _inner(parameterName)
         End Function
         Protected Overrides Sub SetParameter(index As Integer, value As DbParameter)
-            _inner(index) = DirectCast(U(value), DbParameter)
+            _inner(index) = DirectCast(Unwrap(value), DbParameter)
         End Sub
         Protected Overrides Sub SetParameter(parameterName As String, value As DbParameter)
-            _inner(parameterName) = DirectCast(U(value), DbParameter)
+            _inner(parameterName) = DirectCast(Unwrap(value), DbParameter)
         End Sub
     End Class
 
