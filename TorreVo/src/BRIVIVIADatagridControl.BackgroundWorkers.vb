@@ -144,11 +144,11 @@ Partial Class BRIVIVIADatagridControl
 
     End Sub
 
-    Private Sub dtgControl_ComboBox_SelectedI(sender As Object, e As EventArgs) Handles dtgControl.ComboBox_SelectedIndexChanged
+    Private Sub dtgControl_ComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles dtgControl.ComboBox_SelectedIndexChanged
         RaiseEvent ComboBox_SelectedIndexChanged(sender, e)
     End Sub
 
-    Private Sub dtgControl_ComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles dtgControl.ComboBox_SelectedItemValueChange
+    Private Sub dtgControl_ComboBox_SelectedItemValueChange(sender As Object, e As EventArgs) Handles dtgControl.ComboBox_SelectedItemValueChange
         RaiseEvent ComboBox_SelectedItemValue(sender, e)
     End Sub
 
@@ -245,9 +245,7 @@ Partial Class BRIVIVIADatagridControl
         Try
 
             If (control.InvokeRequired) Then
-                ' SetNavegationCallback is reused because its signature takes the same single
-                ' BRIVIVIADatagridControl argument.
-                Dim d As New SetNavegationCallback(AddressOf SetDatagridSoloLectura)
+                Dim d As New SetDatagridSoloLecturaCallback(AddressOf SetDatagridSoloLectura)
                 Me.Invoke(d, New Object() {control})
             Else
                 DataGridSoloLectura(True, False)
@@ -441,7 +439,7 @@ Partial Class BRIVIVIADatagridControl
             Application.DoEvents()
 
             'Inicializa el Layout para crear la grafica
-            Initiallizelayout()
+            InitializeLayout()
 
             ' Grouping is set up only when the data source is not being reinitialized or before
             ' the first completed load. Otherwise the plain grid is shown.
@@ -483,7 +481,7 @@ Partial Class BRIVIVIADatagridControl
     ''' <summary>
     ''' Inicializa el Layout para crear la grafica
     ''' </summary>
-    Private Sub Initiallizelayout()
+    Private Sub InitializeLayout()
         Dim strColumna As String
         Try
             ' This runs only while WorkerCompleted is False. The list-path completion sets it True
@@ -639,7 +637,7 @@ Partial Class BRIVIVIADatagridControl
             Application.DoEvents()
 
             'Inicializar los datos de la presentación para grafica
-            Initiallizelayout()
+            InitializeLayout()
 
             If _InitializeDatasource = False Or WorkerCompleted = False Then
                 If DatosAgrupados() Then

@@ -12,8 +12,8 @@ Partial Public Class BRIVIVIADatagridControl
         Dim row As DatagridControlDataSet.columnasagrupamientoRow
         Dim index As Integer
         Dim itemIterator As ListViewGroup
-        Dim item1 As ListViewItem
-        Dim item0 As ListViewItem
+        Dim filaRecuento As ListViewItem
+        Dim filaSumas As ListViewItem
         Dim listtemp As Windows.Forms.ListView
         Dim ColumnasVisibles() As DatagridControlDataSet.ColumnasRow
 
@@ -26,8 +26,8 @@ Partial Public Class BRIVIVIADatagridControl
             ' Nothing is built unless at least one column was chosen for totals.
             If dsDatagridControl.columnasagrupamiento.Count > 0 Then
                 ColumnasVisibles = dsDatagridControl.Columnas.Select("VisibleVerColumnasChecked = 1")
-                item1 = Nothing
-                item0 = Nothing
+                filaRecuento = Nothing
+                filaSumas = Nothing
                 Dim totalColumna As Decimal = 0
                 Dim dispTextTotal As String = ""
                 Dim subitem1 As System.Windows.Forms.ListViewItem.ListViewSubItem = Nothing
@@ -56,16 +56,16 @@ Partial Public Class BRIVIVIADatagridControl
                         ' The count is taken after the cleanup, so "Total: N" counts data rows
                         ' only. For example, 3 data rows and 2 old totals rows give "Total: 3".
                         cantidadregistrosGrupo = itemIterator.Items.Count
-                        item1 = New ListViewItem("Total: " & cantidadregistrosGrupo)
-                        item1.UseItemStyleForSubItems = False
-                        item1.Font = New Font("ARIAL", numSizeFont, System.Drawing.FontStyle.Bold)
-                        item1.ForeColor = Color.Maroon
-                        item1.BackColor = Color.LightGray
-                        item1.Group = itemIterator
+                        filaRecuento = New ListViewItem("Total: " & cantidadregistrosGrupo)
+                        filaRecuento.UseItemStyleForSubItems = False
+                        filaRecuento.Font = New Font("ARIAL", numSizeFont, System.Drawing.FontStyle.Bold)
+                        filaRecuento.ForeColor = Color.Maroon
+                        filaRecuento.BackColor = Color.LightGray
+                        filaRecuento.Group = itemIterator
                         ' A Nothing Tag is the only mark that tells a totals row from a data row.
                         ' The cleanup loop above and the sums below both depend on it, so a data
                         ' row with a Nothing Tag would be deleted and never summed.
-                        item1.Tag = Nothing 'Es un elemento creado por código como totalizador y no debe ser tomado en otros procesos
+                        filaRecuento.Tag = Nothing 'Es un elemento creado por código como totalizador y no debe ser tomado en otros procesos
                         ' Index 0 of ColumnasVisibles is the item text, so subitems start at 1.
                         ' These cells only line up with ListView2 if its columns follow the same
                         ' order as the visible Columnas rows.
@@ -76,17 +76,17 @@ Partial Public Class BRIVIVIADatagridControl
 
                             subitem1.BackColor = Color.LightGray
                             subitem1.Tag = TorreVo.Controls.BRIVIVIABoolean.Null
-                            item1.SubItems.Add(subitem1)
+                            filaRecuento.SubItems.Add(subitem1)
                         Next
-                        listtemp.Items.Add(item1)
+                        listtemp.Items.Add(filaRecuento)
 
-                        item0 = New ListViewItem("Total: " & itemIterator.Header)
-                        item0.UseItemStyleForSubItems = False
-                        item0.BackColor = ColorFondoTotal
-                        item0.Font = New Font("ARIAL", numSizeFont, System.Drawing.FontStyle.Underline)
-                        item0.ForeColor = Color.White
-                        item0.Group = itemIterator
-                        item0.Tag = Nothing 'Es un elemento creado por código como totalizador y no debe ser tomado en otros procesos
+                        filaSumas = New ListViewItem("Total: " & itemIterator.Header)
+                        filaSumas.UseItemStyleForSubItems = False
+                        filaSumas.BackColor = ColorFondoTotal
+                        filaSumas.Font = New Font("ARIAL", numSizeFont, System.Drawing.FontStyle.Underline)
+                        filaSumas.ForeColor = Color.White
+                        filaSumas.Group = itemIterator
+                        filaSumas.Tag = Nothing 'Es un elemento creado por código como totalizador y no debe ser tomado en otros procesos
                         For index = 1 To ColumnasVisibles.Length - 1
                             subitem1 = New ListViewItem.ListViewSubItem
                             subitem1.Name = ColumnasVisibles(index).nombre
@@ -95,15 +95,15 @@ Partial Public Class BRIVIVIADatagridControl
                             subitem1.BackColor = ColorFondoTotal
                             subitem1.ForeColor = Color.White
                             subitem1.Tag = TorreVo.Controls.BRIVIVIABoolean.Null
-                            item0.SubItems.Add(subitem1)
+                            filaSumas.SubItems.Add(subitem1)
                         Next
 
                         totalfound = False
 
-                        For Each Name1 As DatagridControlDataSet.columnasagrupamientoRow In dsDatagridControl.columnasagrupamiento
+                        For Each columnaTotal As DatagridControlDataSet.columnasagrupamientoRow In dsDatagridControl.columnasagrupamiento
 
                             totalfound = False
-                            drs = dsDatagridControl.Columnas.Select("nombre = '" & Name1.nombre & "'")
+                            drs = dsDatagridControl.Columnas.Select("nombre = '" & columnaTotal.nombre & "'")
 
                             totalColumna = 0
                             cantidadregistrosGrupo = itemIterator.Items.Count - 2
@@ -115,8 +115,8 @@ Partial Public Class BRIVIVIADatagridControl
                                     ' group's item count minus two, and the remaining rows are not
                                     ' read. For example, cells 10, 20.5 and 3 give 33.5, while a
                                     ' text column in a group of 7 items shows 5.
-                                    If IsNumeric(itemIterator.Items(index).SubItems(ListView2.Columns(Name1.nombre).Index).Text) Then
-                                        totalColumna += CDec(itemIterator.Items(index).SubItems(ListView2.Columns(Name1.nombre).Index).Text)
+                                    If IsNumeric(itemIterator.Items(index).SubItems(ListView2.Columns(columnaTotal.nombre).Index).Text) Then
+                                        totalColumna += CDec(itemIterator.Items(index).SubItems(ListView2.Columns(columnaTotal.nombre).Index).Text)
                                     Else
                                         cantidadregistrosGrupo = itemIterator.Items.Count - 2
                                         totalColumna = cantidadregistrosGrupo
@@ -129,21 +129,21 @@ Partial Public Class BRIVIVIADatagridControl
 
                             ' A totals column that is the first visible column has no subitem, so
                             ' its sum goes into the item text.
-                            If ColumnasVisibles(0).nombre = Name1.nombre Then
-                                item0.ForeColor = ColorLetraTotal
-                                item0.Text = totalColumna
+                            If ColumnasVisibles(0).nombre = columnaTotal.nombre Then
+                                filaSumas.ForeColor = ColorLetraTotal
+                                filaSumas.Text = totalColumna
                             Else
                                 ' The subitem is looked up by the Name given above. A totals
                                 ' column that is not among the visible columns yields Nothing
                                 ' here, and the assignment below throws.
-                                subitem1 = item0.SubItems(Name1.nombre)
+                                subitem1 = filaSumas.SubItems(columnaTotal.nombre)
                                 subitem1.Text = totalColumna
                                 subitem1.ForeColor = ColorLetraTotal
                                 subitem1.Font = New Font("ARIAL", numSizeFont, System.Drawing.FontStyle.Underline)
                             End If
 
                         Next
-                        listtemp.Items.Add(item0)
+                        listtemp.Items.Add(filaSumas)
                     End If
                 Next
 

@@ -445,8 +445,8 @@ Partial Public Class BRIVIVIADatagridControl
             Throw ex
         End Try
     End Sub
-    Private Sub _ConsultarDatos(dtgControl As BRIVIVIADatagridControl)
-        RaiseEvent BRIVIVIAConsultarDatos(dtgControl)
+    Private Sub _ConsultarDatos(control As BRIVIVIADatagridControl)
+        RaiseEvent BRIVIVIAConsultarDatos(control)
     End Sub
 
     Private Sub _EliminarFila(Row As DataRow, CurrentCell As DataGridViewCell)
@@ -490,7 +490,7 @@ Partial Public Class BRIVIVIADatagridControl
     '*******************************************************************************************
     '                       BOTÓN AGREGAR (PARA ADICIONAR FILAS DEL DATAGRID)
     '*******************************************************************************************
-    Private Sub btnAgergar_Click(sender As Object, e As EventArgs) Handles btnAgregar.Click
+    Private Sub btnAgregar_Click(sender As Object, e As EventArgs) Handles btnAgregar.Click
         Try
             Try
                 ' ESTABLECER FOCO

@@ -206,27 +206,27 @@ Partial Public Class BRIVIVIADatagridControl
                   ''Se confirma el cambio con EndEdit
                   bsDatagridControl.EndEdit()
                   Row = Me.BRIVIVIACurrentRow()
-                  Dim FilaActual As Integer = 0
+                  Dim indiceColumna As Integer = 0
 
                   ' After AddNew the grid's current cell is on the new row. These indices locate
                   ' that row.
                   Dim ColumnaActual As Integer = dtgControl.CurrentCell.ColumnIndex
                   Dim FilaAgregada As Integer = dtgControl.CurrentCell.RowIndex
                   Dim FilaOCell As Boolean = True
-                  Dim F As DataGridViewCell = Nothing
+                  Dim celda As DataGridViewCell = Nothing
 
                   ''Se buscan todas las columnas visibles
                   While True
-                     F = dtgControl.Rows(FilaAgregada).Cells(FilaActual)
-                     If F.Visible Then
+                     celda = dtgControl.Rows(FilaAgregada).Cells(indiceColumna)
+                     If celda.Visible Then
                         ''Autoincrementa tiene que ser invisible
                         ''Se fija el indicador de la celda Actual de la grilla a la fila que se agrego
-                        dtgControl.CurrentCell = F
+                        dtgControl.CurrentCell = celda
                         Exit While
                      End If
-                     FilaActual = FilaActual + 1
+                     indiceColumna = indiceColumna + 1
                   End While
-                  dtgControl.CurrentCell = F
+                  dtgControl.CurrentCell = celda
                   ''Se pone la tabla en modo Edicion, de esta forma quedan todas las celdas editables
                   EditarRegistroEstilo()
 
