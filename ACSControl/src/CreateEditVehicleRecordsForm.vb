@@ -504,14 +504,14 @@ Public Class CreateEditVehicleRecordsForm
         End Try
     End Sub
 
-    Sub ImprimirEtiquetaFT01(ByRef VisitVo1 As TREC_VEHICLE_RECORDS)
+    Sub ImprimirEtiquetaFT01(ByRef VehicleRecord As TREC_VEHICLE_RECORDS)
         Try
             ' Horizontal is used unless Vertical is checked, and Load checks RbtnHorizontal by
             ' default.
             If RbtnVertical.Checked Then
-                ImprimirEtiquetaFT01_Vertical(VisitVo1)
+                ImprimirEtiquetaFT01_Vertical(VehicleRecord)
             Else
-                ImprimirEtiquetaFT01_Horizontal(VisitVo1)
+                ImprimirEtiquetaFT01_Horizontal(VehicleRecord)
             End If
 
         Catch ex As Exception
@@ -581,15 +581,15 @@ Public Class CreateEditVehicleRecordsForm
 
     Private Sub BtnNewVehicle_Click(sender As Object, e As EventArgs) Handles BtnVehicle.Click
         Try
-            Dim escbicicleta As String = "Y"
+            Dim ShowAsDialog As String = "Y"
             If actionVehicle = Util.Action.Create Then
-                Dim f As New CreateEditVehiclesForm(References.ctx, Util.Action.Create, TxtVehicle.Text, escbicicleta)
-                Dim tmpUsr = f.ShowDialog()
+                Dim f As New CreateEditVehiclesForm(References.ctx, Util.Action.Create, TxtVehicle.Text, ShowAsDialog)
+                Dim Vehicle = f.ShowDialog()
                 ' ShowDialog on this form returns the vehicle. The result is used only when it is
                 ' not Nothing and the dialog ended with OK.
-                If Not tmpUsr Is Nothing AndAlso f.DialogResult = DialogResult.OK Then
+                If Not Vehicle Is Nothing AndAlso f.DialogResult = DialogResult.OK Then
                     TxtVehicle.BackColor = Color.PaleGoldenrod
-                    TxtVehicle.Text = tmpUsr.VHC_NAME
+                    TxtVehicle.Text = Vehicle.VHC_NAME
                     ' This stops the reload below from writing the stored record's vehicle code
                     ' over the new one.
                     FlatVehicle = False
@@ -598,10 +598,10 @@ Public Class CreateEditVehicleRecordsForm
                     StartWorker1_Vehicle()
                 End If
             Else
-                Dim f As New CreateEditVehiclesForm(References.ctx, Util.Action.Edit, TxtVehicle.Text, escbicicleta)
-                Dim tmpUsr = f.ShowDialog()
-                If Not tmpUsr Is Nothing AndAlso f.DialogResult = DialogResult.OK Then
-                    TxtVehicle.Text = tmpUsr.VHC_NAME
+                Dim f As New CreateEditVehiclesForm(References.ctx, Util.Action.Edit, TxtVehicle.Text, ShowAsDialog)
+                Dim Vehicle = f.ShowDialog()
+                If Not Vehicle Is Nothing AndAlso f.DialogResult = DialogResult.OK Then
+                    TxtVehicle.Text = Vehicle.VHC_NAME
                     StartWorker1_Vehicle()
                 End If
             End If

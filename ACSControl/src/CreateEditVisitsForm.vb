@@ -7,7 +7,7 @@ Imports MetroFramework
 Public Class CreateEditVisitsForm
 
 #Region "Declarations"
-    Dim ServiceSecure As SecurityContext
+    Dim CallerSecurityContext As SecurityContext
     Private Context As AcsContext
     Dim action As Util.Action
     Dim Key As Int64
@@ -69,7 +69,7 @@ Public Class CreateEditVisitsForm
 
     ''' <summary>
     ''' Key is only used when action is not Create. The parameterless constructor leaves
-    ''' ServiceSecure empty and always creates.
+    ''' CallerSecurityContext empty and always creates.
     ''' </summary>
     Public Sub New(ByRef ctx As SecurityContext, ByVal action As Util.Action, Optional ByVal Key As Int64 = 0)
         Try
@@ -79,7 +79,7 @@ Public Class CreateEditVisitsForm
             ' Add any initialization after the InitializeComponent() call.
             Me.action = action
             Me.Key = Key
-            Me.ServiceSecure = ctx 'acceso paginas
+            Me.CallerSecurityContext = ctx 'acceso paginas
             Context = New AcsContext
             Me.TmtnVisitsDao = New TmtnVisitsDao(Context)
             Me.TmtnEmployeesDao = New TmtnEmployeesDao(Context)

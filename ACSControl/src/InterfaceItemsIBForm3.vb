@@ -16,7 +16,7 @@ Public Class InterfaceItemsIBForm3
     Private textoErrorLog As String = String.Empty
     Private bad As Boolean = False
     Private drList As List(Of VMTN_PERSON_EMPLOYEE_VO1)
-    Private ValidationFailure As New List(Of ValidationMessage)()
+    Private ValidationMessages As New List(Of ValidationMessage)()
     Private ValidatorResult As String = ""
 
     ''' <summary>
@@ -85,12 +85,12 @@ Public Class InterfaceItemsIBForm3
         Me.TmtnRolesDao = New TmtnRolesDao(Context)
     End Sub
 
-    Private Sub ExecuteSqlLoader()
+    Private Sub ValidateAndSaveRows()
         Try
             Dim cont As Long = 1
             ' Cleared on each run. RunWorkerCompleted decides between the error grid and the data
             ' grid only from this count.
-            ValidationFailure.Clear()
+            ValidationMessages.Clear()
 
             ' The lookup lists are loaded once, before the loop. Every row is validated against
             ' the same data.
@@ -105,7 +105,7 @@ Public Class InterfaceItemsIBForm3
 
             For Each item In drList
                 Dim Validator = New ValidatorPersonEmployee(Cities, Department, Branches, Groups, Roles, Employees)
-                Dim result As IList(Of FluentValidation.Results.ValidationFailure) = Validator.validator(item, Cities, Department, Branches, Groups, Roles, Employees)
+                Dim result As IList(Of ValidationFailure) = Validator.validator(item, Cities, Department, Branches, Groups, Roles, Employees)
                 For Each obj In result
                     Dim ErrorEntry = New ValidationMessage()
                     ' cont counts every row from 1, whether or not it has errors, so Line is the
@@ -116,14 +116,14 @@ Public Class InterfaceItemsIBForm3
                     ' A missing attempted value is shown as the text "null" rather than a blank
                     ' cell.
                     ErrorEntry.attemptedValue = IIf(obj.AttemptedValue Is Nothing, "null", obj.AttemptedValue)
-                    ValidationFailure.Add(ErrorEntry)
+                    ValidationMessages.Add(ErrorEntry)
                 Next
                 cont = cont + 1
             Next
 
             ' Nothing is added or changed unless every row passed validation. One error on any
             ' line leaves the whole list unwritten and switches the screen to the error grid.
-            If ValidationFailure.Count <= 0 Then
+            If ValidationMessages.Count <= 0 Then
 
                 ' Each new row takes the value read last and reads the next one from the sequence,
                 ' so the sequence stays ahead of every id given here. Rows that update an existing
@@ -131,9 +131,9 @@ Public Class InterfaceItemsIBForm3
                 Dim SeqPerson = Util.GetSequence("TMTN_PERSONS_SEQ", Context)
                 Dim SeqEmployees = Util.GetSequence("TMTN_EMPLOYEES_SEQ", Context)
 
-                For Each Person As VMTN_PERSON_EMPLOYEE_VO1 In drList
+                For Each Row As VMTN_PERSON_EMPLOYEE_VO1 In drList
 
-                    Dim PersonVal As TMTN_PERSONS = TmtnPersonsDao.GetByUid(Person.PER_UID, Nothing)
+                    Dim PersonVal As TMTN_PERSONS = TmtnPersonsDao.GetByUid(Row.PER_UID, Nothing)
 
                     Dim PerId As Long = 0
 
@@ -141,18 +141,18 @@ Public Class InterfaceItemsIBForm3
                     ' raises PER_VERSION by one. A new person starts at version 1.
                     If PersonVal Is Nothing Then
                         Me.Person = New TMTN_PERSONS
-                        Me.Person.PER_UID = Person.PER_UID
-                        Me.Person.PER_FIRST_NAME = Person.PER_FIRST_NAME
-                        Me.Person.PER_LAST_NAME = Person.PER_LAST_NAME
-                        Me.Person.PER_UID_TYPE_ID = Person.PER_UID_TYPE_ID
-                        Me.Person.PER_ADDRESS = Person.PER_ADDRESS
-                        Me.Person.PER_GENDER_ID = Person.PER_GENDER_ID
-                        Me.Person.PER_PHONE = Person.PER_PHONE
-                        Me.Person.PER_CITY_ID = Person.PER_CITY_ID
-                        Me.Person.PER_ENABLED = Person.PER_ENABLED
+                        Me.Person.PER_UID = Row.PER_UID
+                        Me.Person.PER_FIRST_NAME = Row.PER_FIRST_NAME
+                        Me.Person.PER_LAST_NAME = Row.PER_LAST_NAME
+                        Me.Person.PER_UID_TYPE_ID = Row.PER_UID_TYPE_ID
+                        Me.Person.PER_ADDRESS = Row.PER_ADDRESS
+                        Me.Person.PER_GENDER_ID = Row.PER_GENDER_ID
+                        Me.Person.PER_PHONE = Row.PER_PHONE
+                        Me.Person.PER_CITY_ID = Row.PER_CITY_ID
+                        Me.Person.PER_ENABLED = Row.PER_ENABLED
                         ' The full name is first and last name joined by one space, e.g. "A" and
                         ' "B" give "A B".
-                        Me.Person.PER_NAME = Person.PER_FIRST_NAME & " " & Person.PER_LAST_NAME
+                        Me.Person.PER_NAME = Row.PER_FIRST_NAME & " " & Row.PER_LAST_NAME
                         Me.Person.PER_CREATED_BY = ctx.UserName
                         Me.Person.PER_CREATED_ON = DateTime.Now
                         Me.Person.PER_MODIFIED_BY = ctx.UserName
@@ -169,16 +169,16 @@ Public Class InterfaceItemsIBForm3
                         Context.TMTN_PERSONS.Add(Me.Person)
                     Else
 
-                        PersonVal.PER_UID = Person.PER_UID
-                        PersonVal.PER_FIRST_NAME = Person.PER_FIRST_NAME
-                        PersonVal.PER_LAST_NAME = Person.PER_LAST_NAME
-                        PersonVal.PER_UID_TYPE_ID = Person.PER_UID_TYPE_ID
-                        PersonVal.PER_ADDRESS = Person.PER_ADDRESS
-                        PersonVal.PER_GENDER_ID = Person.PER_GENDER_ID
-                        PersonVal.PER_PHONE = Person.PER_PHONE
-                        PersonVal.PER_CITY_ID = Person.PER_CITY_ID
-                        PersonVal.PER_ENABLED = Person.PER_ENABLED
-                        PersonVal.PER_NAME = Person.PER_FIRST_NAME & " " & Person.PER_LAST_NAME
+                        PersonVal.PER_UID = Row.PER_UID
+                        PersonVal.PER_FIRST_NAME = Row.PER_FIRST_NAME
+                        PersonVal.PER_LAST_NAME = Row.PER_LAST_NAME
+                        PersonVal.PER_UID_TYPE_ID = Row.PER_UID_TYPE_ID
+                        PersonVal.PER_ADDRESS = Row.PER_ADDRESS
+                        PersonVal.PER_GENDER_ID = Row.PER_GENDER_ID
+                        PersonVal.PER_PHONE = Row.PER_PHONE
+                        PersonVal.PER_CITY_ID = Row.PER_CITY_ID
+                        PersonVal.PER_ENABLED = Row.PER_ENABLED
+                        PersonVal.PER_NAME = Row.PER_FIRST_NAME & " " & Row.PER_LAST_NAME
                         PersonVal.PER_MODIFIED_BY = ctx.UserName
                         PersonVal.PER_MODIFIED_ON = DateTime.Now
                         PersonVal.PER_VERSION = PersonVal.PER_VERSION + 1
@@ -192,17 +192,17 @@ Public Class InterfaceItemsIBForm3
                     If EmployeeVal Is Nothing Then
                         Me.Employee = New TMTN_EMPLOYEES
                         Employee.EMP_PERSON_ID = PerId
-                        Employee.EMP_BRANCH_ID = Person.EMP_BRANCH_ID
-                        Employee.EMP_GROUP_ID = Person.EMP_GROUP_ID
-                        Employee.EMP_PHONE = Person.EMP_PHONE
-                        Employee.EMP_SALARY = Person.EMP_SALARY
-                        Employee.EMP_ROLE_ID = Person.EMP_ROLE_ID
-                        Employee.EMP_EMAIL = Person.EMP_EMAIL
-                        Employee.EMP_REPORT_TO = Person.EMP_REPORT_TO
-                        Employee.EMP_DEPARTMENT_ID = Person.EMP_DEPARTMENT_ID
-                        Employee.EMP_BIRTH_DATE = Person.EMP_BIRTH_DATE
-                        Employee.EMP_HIRE_DATE = Person.EMP_HIRE_DATE
-                        Employee.EMP_ENABLED = Person.EMP_ENABLED
+                        Employee.EMP_BRANCH_ID = Row.EMP_BRANCH_ID
+                        Employee.EMP_GROUP_ID = Row.EMP_GROUP_ID
+                        Employee.EMP_PHONE = Row.EMP_PHONE
+                        Employee.EMP_SALARY = Row.EMP_SALARY
+                        Employee.EMP_ROLE_ID = Row.EMP_ROLE_ID
+                        Employee.EMP_EMAIL = Row.EMP_EMAIL
+                        Employee.EMP_REPORT_TO = Row.EMP_REPORT_TO
+                        Employee.EMP_DEPARTMENT_ID = Row.EMP_DEPARTMENT_ID
+                        Employee.EMP_BIRTH_DATE = Row.EMP_BIRTH_DATE
+                        Employee.EMP_HIRE_DATE = Row.EMP_HIRE_DATE
+                        Employee.EMP_ENABLED = Row.EMP_ENABLED
                         Employee.EMP_CREATED_BY = ctx.UserName
                         Employee.EMP_CREATED_ON = Now
                         Employee.EMP_MODIFIED_BY = ctx.UserName
@@ -214,17 +214,17 @@ Public Class InterfaceItemsIBForm3
                         SeqEmployees = Util.GetSequence("TMTN_EMPLOYEES_SEQ", Context)
                         Context.TMTN_EMPLOYEES.Add(Me.Employee)
                     Else
-                        EmployeeVal.EMP_BRANCH_ID = Person.EMP_BRANCH_ID
-                        EmployeeVal.EMP_GROUP_ID = Person.EMP_GROUP_ID
-                        EmployeeVal.EMP_PHONE = Person.EMP_PHONE
-                        EmployeeVal.EMP_SALARY = Person.EMP_SALARY
-                        EmployeeVal.EMP_ROLE_ID = Person.EMP_ROLE_ID
-                        EmployeeVal.EMP_EMAIL = Person.EMP_EMAIL
-                        EmployeeVal.EMP_REPORT_TO = Person.EMP_REPORT_TO
-                        EmployeeVal.EMP_DEPARTMENT_ID = Person.EMP_DEPARTMENT_ID
-                        EmployeeVal.EMP_BIRTH_DATE = Person.EMP_BIRTH_DATE
-                        EmployeeVal.EMP_HIRE_DATE = Person.EMP_HIRE_DATE
-                        EmployeeVal.EMP_ENABLED = Person.EMP_ENABLED
+                        EmployeeVal.EMP_BRANCH_ID = Row.EMP_BRANCH_ID
+                        EmployeeVal.EMP_GROUP_ID = Row.EMP_GROUP_ID
+                        EmployeeVal.EMP_PHONE = Row.EMP_PHONE
+                        EmployeeVal.EMP_SALARY = Row.EMP_SALARY
+                        EmployeeVal.EMP_ROLE_ID = Row.EMP_ROLE_ID
+                        EmployeeVal.EMP_EMAIL = Row.EMP_EMAIL
+                        EmployeeVal.EMP_REPORT_TO = Row.EMP_REPORT_TO
+                        EmployeeVal.EMP_DEPARTMENT_ID = Row.EMP_DEPARTMENT_ID
+                        EmployeeVal.EMP_BIRTH_DATE = Row.EMP_BIRTH_DATE
+                        EmployeeVal.EMP_HIRE_DATE = Row.EMP_HIRE_DATE
+                        EmployeeVal.EMP_ENABLED = Row.EMP_ENABLED
                         EmployeeVal.EMP_CREATED_BY = ctx.UserName
                         EmployeeVal.EMP_CREATED_ON = Now
                         EmployeeVal.EMP_MODIFIED_BY = ctx.UserName
@@ -328,9 +328,9 @@ Public Class InterfaceItemsIBForm3
          Handles BackgroundWorker1.DoWork
 
         Try
-            ' ExecuteSqlLoader handles its own exceptions, so RunWorkerCompleted still runs and
-            ' picks a grid from ValidationFailure.
-            ExecuteSqlLoader()
+            ' ValidateAndSaveRows handles its own exceptions, so RunWorkerCompleted still runs and
+            ' picks a grid from ValidationMessages.
+            ValidateAndSaveRows()
         Catch
         End Try
     End Sub
@@ -344,9 +344,9 @@ Public Class InterfaceItemsIBForm3
 
             ' This runs on the thread that started the worker, which is the UI thread here, so the
             ' grid and message boxes can be used directly.
-            If ValidationFailure.Count > 0 Then
+            If ValidationMessages.Count > 0 Then
                 MsgBox("Archivo con errores, por favor verificar:", MsgBoxStyle.Critical)
-                DataGridView1.DataSource = ValidationFailure
+                DataGridView1.DataSource = ValidationMessages
                 ApplyCustomStyleDG1()
             ElseIf Not bad Then
                 ' The count covers every row in drList, both newly created and updated records.

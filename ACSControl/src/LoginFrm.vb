@@ -200,9 +200,9 @@ My.Resources.langFile)
 
                 ' If CIT_ID cannot convert to Long, the empty Catch keeps the previous branch
                 ' list.
-                Dim Level As Long = CType(CmbCities.SelectedValue, Long)
+                Dim CityId As Long = CType(CmbCities.SelectedValue, Long)
                 CmbBranches.DisplayMember = "BRC_NAME"
-                branches = Me.TmtnBranchesDao.GetList(Level)
+                branches = Me.TmtnBranchesDao.GetList(CityId)
                 CmbBranches.DataSource = branches
                 ' With no branch preselected, ActionForm rejects the login until the user picks
                 ' one. No ValueMember is set, so SelectedValue is the whole TMTN_BRANCHES item.
@@ -227,7 +227,7 @@ My.Resources.langFile)
 
     End Sub
 
-    Private Sub BtnLogin_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbCities.KeyUp, UsernameTextBox.KeyUp, PasswordTextBox.KeyUp, CmbBranches.KeyUp
+    Private Sub LoginInputs_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbCities.KeyUp, UsernameTextBox.KeyUp, PasswordTextBox.KeyUp, CmbBranches.KeyUp
         If e.KeyCode.Equals(Keys.Enter) Then
             ActionForm()
         End If

@@ -46,11 +46,11 @@ Public Class MainFrm
         End If
     End Sub
 
-    Dim v As Hashtable
-    Dim vx As Hashtable
+    Dim ChildKeysByParent As Hashtable
+    Dim MenuItemsByKey As Hashtable
     Private Sub Initialize()
-        v = New Hashtable
-        vx = New Hashtable
+        ChildKeysByParent = New Hashtable
+        MenuItemsByKey = New Hashtable
         ' Key "0" stands for the top level, so items without MIT_ROOT_ID hang there and no item
         ' may use 0 as its own MIT_ID, or it would become its own child. Children keep the order
         ' of References._menuItems.
@@ -62,11 +62,11 @@ Public Class MainFrm
             End If
             ' Hashtable.Add throws on a repeated MIT_ID; the error reaches the message box in
             ' MainFrm_Load and the menu is left unbuilt.
-            vx.Add(KEY, item)
-            If Not v.ContainsKey(ROOT) Then
-                v.Add(ROOT, New List(Of String))
+            MenuItemsByKey.Add(KEY, item)
+            If Not ChildKeysByParent.ContainsKey(ROOT) Then
+                ChildKeysByParent.Add(ROOT, New List(Of String))
             End If
-            v.Item(ROOT).Add(KEY)
+            ChildKeysByParent.Item(ROOT).Add(KEY)
         Next
         MenuStrip.Items.Clear()
         DepthSearch("0", MenuStrip.Items)
@@ -83,9 +83,9 @@ Public Class MainFrm
     End Sub
 
     Sub DepthSearch(ByVal Node As String, ByVal Items As ToolStripItemCollection)
-        If v.ContainsKey(Node) Then
-            For Each ITEM As String In v.Item(Node) 'CADA HIJO
-                Dim element = CType(vx.Item(ITEM), TMTN_MENU_ITEMS) 'CADENA BUSCADA 
+        If ChildKeysByParent.ContainsKey(Node) Then
+            For Each ITEM As String In ChildKeysByParent.Item(Node) 'CADA HIJO
+                Dim element = CType(MenuItemsByKey.Item(ITEM), TMTN_MENU_ITEMS) 'CADENA BUSCADA 
                 Dim itemType = element.TMTN_MENUITEM_TYPES.MIT_NAME
                 ' Types other than these two names are skipped together with their whole subtree.
                 If itemType = "ToolStripMenuItem" Then
@@ -114,25 +114,25 @@ Public Class MainFrm
 
     Private Sub ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim m As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim AsmName = CType(m.Tag, TMTN_MENU_ITEMS)
+        Dim MenuRecord = CType(m.Tag, TMTN_MENU_ITEMS)
 
-        If AsmName.MIT_OBJECT_NAME Is Nothing Then Return
+        If MenuRecord.MIT_OBJECT_NAME Is Nothing Then Return
 
-        If AsmName.MIT_ASSEMBLY_NAME IsNot Nothing Then
-            If File.Exists(AsmName.MIT_ASSEMBLY_NAME) Then
-                Dim asm As Assembly = Assembly.LoadFrom(AsmName.MIT_ASSEMBLY_NAME)
+        If MenuRecord.MIT_ASSEMBLY_NAME IsNot Nothing Then
+            If File.Exists(MenuRecord.MIT_ASSEMBLY_NAME) Then
+                Dim asm As Assembly = Assembly.LoadFrom(MenuRecord.MIT_ASSEMBLY_NAME)
                 ' The first Form subclass whose simple name matches is opened; it must have a
                 ' constructor taking the security context, or CreateInstance throws.
                 For Each tp As Type In asm.GetTypes()
-                    If tp.IsSubclassOf(GetType(Form)) AndAlso AsmName.MIT_OBJECT_NAME = tp.Name Then
+                    If tp.IsSubclassOf(GetType(Form)) AndAlso MenuRecord.MIT_OBJECT_NAME = tp.Name Then
                         Dim youForm = CType(Activator.CreateInstance(tp, New Object() {References.ctx}), Form)
-                        If AsmName.MIT_SHOWDIALOG = "Y" Then
+                        If MenuRecord.MIT_SHOWDIALOG = "Y" Then
                             youForm.ShowDialog()
                         Else
                             youForm.MdiParent = Me
                             youForm.Show()
                         End If
-                        AddHandler youForm.FormClosing, New FormClosingEventHandler(AddressOf Form2_FormClosing)
+                        AddHandler youForm.FormClosing, New FormClosingEventHandler(AddressOf EditForm_FormClosing)
                         Return
                     End If
                 Next
@@ -141,16 +141,16 @@ Public Class MainFrm
             ' The type is looked up as entry assembly name plus "." plus object name and built
             ' with its parameterless constructor; if it is not found, CreateInstance returns
             ' Nothing and the "not available" message follows.
-            Dim fullName As String = Assembly.GetEntryAssembly().GetName().Name & "." & AsmName.MIT_OBJECT_NAME
+            Dim fullName As String = Assembly.GetEntryAssembly().GetName().Name & "." & MenuRecord.MIT_OBJECT_NAME
             Dim dynamicFormByTitle As Form = CType(Assembly.GetEntryAssembly().CreateInstance(fullName), Form)
             If dynamicFormByTitle IsNot Nothing Then
-                If AsmName.MIT_SHOWDIALOG = "Y" Then
+                If MenuRecord.MIT_SHOWDIALOG = "Y" Then
                     dynamicFormByTitle.ShowDialog()
                 Else
                     dynamicFormByTitle.MdiParent = Me
                     dynamicFormByTitle.Show()
                 End If
-                AddHandler dynamicFormByTitle.FormClosing, New FormClosingEventHandler(AddressOf Form2_FormClosing)
+                AddHandler dynamicFormByTitle.FormClosing, New FormClosingEventHandler(AddressOf EditForm_FormClosing)
                 Return
             End If
         End If
@@ -158,7 +158,7 @@ Public Class MainFrm
         MsgBox("Opcion no disponible!")
     End Sub
 
-    Private Sub Form2_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
     End Sub
 
     Private Sub Authorized()

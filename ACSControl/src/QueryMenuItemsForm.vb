@@ -109,7 +109,7 @@ Public Class QueryMenuItemsForm
             ' The child joins the same MDI container as this form. If this form has no MdiParent,
             ' the child opens as a top-level window.
             create_menuItems.MdiParent = Me.MdiParent
-            AddHandler create_menuItems.FormClosing, AddressOf Form2_FormClosing
+            AddHandler create_menuItems.FormClosing, AddressOf EditForm_FormClosing
             create_menuItems.Show()
         Catch ex As Exception
             TorreVo.BRIVIVIAUtilidades.ShowError(ex.Message)
@@ -124,7 +124,7 @@ Public Class QueryMenuItemsForm
             create_menuItems.Show()
             ' The handler is attached after Show. It still runs on closing, because the form
             ' cannot close before this line.
-            AddHandler create_menuItems.FormClosing, AddressOf Form2_FormClosing
+            AddHandler create_menuItems.FormClosing, AddressOf EditForm_FormClosing
         Catch ex As Exception
             TorreVo.BRIVIVIAUtilidades.ShowError(ex.Message)
         End Try
@@ -156,7 +156,7 @@ Public Class QueryMenuItemsForm
         End Try
     End Sub
 
-    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(sender As Object, e As FormClosingEventArgs)
         ' The list reloads whenever an add or edit form closes, whether or not anything was saved.
         LoadDatos(True)
     End Sub

@@ -90,11 +90,11 @@ Public Class QueryRecordsForm
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
             Dim ListCities As New List(Of TMTN_CITIES)
-            Dim Cities As New TMTN_CITIES()
+            Dim AllCities As New TMTN_CITIES()
             ' Id 0 marks the "all" entry and is passed to the queries unchanged.
-            Cities.CIT_NAME = "Todas"
-            Cities.CIT_ID = 0
-            ListCities.Add(Cities)
+            AllCities.CIT_NAME = "Todas"
+            AllCities.CIT_ID = 0
+            ListCities.Add(AllCities)
             ListCities.AddRange(TmtnCitiesDao.GetList())
             ' Display and value members are set before DataSource, so SelectedIndexChanged sees a
             ' CIT_ID and the Long conversion in the handler works.
@@ -199,7 +199,7 @@ Public Class QueryRecordsForm
         End Try
     End Sub
 
-    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(sender As Object, e As FormClosingEventArgs)
         LoadDatos(True)
     End Sub
 
@@ -239,11 +239,11 @@ Public Class QueryRecordsForm
             If CmbCities.SelectedValue IsNot Nothing Then
                 Dim cityId As Long = CmbCities.SelectedValue
                 Dim ListBranches As New List(Of TMTN_BRANCHES)
-                Dim Branches As New TMTN_BRANCHES()
-                Branches.BRC_NAME = "Todas"
-                Branches.BRC_ID = 0
-                Branches.BRC_CITY_ID = 0
-                ListBranches.Add(Branches)
+                Dim AllBranches As New TMTN_BRANCHES()
+                AllBranches.BRC_NAME = "Todas"
+                AllBranches.BRC_ID = 0
+                AllBranches.BRC_CITY_ID = 0
+                ListBranches.Add(AllBranches)
                 ListBranches.AddRange(TmtnBranchesDao.GetList(cityId))
                 CmbBranches.DisplayMember = "BRC_NAME"
                 CmbBranches.ValueMember = "BRC_ID"

@@ -283,7 +283,7 @@ Handles BackgroundWorker1.RunWorkerCompleted
         End Try
     End Sub
 
-    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(sender As Object, e As FormClosingEventArgs)
         LoadDatos(True)
     End Sub
 

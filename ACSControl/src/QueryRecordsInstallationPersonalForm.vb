@@ -26,7 +26,7 @@ Public Class QueryRecordsInstallationPersonalForm
 
     End Sub
 
-    Private Sub QueryRecordsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub QueryRecordsInstallationPersonalForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Try
             BRIVIVIADatagridControl1.BRIVIVIABotonEliminar.Visible = False
@@ -203,7 +203,7 @@ Public Class QueryRecordsInstallationPersonalForm
 
     End Sub
 
-    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(sender As Object, e As FormClosingEventArgs)
         LoadDatos(True)
     End Sub
 

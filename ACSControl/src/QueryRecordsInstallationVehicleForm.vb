@@ -23,7 +23,7 @@ Public Class QueryRecordsInstallationVehicleForm : Implements CCLIDatagridContro
         SetResources()
     End Sub
 
-    Private Sub QueryVehicleRecordsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub QueryRecordsInstallationVehicleForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' Kept disabled while loading. LoadDatos turns it back on when it finishes, even on
             ' error.

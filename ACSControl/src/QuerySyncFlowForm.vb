@@ -100,7 +100,7 @@ Public Class QuerySyncFlowForm
             oForm.Show()
 
             ' Suscribirse al evento FormClosing
-            AddHandler oForm.FormClosing, AddressOf Form2_FormClosing
+            AddHandler oForm.FormClosing, AddressOf EditForm_FormClosing
 
 
         Catch ex As Exception
@@ -117,7 +117,7 @@ Public Class QuerySyncFlowForm
             oForm.Show()
 
             ' Suscribirse al evento FormClosing
-            AddHandler oForm.FormClosing, AddressOf Form2_FormClosing
+            AddHandler oForm.FormClosing, AddressOf EditForm_FormClosing
 
         Catch ex As Exception
             TorreVo.BRIVIVIAUtilidades.ShowError(ex.Message)
@@ -150,7 +150,7 @@ Public Class QuerySyncFlowForm
         End Try
     End Sub
 
-    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(sender As Object, e As FormClosingEventArgs)
         ' FormClosing also fires when the close is cancelled, so the grid reloads either way. True
         ' is passed to BRIVIVIAPaginacionRegistroInicial, as the search button does.
         LoadDatos(True)

@@ -328,7 +328,7 @@ Public Class QueryVehicleRecordsForm
             ' FormClosing fires whenever the child starts to close, so the list reloads each time.
             ' Show returns at once, so attaching the handler before or after Show both happen
             ' before the user can close it.
-            AddHandler Form.FormClosing, AddressOf Form2_FormClosing
+            AddHandler Form.FormClosing, AddressOf EditForm_FormClosing
             Form.Show()
         Catch ex As Exception
             BRIVIVIAUtilidades.ShowError(ex.Message)
@@ -340,7 +340,7 @@ Public Class QueryVehicleRecordsForm
             Dim Form As New CreateEditVehicleRecordsForm(ctx, ACSControl.Util.Action.Edit, Row("VRC_ID"))
             Form.MdiParent = Me.MdiParent
             Form.Show()
-            AddHandler Form.FormClosing, AddressOf Form2_FormClosing
+            AddHandler Form.FormClosing, AddressOf EditForm_FormClosing
         Catch ex As Exception
             BRIVIVIAUtilidades.ShowError(ex.Message)
         End Try
@@ -368,7 +368,7 @@ Public Class QueryVehicleRecordsForm
         End Try
     End Sub
 
-    Private Sub Form2_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         Try
             LoadDatos(True)
         Catch ex As Exception

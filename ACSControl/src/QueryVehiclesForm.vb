@@ -263,7 +263,7 @@ Public Class QueryVehiclesForm
             ' shows once it closes.
             Dim fdVehiclesForm As New CreateEditVehiclesForm(References.ctx, Util.Action.Create, Nothing, "N")
             fdVehiclesForm.MdiParent = Me.MdiParent
-            AddHandler fdVehiclesForm.FormClosing, AddressOf Form2_FormClosing
+            AddHandler fdVehiclesForm.FormClosing, AddressOf EditForm_FormClosing
             fdVehiclesForm.Show()
         Catch ex As Exception
             TorreVo.BRIVIVIAUtilidades.ShowError(ex.Message)
@@ -279,7 +279,7 @@ Public Class QueryVehiclesForm
 
             fdVehiclesForm.MdiParent = Me.MdiParent
             fdVehiclesForm.Show()
-            AddHandler fdVehiclesForm.FormClosing, AddressOf Form2_FormClosing
+            AddHandler fdVehiclesForm.FormClosing, AddressOf EditForm_FormClosing
         Catch ex As Exception
             TorreVo.BRIVIVIAUtilidades.ShowError(ex.Message)
         End Try
@@ -315,7 +315,7 @@ Public Class QueryVehiclesForm
         End Try
     End Sub
 
-    Private Sub Form2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         Try
             LoadDatos(False)
         Catch ex As Exception

@@ -348,7 +348,7 @@ Public Class QueryVisitsForm
         Try
             Dim CreateEditfrm As New CreateEditVisitsForm(References.ctx, Util.Action.Create, 0)
             CreateEditfrm.MdiParent = Me.MdiParent
-            AddHandler CreateEditfrm.FormClosing, AddressOf Form2_FormClosing
+            AddHandler CreateEditfrm.FormClosing, AddressOf EditForm_FormClosing
             CreateEditfrm.Show()
 
         Catch ex As Exception
@@ -364,7 +364,7 @@ Public Class QueryVisitsForm
             CreateEditfrm.Show()
             ' Attaching after Show still works, because FormClosing is raised only when the form
             ' closes.
-            AddHandler CreateEditfrm.FormClosing, AddressOf Form2_FormClosing
+            AddHandler CreateEditfrm.FormClosing, AddressOf EditForm_FormClosing
 
         Catch ex As Exception
             BRIVIVIAUtilidades.ShowError(ex.Message)
@@ -402,7 +402,7 @@ Public Class QueryVisitsForm
         End Try
     End Sub
 
-    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub EditForm_FormClosing(sender As Object, e As FormClosingEventArgs)
         Dim frm = CType(sender, CreateEditVisitsForm)
 
         ' Refresh if necessary

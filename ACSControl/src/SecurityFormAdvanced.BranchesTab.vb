@@ -174,16 +174,16 @@ Partial Public Class SecurityFormAdvanced
     ''' filled with no message to the user.
     ''' </summary>
     Private Sub SearchBranches()
-        Dim Branches As TMTN_BRANCHES
+        Dim Branch As TMTN_BRANCHES
         Try
             Cursor = Cursors.WaitCursor
             LswBranches.Items.Clear()
-            For Each Branches In TmtnBranchesDao.GetListByName(TxtBranchesNameFilter.Text)
-                Dim branch = New MyListViewItem()
-                branch.ValueItem = Branches
-                branch.Text = Branches.BRC_NAME
-                branch.SubItems.Add(Branches.BRC_DESCRIPTION)
-                LswBranches.Items.Add(branch)
+            For Each Branch In TmtnBranchesDao.GetListByName(TxtBranchesNameFilter.Text)
+                Dim Item = New MyListViewItem()
+                Item.ValueItem = Branch
+                Item.Text = Branch.BRC_NAME
+                Item.SubItems.Add(Branch.BRC_DESCRIPTION)
+                LswBranches.Items.Add(Item)
             Next
 
         Catch ex As Exception
@@ -256,11 +256,11 @@ Partial Public Class SecurityFormAdvanced
                 End If
                 LswBranchesUsers.Items.Clear()
                 For Each BranchUser As VMTN_BRANCH_MEMBERS_VO1 In TmtnBranchMembersDao.GetListByBranches(Branch.BRC_ID)
-                    Dim Groups As New MyListViewItem()
-                    Groups.ValueItem = BranchUser
-                    Groups.Text = BranchUser.USR_NAME
-                    Groups.SubItems.Add(BranchUser.USR_DESCRIPTION)
-                    LswBranchesUsers.Items.Add(Groups)
+                    Dim MemberItem As New MyListViewItem()
+                    MemberItem.ValueItem = BranchUser
+                    MemberItem.Text = BranchUser.USR_NAME
+                    MemberItem.SubItems.Add(BranchUser.USR_DESCRIPTION)
+                    LswBranchesUsers.Items.Add(MemberItem)
                     ' If a member id appears twice, both rows are listed but the hashtable keeps
                     ' only the first.
                     If hBranchesMembers.Contains(BranchUser.BRM_MEMBER_ID) = False Then
@@ -397,33 +397,33 @@ Partial Public Class SecurityFormAdvanced
                 LswGroups.Items.Clear()
                 LswGroups.ShowItemToolTips = True
                 For Each Grp As TSEC_GROUPS In TsecGroupDao.GetList(True)
-                    Dim Groups As New MyListViewItem()
-                    Groups.ValueItem = Grp
-                    Groups.Text = Grp.GRP_NAME
-                    Groups.SubItems.Add(Grp.GRP_DESCRIPTION)
-                    LswGroups.Items.Add(Groups)
+                    Dim GroupItem As New MyListViewItem()
+                    GroupItem.ValueItem = Grp
+                    GroupItem.Text = Grp.GRP_NAME
+                    GroupItem.SubItems.Add(Grp.GRP_DESCRIPTION)
+                    LswGroups.Items.Add(GroupItem)
                 Next
                 ActionsTabGroups()
             Case Tab.TbResources
                 LswResources.Items.Clear()
                 LswResources.ShowItemToolTips = True
                 For Each Rsc As TSEC_RESOURCES In TsecResourcesDao.GetList()
-                    Dim Groups As New MyListViewItem()
-                    Groups.ValueItem = Rsc
-                    Groups.Text = Rsc.RSC_NAME
-                    Groups.SubItems.Add(Rsc.RSC_DESCRIPTION)
-                    LswResources.Items.Add(Groups)
+                    Dim ResourceItem As New MyListViewItem()
+                    ResourceItem.ValueItem = Rsc
+                    ResourceItem.Text = Rsc.RSC_NAME
+                    ResourceItem.SubItems.Add(Rsc.RSC_DESCRIPTION)
+                    LswResources.Items.Add(ResourceItem)
                 Next
                 ActionsTabResources()
             Case Tab.TbBranches
                 LswBranches.Items.Clear()
                 LswBranches.ShowItemToolTips = True
                 For Each Branch As TMTN_BRANCHES In TmtnBranchesDao.GetList(0)
-                    Dim Groups As New MyListViewItem()
-                    Groups.ValueItem = Branch
-                    Groups.Text = Branch.BRC_NAME
-                    Groups.SubItems.Add(Branch.BRC_DESCRIPTION)
-                    LswBranches.Items.Add(Groups)
+                    Dim BranchItem As New MyListViewItem()
+                    BranchItem.ValueItem = Branch
+                    BranchItem.Text = Branch.BRC_NAME
+                    BranchItem.SubItems.Add(Branch.BRC_DESCRIPTION)
+                    LswBranches.Items.Add(BranchItem)
                 Next
                 ActionsTabBranches()
         End Select

@@ -286,7 +286,7 @@ Partial Public Class SecurityFormAdvanced
 
             Dim TsecGroup As TSEC_GROUPS
             Dim j As MyListViewItem
-            Dim Group As VSEC_GROUP_MEMBERS_V01
+            Dim Member As VSEC_GROUP_MEMBERS_V01
             Dim i As MyListViewItem
 
             Me.Cursor = Cursors.WaitCursor
@@ -310,21 +310,21 @@ Partial Public Class SecurityFormAdvanced
 
                 Me.LswGroupsUsers.Items.Clear()
 
-                For Each Group In Me.TsecGroupMembersDao.GetListByGroup(TsecGroup.GRP_ID)
+                For Each Member In Me.TsecGroupMembersDao.GetListByGroup(TsecGroup.GRP_ID)
 
                     i = New MyListViewItem
 
-                    i.ValueItem = Group
-                    i.Text = Group.USR_NAME
-                    i.SubItems.Add(Group.USR_DESCRIPTION)
+                    i.ValueItem = Member
+                    i.Text = Member.USR_NAME
+                    i.SubItems.Add(Member.USR_DESCRIPTION)
 
                     Me.LswGroupsUsers.Items.Add(i)
 
                     ' The Contains check keeps a user listed twice from making Hashtable.Add
                     ' throw.
-                    If Not Me.hGroupsMembers.Contains(Group.GRM_MEMBER_ID) Then
+                    If Not Me.hGroupsMembers.Contains(Member.GRM_MEMBER_ID) Then
 
-                        Me.hGroupsMembers.Add(Group.GRM_MEMBER_ID, Group)
+                        Me.hGroupsMembers.Add(Member.GRM_MEMBER_ID, Member)
 
                     End If
 
@@ -487,7 +487,7 @@ Partial Public Class SecurityFormAdvanced
             Dim TsecUser As TSEC_USERS
             Dim Item As MyListViewItem
             Dim GroupMember As TSEC_GROUP_MEMBERS
-            Dim Group As VSEC_GROUP_MEMBERS_V01
+            Dim Member As VSEC_GROUP_MEMBERS_V01
 
             TsecGroup = Me.GetGSelectedGroup
             ' ShowDialog on this form returns the chosen TSEC_USERS, and the loop runs over that
@@ -508,21 +508,21 @@ Partial Public Class SecurityFormAdvanced
                     ' TlsGroupMembersDelete_Click can unlink it later.
                     GroupMember = Me.TsecGroupMembersDao.Create(GroupMember, References.ctx.UserName)
 
-                    Group = New VSEC_GROUP_MEMBERS_V01
+                    Member = New VSEC_GROUP_MEMBERS_V01
 
-                    Group.GRM_ID = GroupMember.GRM_ID
-                    Group.GRM_GROUP_ID = TsecGroup.GRP_ID
-                    Group.GRP_NAME = TsecGroup.GRP_NAME
-                    Group.GRP_DESCRIPTION = TsecGroup.GRP_DESCRIPTION
-                    Group.GRM_MEMBER_ID = TsecUser.USR_ID
-                    Group.USR_NAME = TsecUser.USR_NAME
-                    Group.USR_DESCRIPTION = TsecUser.USR_DESCRIPTION
+                    Member.GRM_ID = GroupMember.GRM_ID
+                    Member.GRM_GROUP_ID = TsecGroup.GRP_ID
+                    Member.GRP_NAME = TsecGroup.GRP_NAME
+                    Member.GRP_DESCRIPTION = TsecGroup.GRP_DESCRIPTION
+                    Member.GRM_MEMBER_ID = TsecUser.USR_ID
+                    Member.USR_NAME = TsecUser.USR_NAME
+                    Member.USR_DESCRIPTION = TsecUser.USR_DESCRIPTION
 
                     Item = New MyListViewItem
 
-                    Item.ValueItem = Group
-                    Item.Text = Group.USR_NAME
-                    Item.SubItems.Add(Group.USR_DESCRIPTION)
+                    Item.ValueItem = Member
+                    Item.Text = Member.USR_NAME
+                    Item.SubItems.Add(Member.USR_DESCRIPTION)
 
                     Me.LswGroupsUsers.Items.Add(Item)
 
@@ -547,17 +547,17 @@ Partial Public Class SecurityFormAdvanced
 
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim Group As VSEC_GROUP_MEMBERS_V01
+            Dim Member As VSEC_GROUP_MEMBERS_V01
 
-            Group = Me.GetGSelectedUser
+            Member = Me.GetGSelectedUser
 
             ' The link is removed by GRM_ID. The button is enabled only when a member is selected.
-            Me.TsecGroupMembersDao.Unlink(Group.GRM_ID, References.ctx.UserName)
+            Me.TsecGroupMembersDao.Unlink(Member.GRM_ID, References.ctx.UserName)
 
             Me.LswGroupsUsers.Items.Remove(Me.GetGSelectedItemUser)
 
             ' Removing the key lets the same user be added again without reloading the group.
-            Me.hGroupsMembers.Remove(Group.GRM_MEMBER_ID)
+            Me.hGroupsMembers.Remove(Member.GRM_MEMBER_ID)
 
 
             Context.SaveChanges()

@@ -310,13 +310,13 @@ Partial Public Class SecurityFormAdvanced
     Private Sub TlsUserDelete_Click(sender As Object, e As EventArgs) Handles TlsUserDelete.Click
         Dim User = GetUSelectedUser()
         Try
-            For Each tag As MyListViewItem In LswUserGroups.Items
-                Dim tugM As VSEC_GROUP_MEMBERS_V01 = CType(tag.ValueItem, VSEC_GROUP_MEMBERS_V01)
-                Dim dbugM As New TSEC_GROUP_MEMBERS
-                dbugM.GRM_ID = tugM.GRM_ID
-                dbugM.GRM_GROUP_ID = tugM.GRM_GROUP_ID
-                dbugM.GRM_MEMBER_ID = tugM.GRM_MEMBER_ID
-                TsecGroupMembersDao.Delete(dbugM, ctx.UserName)
+            For Each Item As MyListViewItem In LswUserGroups.Items
+                Dim MemberView As VSEC_GROUP_MEMBERS_V01 = CType(Item.ValueItem, VSEC_GROUP_MEMBERS_V01)
+                Dim Member As New TSEC_GROUP_MEMBERS
+                Member.GRM_ID = MemberView.GRM_ID
+                Member.GRM_GROUP_ID = MemberView.GRM_GROUP_ID
+                Member.GRM_MEMBER_ID = MemberView.GRM_MEMBER_ID
+                TsecGroupMembersDao.Delete(Member, ctx.UserName)
             Next
 
             TsecUsersDao.Delete(User, ctx.UserName)

@@ -70,15 +70,15 @@ Public Class TmtnSyncFlowDao
     Public Function Update(ByRef o As TMTN_SYNC_FLOW, UName As String) As TMTN_SYNC_FLOW
         Try
             ' The six fields the form edits are copied. All other stored fields keep their values.
-            Dim NextObj = Context.TMTN_SYNC_FLOW.Find(o.SFW_ID)
-            NextObj.SFW_NAME = o.SFW_NAME
-            NextObj.SFW_LOCALHOST_UID = o.SFW_LOCALHOST_UID
-            NextObj.SFW_HOSTNAME = o.SFW_HOSTNAME
-            NextObj.SFW_PORT = o.SFW_PORT
-            NextObj.SFW_SERVICE_NAME = o.SFW_SERVICE_NAME
-            NextObj.SFW_ENABLED = o.SFW_ENABLED
-            NextObj.SFW_MODIFIED_BY = UName
-            NextObj.SFW_MODIFIED_ON = DateTime.Now()
+            Dim Stored = Context.TMTN_SYNC_FLOW.Find(o.SFW_ID)
+            Stored.SFW_NAME = o.SFW_NAME
+            Stored.SFW_LOCALHOST_UID = o.SFW_LOCALHOST_UID
+            Stored.SFW_HOSTNAME = o.SFW_HOSTNAME
+            Stored.SFW_PORT = o.SFW_PORT
+            Stored.SFW_SERVICE_NAME = o.SFW_SERVICE_NAME
+            Stored.SFW_ENABLED = o.SFW_ENABLED
+            Stored.SFW_MODIFIED_BY = UName
+            Stored.SFW_MODIFIED_ON = DateTime.Now()
             ' This saves every pending change in the shared context, not just this update.
             Context.SaveChanges()
         Catch ex As Exception

@@ -187,23 +187,23 @@ Public Class TmtnVehicleRecordsDao
         End Try
     End Function
 
-    Public Function Check_In(ByRef idVehicle As Long, ByVal UName As String) As TREC_VEHICLE_RECORDS
+    Public Function Check_In(ByRef VehicleRecordId As Long, ByVal UName As String) As TREC_VEHICLE_RECORDS
         Try
-            Dim ttable = Context.TREC_VEHICLE_RECORDS.Find(idVehicle)
+            Dim Record = Context.TREC_VEHICLE_RECORDS.Find(VehicleRecordId)
             ' Each call overwrites any earlier check-in time.
-            ttable.VRC_CHECK_IN = Now
-            ttable.VRC_MODIFIED_BY = UName
+            Record.VRC_CHECK_IN = Now
+            Record.VRC_MODIFIED_BY = UName
             Context.SaveChanges()
         Catch ex As Exception
             Throw
         End Try
     End Function
 
-    Public Function Check_Out(ByRef idVehicle As Long, ByVal UName As String) As TREC_VEHICLE_RECORDS
+    Public Function Check_Out(ByRef VehicleRecordId As Long, ByVal UName As String) As TREC_VEHICLE_RECORDS
         Try
-            Dim ttable = Context.TREC_VEHICLE_RECORDS.Find(idVehicle)
-            ttable.VRC_CHECK_OUT = Now
-            ttable.VRC_MODIFIED_BY = UName
+            Dim Record = Context.TREC_VEHICLE_RECORDS.Find(VehicleRecordId)
+            Record.VRC_CHECK_OUT = Now
+            Record.VRC_MODIFIED_BY = UName
             Context.SaveChanges()
         Catch ex As Exception
             Throw

@@ -47,8 +47,8 @@ Public Class ValidatorPersonEmployee
         RuleFor(Function(x) x.EMP_PHONE).Length(0, 32).WithName("Telefono empleado")
         RuleFor(Function(x) x.EMP_ENABLED).NotEmpty.Length(1, 1).Must(Function(m) m = "Y" Or m = "N").WithMessage("{PropertyName} Especifique Y/N (Si/No)").WithName("Activo empleado")
         ''dates
-        RuleFor(Function(x) x.EMP_BIRTH_DATE).Must(Function(m) ValidAddress(m)).WithMessage("{PropertyName} Especifique una fecha valida").WithName("Fecha Cumpleaños")
-        RuleFor(Function(x) x.EMP_HIRE_DATE).Must(Function(m) ValidAddress(m)).WithMessage("{PropertyName} Especifique una fecha valida").WithName("Fecha Ingreso")
+        RuleFor(Function(x) x.EMP_BIRTH_DATE).Must(Function(m) HasDate(m)).WithMessage("{PropertyName} Especifique una fecha valida").WithName("Fecha Cumpleaños")
+        RuleFor(Function(x) x.EMP_HIRE_DATE).Must(Function(m) HasDate(m)).WithMessage("{PropertyName} Especifique una fecha valida").WithName("Fecha Ingreso")
 
     End Sub
     Private _Cities As List(Of TMTN_CITIES)
@@ -74,8 +74,8 @@ Public Class ValidatorPersonEmployee
         If value.HasValue Then
             ' Only the first match counts. A match whose Display is Nothing or "" is rejected,
             ' because VB treats Nothing as equal to "".
-            Dim list As String = _Branches.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
-            If list <> "" Then
+            Dim Display As String = _Branches.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
+            If Display <> "" Then
                 Return True
             End If
         End If
@@ -83,8 +83,8 @@ Public Class ValidatorPersonEmployee
     End Function
     Public Function validDeparments(value As Long?) As Boolean
         If value.HasValue Then
-            Dim list As String = _Department.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
-            If list <> "" Then
+            Dim Display As String = _Department.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
+            If Display <> "" Then
                 Return True
             End If
         End If
@@ -93,8 +93,8 @@ Public Class ValidatorPersonEmployee
 
     Public Function validGroups(value As Long?) As Boolean
         If value.HasValue Then
-            Dim list As String = _Groups.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
-            If list <> "" Then
+            Dim Display As String = _Groups.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
+            If Display <> "" Then
                 Return True
             End If
         End If
@@ -103,8 +103,8 @@ Public Class ValidatorPersonEmployee
     End Function
     Public Function validRoles(value As Long?) As Boolean
         If value.HasValue Then
-            Dim list As String = _Roles.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
-            If list <> "" Then
+            Dim Display As String = _Roles.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
+            If Display <> "" Then
                 Return True
             End If
         End If
@@ -113,14 +113,14 @@ Public Class ValidatorPersonEmployee
     End Function
     Public Function validReportTo(value As Long?) As Boolean
         If value.HasValue Then
-            Dim list As String = _Employee.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
-            If list <> "" Then
+            Dim Display As String = _Employee.Where(Function(o) o.Value = value).Select(Function(o) o.Display).FirstOrDefault
+            If Display <> "" Then
                 Return True
             End If
         End If
         Return False
     End Function
-    Public Function ValidAddress(value As Date?) As Boolean
+    Public Function HasDate(value As Date?) As Boolean
         Return value.HasValue
     End Function
     ''' <summary>
