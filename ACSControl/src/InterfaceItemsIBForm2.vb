@@ -201,11 +201,9 @@ Public Class InterfaceItemsIBForm2
         End If
 
         'Actualiza el valor de los chk 
-        Dim columnLabel As String
         For Each cp As ColumnProperty In lcp
-            columnLabel = cp.ColumnLabel
             ' Only the "Permitido" column gets Update.
-            If columnLabel = "Permitido" Then
+            If cp.ColumnLabel = "Permitido" Then
                 cp.Update(cp)
             End If
         Next

@@ -162,7 +162,7 @@ Public Class MainFrm
     End Sub
 
     Private Sub Authorized()
-        Resources = ServiceSecure.TsecResourcesByUserList(References.ctx.UserName.ToString)
+        Resources = ServiceSecure.TsecResourcesByUserList(References.ctx.UserName)
 
         Dim count As Integer
         ' Only top-level menus are checked; one with no visible children is hidden, even if it has

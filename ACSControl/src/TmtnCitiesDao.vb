@@ -13,7 +13,7 @@ Public Class TmtnCitiesDao
 
             ' The join yields one row per enabled branch, and Distinct keeps each city once. A
             ' city with three enabled branches appears once.
-            Dim Result = (
+            Return (
                 From o In Context.TMTN_CITIES
                 Join branches In Context.TMTN_BRANCHES On o.CIT_ID Equals branches.BRC_CITY_ID
                 Where o.CIT_DELETED = "N" AndAlso o.CIT_ENABLED = "Y" _
@@ -22,8 +22,6 @@ Public Class TmtnCitiesDao
                 Distinct
                 Order By o.CIT_NAME
                 ).ToList
-
-            Return Result
 
         Catch ex As Exception
             Throw ex

@@ -9,10 +9,9 @@ Public Class TmtnMenuItemsDao
 	Public Function GetList() As List(Of TMTN_MENU_ITEMS)
 		Try
 			' Include loads each item's type in the same query.
-			Dim q = (From o In Context.TMTN_MENU_ITEMS.Include("TMTN_MENUITEM_TYPES") _
+			Return (From o In Context.TMTN_MENU_ITEMS.Include("TMTN_MENUITEM_TYPES") _
 					Where o.MIT_DELETED = "N" _
 					Order By o.MIT_SEQUENCE).ToList()
-			Return q
 		Catch ex As Exception
 			Throw ex
 		End Try
@@ -135,15 +134,13 @@ Public Class TmtnMenuItemsDao
 
 	Public Function GetCurrentRepositoyUrl() As String
 		Try
-			Dim q = (From o In Context.TMTN_VERSION_CONTROL _
+			Return (From o In Context.TMTN_VERSION_CONTROL _
 			 Where o.VCT_DELETED = "N" _
 				 AndAlso o.VCT_ENABLED = "Y" _
 				 AndAlso o.VCT_TYPE = "UI" _
 				 AndAlso o.VCT_APP_VERSION = Application.ProductVersion _
 			 Select o.VCT_REPOSITORY_URL
 			   ).FirstOrDefault()
-
-			Return q
 		Catch ex As Exception
 			Throw
 		End Try

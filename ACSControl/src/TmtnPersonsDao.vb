@@ -72,10 +72,9 @@ Public Class TmtnPersonsDao
     Public Function GetPhoto(ByVal Key As Long) As Byte()
         Try
             ' Deleted people are not filtered out here, and an unknown key gives Nothing.
-            Dim query = (From o In Context.TMTN_PERSONS
+            Return (From o In Context.TMTN_PERSONS
                          Where o.PER_ID = Key
                          Select o.PER_PHOTO).FirstOrDefault
-            Return query
 
         Catch ex As Exception
 

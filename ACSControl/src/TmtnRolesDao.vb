@@ -16,10 +16,9 @@ Public Class TmtnRolesDao
         Try
             ' Soft-deleted roles, where ROL_DELETED is not "N", are excluded. No order is applied,
             ' so row order is whatever the database returns.
-            Dim ListData As List(Of TMTN_ROLES) = (From o As TMTN_ROLES In Context.TMTN_ROLES
+            Return (From o As TMTN_ROLES In Context.TMTN_ROLES
                                                    Select o
                                                    Where o.ROL_DELETED = "N").ToList()
-            Return ListData
         Catch ex As Exception
             Throw ex
         End Try

@@ -16,11 +16,10 @@ Public Class TmtnUidTypesDao
         Try
             ' Only rows with UIT_DELETED "N" are returned. Every returned row has the same sort
             ' key, so the final order is left to the database.
-            Dim ListData As List(Of TMTN_UID_TYPES) = (From o As TMTN_UID_TYPES In Context.TMTN_UID_TYPES
+            Return (From o As TMTN_UID_TYPES In Context.TMTN_UID_TYPES
                                                        Where o.UIT_DELETED = "N"
                                                        Select o
                                                    Order By o.UIT_DELETED).ToList()
-            Return ListData
         Catch ex As Exception
             Throw ex
         End Try

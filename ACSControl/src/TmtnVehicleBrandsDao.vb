@@ -15,11 +15,10 @@ Public Class TmtnVehicleBrandsDao
     Public Function GetList() As List(Of TMTN_VEHICLE_BRANDS)
         Try
             ' This list is sorted by name in descending order, the reverse of the drop-down list.
-            Dim ListData As List(Of TMTN_VEHICLE_BRANDS) = (From o As TMTN_VEHICLE_BRANDS In Context.TMTN_VEHICLE_BRANDS
+            Return (From o As TMTN_VEHICLE_BRANDS In Context.TMTN_VEHICLE_BRANDS
                                                             Where o.VHB_DELETED = "N"
                                                             Select o
                                                    Order By o.VHB_NAME Descending).ToList()
-            Return ListData
         Catch ex As Exception
             Throw ex
         End Try

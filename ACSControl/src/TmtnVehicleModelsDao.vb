@@ -12,8 +12,7 @@ Public Class TmtnVehicleModelsDao
                         Select o _
                         Order By o.VHM_CODE Descending
             ' Only rows whose VHM_DELETED is exactly "N" are returned, highest code first.
-            Dim Result = Query.ToList()
-            Return Result
+            Return Query.ToList()
         Catch ex As Exception
             Throw ex
         End Try

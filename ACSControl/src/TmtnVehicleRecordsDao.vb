@@ -76,11 +76,10 @@ Public Class TmtnVehicleRecordsDao
     Public Function GetByKey(ByVal Key As Long) As TREC_VEHICLE_RECORDS
         Try
             ' Returns Nothing when the key is missing or the record is marked deleted.
-            Dim query = (From o In Context.TREC_VEHICLE_RECORDS.Include("TMTN_PERSONS").Include("TMTN_VEHICLES").Include("TREC_VEHICLE_RECORD_TYPES").Include("TMTN_CITIES").Include("TMTN_CUSTOMERS").Include("TMTN_CARRIERS")
+            Return (From o In Context.TREC_VEHICLE_RECORDS.Include("TMTN_PERSONS").Include("TMTN_VEHICLES").Include("TREC_VEHICLE_RECORD_TYPES").Include("TMTN_CITIES").Include("TMTN_CUSTOMERS").Include("TMTN_CARRIERS")
                        Where o.VRC_DELETED = "N" AndAlso
                             o.VRC_ID = Key
                         Select o).FirstOrDefault
-            Return query
         Catch ex As Exception
             Throw ex
         End Try

@@ -71,13 +71,11 @@ Public Class TsecGroupMembersDao
     Public Function GetListByGroup(GroupId As Long) As List(Of VSEC_GROUP_MEMBERS_V01)
         Try
             ' Only active memberships of the group are returned, sorted by user name.
-            Dim Result As List(Of VSEC_GROUP_MEMBERS_V01) =
-                (From grm As VSEC_GROUP_MEMBERS_V01 In Context.VSEC_GROUP_MEMBERS_V01
+            Return (From grm As VSEC_GROUP_MEMBERS_V01 In Context.VSEC_GROUP_MEMBERS_V01
                              Where grm.GRM_GROUP_ID = GroupId AndAlso
                                    grm.GRM_DELETED = "N"
                              Select grm
                              Order By grm.USR_NAME).ToList
-            Return Result
         Catch ex As Exception
 
         End Try
@@ -85,13 +83,11 @@ Public Class TsecGroupMembersDao
 
     Public Function GetListByUser(UserId As Long) As List(Of VSEC_GROUP_MEMBERS_V01)
         Try
-            Dim Result As List(Of VSEC_GROUP_MEMBERS_V01) =
-                (From grm As VSEC_GROUP_MEMBERS_V01 In Context.VSEC_GROUP_MEMBERS_V01
+            Return (From grm As VSEC_GROUP_MEMBERS_V01 In Context.VSEC_GROUP_MEMBERS_V01
                              Where grm.GRM_MEMBER_ID = UserId AndAlso
                                    grm.GRM_DELETED = "N"
                              Select grm
                              Order By grm.GRP_NAME).ToList
-            Return Result
         Catch ex As Exception
 
         End Try

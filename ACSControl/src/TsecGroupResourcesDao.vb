@@ -52,13 +52,11 @@ Public Class TsecGroupResourcesDao
     Public Function GetListByResource(ResourceId As Long) As List(Of VSEC_GROUP_RESOURCES_V01)
         Try
             ' Only active links for the resource are returned, ordered by group name.
-            Dim Result As List(Of VSEC_GROUP_RESOURCES_V01) =
-                (From grr As VSEC_GROUP_RESOURCES_V01 In Context.VSEC_GROUP_RESOURCES_V01
+            Return (From grr As VSEC_GROUP_RESOURCES_V01 In Context.VSEC_GROUP_RESOURCES_V01
                              Where grr.GRR_RESOURCE_ID = ResourceId AndAlso
                                    grr.GRR_DELETED = "N"
                              Select grr
                              Order By grr.GRP_NAME).ToList
-            Return Result
         Catch ex As Exception
 
         End Try

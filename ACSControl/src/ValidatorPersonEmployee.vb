@@ -133,7 +133,6 @@ Public Class ValidatorPersonEmployee
         Dim personValidator = New ValidatorPersonEmployee(Cities, Department, Branches, Groups, Roles, Employee)
         Dim result = personValidator.Validate(model)
         Dim IsValid = result.IsValid
-        Dim errors = result.Errors
-        Return errors
+        Return result.Errors
     End Function
 End Class
