@@ -38,7 +38,7 @@ Partial Public Class SecurityFormAdvanced
 
         Try
 
-            TabMain.SelectTab(0)
+            TabMain.SelectTab(Tab.TbUsers)
             ConfigTabSelected(Tab.TbUsers)
         Catch ex As Exception
             MessageBox.Show("Error, " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -66,7 +66,7 @@ Partial Public Class SecurityFormAdvanced
 
         Try
 
-            TabMain.SelectTab(0)
+            TabMain.SelectTab(Tab.TbUsers)
             ConfigTabSelected(Tab.TbUsers)
         Catch ex As Exception
             MessageBox.Show("Error, " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
