@@ -338,7 +338,7 @@ Public Class CreateEditEmployeesDialog
                         Me.TmtnEmployee.EMP_REPORT_TO = Me.CmbImmediateBoss.SelectedValue
                         Me.TmtnEmployee.EMP_DEPARTMENT_ID = CType(Me.CmbDeparment.SelectedValue, Long)
 
-                        'To solve the error related to MaskComplete I added the next 'IF'
+                        ' A stored birth date is always re-read from the box, so emptying the box clears it.
                         If Me.TmtnEmployee.EMP_BIRTH_DATE IsNot Nothing Then
                             Me.TmtnEmployee.EMP_BIRTH_DATE = Util.CTypeDateString(Me.MtbBirthdate.Text)
                         End If

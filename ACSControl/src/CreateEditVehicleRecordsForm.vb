@@ -443,10 +443,10 @@ Public Class CreateEditVehicleRecordsForm
 #Region "Botones de accion..."
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         Try
-            ' 1. Validar campos obligatorios
+            ' Validar campos obligatorios
             Dim fieldsOk = ValidateFields()
             If fieldsOk Then
-                ' 2. Construccion del objeto
+                ' Construccion del objeto
                 o.VRC_BRANCH_ID = References.ctx.Branch.BRC_ID
                 ' Information
                 o.VRC_RECORD_TYPE_ID = CmbVehicleRecordType.SelectedValue
@@ -458,7 +458,7 @@ Public Class CreateEditVehicleRecordsForm
                 ' now.
                 o.VRC_DATE = DateTime.Now()
 
-                ' 3. Validar placas
+                ' Validar placas
                 Dim vehicleOk = ValidateVehicle()
                 ' The fields above are copied onto the record before the plate check. A failed
                 ' check leaves them there, and the next save copies them again.
@@ -466,11 +466,11 @@ Public Class CreateEditVehicleRecordsForm
 
                     'Creacion
                     If action = Util.Action.Create Then
-                        ' 3. Confirmar creacion
+                        ' Confirmar creacion
                         If MessageBox.Show(Util.GetResxMessage("TmtnVehiclesRecordTypeCreateConfirm"), Util.GetResxMessage("AppMessageConfirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
-                            ' 2. Se crea el registro
+                            ' Se crea el registro
                             Me.TmtnVehicleRecordsDao.Create(o, References.ctx.UserName)
-                            ' 3. Commit 
+                            ' Commit 
                             Context.SaveChanges()
                             ' Creacion del registro
                             MessageBox.Show(Util.GetResxMessage("TmtnVehiclesRecordTypeCreateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)

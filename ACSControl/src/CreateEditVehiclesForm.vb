@@ -258,7 +258,7 @@ Public Class CreateEditVehiclesForm
     Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
         Try
             If (ValidateFields()) Then
-                ' 1.1 Crear y Actualizar el objeto vehiculo
+                ' Crear y Actualizar el objeto vehiculo
                 o.VHC_CODE = TxtCode.Text
                 ' The name always mirrors the plate.
                 o.VHC_NAME = TxtCode.Text
@@ -280,26 +280,26 @@ Public Class CreateEditVehiclesForm
                     Else
                         ' Confirma creación del vehiculo
                         If MessageBox.Show(Util.GetResxMessage("TmtnVehiclesCreateConfirm"), Util.GetResxMessage("AppMessageConfirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
-                            ' 2.1 Persistiendo el objeto vehiculo
+                            ' Persistiendo el objeto vehiculo
                             Me.TmtnVehicleDao.Create(o, References.ctx.UserName)
                             ' Create is followed by an explicit SaveChanges on the shared context.
                             Context.SaveChanges()
-                            ' 2.2 Mensaje de confirmación de creación exitosa
+                            ' Mensaje de confirmación de creación exitosa
                             MessageBox.Show(Util.GetResxMessage("TmtnVehiclesCreateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-                            ' 2.3 Salir formulario 
+                            ' Salir formulario 
                             Me.Close()
                             Me.DialogResult = Windows.Forms.DialogResult.OK
                         End If
                     End If
                 Else
-                    ' 3.1 Confirma actualización del vehiculo. 
+                    ' Confirma actualización del vehiculo. 
                     If MessageBox.Show(Util.GetResxMessage("TmtnVehiclesUpdateConfirm"), Util.GetResxMessage("AppMessageConfirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
-                        ' 3.2 Persistiendo el objeto vehiculo
+                        ' Persistiendo el objeto vehiculo
                         Me.TmtnVehicleDao.Update(o, References.ctx.UserName)
 
-                        ' 2.4 Mensaje de confirmación de actualización exitosa
+                        ' Mensaje de confirmación de actualización exitosa
                         MessageBox.Show(Util.GetResxMessage("TmtnVehiclesUpdateMessage"), Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-                        ' 2.5 Salir formulario 
+                        ' Salir formulario 
                         Me.Close()
                         Me.DialogResult = Windows.Forms.DialogResult.OK
                     End If
@@ -320,11 +320,11 @@ Public Class CreateEditVehiclesForm
     End Sub
 
 
-    ' 4.4 Obtener objeto para formularios Modales
+    ' Obtener objeto para formularios Modales
     Public Shadows Function ShowDialog() As TMTN_VEHICLES
-        ' 4.5 Llamar formulario modal
+        ' Llamar formulario modal
         MyBase.ShowDialog()
-        ' 4.6 Retornar objeto creado o actualizado según la acción solicitada
+        ' Retornar objeto creado o actualizado según la acción solicitada
         Return o
     End Function
 
