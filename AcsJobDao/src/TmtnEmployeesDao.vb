@@ -121,16 +121,18 @@ Public Class TmtnEmployeesDao
                 Password = Crypto.Decrypt(s.SFW_PASSWORD, "<CRYPTO_KEY>")
                 _XEConnection = New OracleConnection($"Data Source=(DESCRIPTION=(ADDRESS_LIST=(ADDRESS=(PROTOCOL=TCP)(HOST={s.SFW_HOSTNAME})(PORT={s.SFW_PORT})))(CONNECT_DATA=(SERVER=DEDICATED)(SERVICE_NAME={s.SFW_SERVICE_NAME})));User Id={s.SFW_USERNAME};Password={Password}")
                 Logger.i($"Conexión Base de datos: {s.SFW_HOSTNAME}:{s.SFW_PORT}/{s.SFW_SERVICE_NAME} User Id={s.SFW_USERNAME}", _EnableLog, New StackFrame(True))
-                ' The one remote context is reused for every sync flow row; changing its
+                ' A fresh remote context is created for every sync flow row; setting its
                 ' connection string points the following queries and SaveChanges at this row's
                 ' reader database.
+                _XEContext.Dispose()
+                _XEContext = New EntitiesXEControl
                 _XEContext.Database.Connection.ConnectionString = _XEConnection.ConnectionString
+                XEPersons = New Hashtable()
                 Logger.i("Consultas generales _XEContext.TMTN_EMPLOYEES", _EnableLog, New StackFrame(True))
                 Try
                     For Each o In
                             (From x In _XEContext.TMTN_EMPLOYEES
                                     Where
-                                        x.EMP_DELETED = "N" And
                                         x.EMP_PERSON_ID = PerId
                                     Select x.EMP_ID, x.EMP_VERSION
                             )
