@@ -234,6 +234,9 @@ Public Class TmtnFingerPrintsDao
                 Logger.i($"Conexión Base de datos: {OracleCon.DataSource}", _EnableLog, New System.Diagnostics.StackFrame(True))
                 '-------------------------------------------------------------------------------------
 
+                XEFingerPrints = New Hashtable
+                _XEContext.Dispose()
+                _XEContext = New EntitiesXEControl
                 _XEContext.Database.Connection.ConnectionString = OracleCon.ConnectionString
                 '-------------------------------------------------------------------------------------
                 Logger.i("Consultas generales _XEContext.TMTN_FINGERPRINTS", _EnableLog, New System.Diagnostics.StackFrame(True))
@@ -241,12 +244,12 @@ Public Class TmtnFingerPrintsDao
                 Try
 
                     Dim XeLoadFingerPrintsQuery = From o In _XEContext.TMTN_FINGERPRINTS
-                                                  Where o.FGP_DELETED = "N" And o.FGP_PERSON_ID = PerId
+                                                  Where o.FGP_PERSON_ID = PerId
                                                   Select New With {Key o.FGP_ID, Key o.FGP_VERSION}
 
                     For Each o In XeLoadFingerPrintsQuery
                         ' Hashtable.Add throws if an FGP_ID is already in XEFingerPrints, and
-                        ' XEFingerPrints is created once before this loop, not once per reader.
+                        ' XEFingerPrints is created again for each reader.
                         XEFingerPrints.Add(o.FGP_ID, o.FGP_VERSION)
                     Next
 
@@ -312,9 +315,9 @@ Public Class TmtnFingerPrintsDao
                                                Select o
 
                 For Each o In AcsLoadFingerPrintsQuery
-                    ' The key was taken from XEFingerPrints, which held only non-deleted reader
-                    ' rows at load time. Find returns the entity the context tracks, so the field
-                    ' copies below become an update on SaveChanges.
+                    ' The key was taken from XEFingerPrints, which holds the reader's rows for the
+                    ' person, a row marked deleted too. Find returns the entity the context tracks,
+                    ' so the field copies below become an update on SaveChanges.
                     FingerPrintsLoad = _XEContext.TMTN_FINGERPRINTS.Find(o.FGP_ID)
                     FingerPrintsLoad.FGP_ID = o.FGP_ID
                     FingerPrintsLoad.FGP_PERSON_ID = o.FGP_PERSON_ID
