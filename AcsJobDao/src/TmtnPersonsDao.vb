@@ -115,9 +115,12 @@ Public Class TmtnPersonsDao
                                    "User Id=" & s.SFW_USERNAME & ";Password=" & Clave & "")
 
                 Logger.i("Conexión Base de datos: " & s.SFW_HOSTNAME & ":" & s.SFW_PORT & "/" & s.SFW_SERVICE_NAME, _EnableLog, New StackFrame(True))
-                ' Each pass points the shared _XEContext at the reader database described by the
+                ' Each pass gives _XEContext a fresh context pointed at the reader database described by the
                 ' flow row. The query and the ProcessPersons call that follow then work against
                 ' that database.
+                XEPersons.Clear()
+                _XEContext.Dispose()
+                _XEContext = New EntitiesXEControl()
                 _XEContext.Database.Connection.ConnectionString = DbXE.ConnectionString
 
                 Logger.i("Consultas generales _XEContext.TMTN_PERSONS", _EnableLog, New StackFrame(True))
@@ -210,8 +213,8 @@ Public Class TmtnPersonsDao
             Logger.i("Alistar Procesar registros nuevos AcsPersons", _EnableLog, New StackFrame(True))
             Dim PER_ID_2 = New List(Of Long)
             For Each kvp As DictionaryEntry In AcsPersons
-                ' Only keys absent from XEPersons are inserted. XEPersons holds only reader rows
-                ' with PER_DELETED = "N".
+                ' Only keys absent from XEPersons are written here. XEPersons holds only reader rows
+                ' with PER_DELETED = "N", so a reader row marked deleted is updated in place.
                 If Not XEPersons.ContainsKey(kvp.Key) Then
                     PER_ID_2.Add(CType(kvp.Key, Long))
                 End If
@@ -226,7 +229,9 @@ Public Class TmtnPersonsDao
 
                 For Each o In query
 
-                    PersonsLoad = New TMTN_PERSONS
+                    PersonsLoad = _XEContext.TMTN_PERSONS.Find(o.PER_ID)
+                    Dim EsNuevo As Boolean = PersonsLoad Is Nothing
+                    If EsNuevo Then PersonsLoad = New TMTN_PERSONS
                     PersonsLoad.PER_ID = o.PER_ID
                     PersonsLoad.PER_UID_TYPE_ID = o.PER_UID_TYPE_ID
                     PersonsLoad.PER_UID = o.PER_UID
@@ -246,7 +251,7 @@ Public Class TmtnPersonsDao
                     PersonsLoad.PER_MODIFIED_ON = o.PER_MODIFIED_ON
                     PersonsLoad.PER_VERSION = o.PER_VERSION
                     PersonsLoad.PER_DELETED = o.PER_DELETED
-                    _XEContext.TMTN_PERSONS.Add(PersonsLoad)
+                    If EsNuevo Then _XEContext.TMTN_PERSONS.Add(PersonsLoad)
 
                     Logger.i("Inicio _XEContext.SaveChanges()  TMTN_PERSONS " & PersonsLoad.PER_ID & " " & o.PER_FIRST_NAME & " " & o.PER_LAST_NAME, _EnableLog, New StackFrame(True))
                     _XEContext.SaveChanges()
