@@ -55,7 +55,7 @@ Public Class TrecVisitsDao
             Next
 
             Logger.i("Consultas generales _XEContext.TREC_VISITS", _EnableLog, New System.Diagnostics.StackFrame(True))
-            For Each o In (From v In _XEContext.TREC_VISITS Where v.VST_DELETED = "N" And PerId.Contains(v.VST_PERSON_ID) Select VST_ID = v.VST_ID, VST_VERSION = v.VST_VERSION)
+            For Each o In (From v In _XEContext.TREC_VISITS Where PerId.Contains(v.VST_PERSON_ID) Select VST_ID = v.VST_ID, VST_VERSION = v.VST_VERSION)
                 XEPersons.Add(o.VST_ID, o.VST_VERSION)
             Next
 
@@ -108,11 +108,14 @@ Public Class TrecVisitsDao
                 ' Replacing the connection string redirects every later query and SaveChanges on
                 ' _XEContext to this flow's database. Each flow is therefore compared and written
                 ' before the loop moves on.
+                _XEContext.Dispose()
+                _XEContext = New EntitiesXEControl
                 _XEContext.Database.Connection.ConnectionString = xecone.ConnectionString
+                XEPersons = New Hashtable
 
                 Logger.i("Consultas generales _XEContext.TREC_VISITS", _EnableLog, New System.Diagnostics.StackFrame(True))
                 Try
-                    For Each o In (From v In _XEContext.TREC_VISITS Where v.VST_DELETED = "N" And v.VST_PERSON_ID = PerId Select VST_ID = v.VST_ID, VST_VERSION = v.VST_VERSION)
+                    For Each o In (From v In _XEContext.TREC_VISITS Where v.VST_PERSON_ID = PerId Select VST_ID = v.VST_ID, VST_VERSION = v.VST_VERSION)
                         XEPersons.Add(o.VST_ID, o.VST_VERSION)
                     Next
                 Catch ex As Exception
