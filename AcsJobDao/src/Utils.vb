@@ -11,22 +11,31 @@ Public Class Utils
             Dim localMachine64 As RegistryKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64)
 
             Logger.i("localMachine64=" & localMachine64.ToString(), True, New StackFrame(True))
-            ' Opened writable, so this needs write access to the key, not just read access.
-            Dim rKeyApp As RegistryKey = Registry.LocalMachine.OpenSubKey(keyApp, True)
+            ' Opened read-only, so read access to the key is enough.
+            Dim rKeyApp As RegistryKey = Registry.LocalMachine.OpenSubKey(keyApp, False)
 
             Logger.i("rKeyApp=" & If(rKeyApp Is Nothing, "Nothing", rKeyApp.ToString()), True, New StackFrame(True))
 
             ' A newly created key holds no BranchId value, so 0 is returned.
-            If rKeyApp Is Nothing Then rKeyApp = Registry.LocalMachine.CreateSubKey(keyApp)
-
-            If Not rKeyApp.GetValue("BranchId") Is Nothing Then
-                ' CLng throws if the stored value cannot convert to Long.
-                BranchId = CLng(rKeyApp.GetValue("BranchId"))
-                Logger.i("BranchId=" & BranchId, True, New StackFrame(True))
-
+            If rKeyApp Is Nothing Then
+                Try
+                    rKeyApp = Registry.LocalMachine.CreateSubKey(keyApp)
+                Catch createEx As Exception When TypeOf createEx Is System.UnauthorizedAccessException OrElse TypeOf createEx Is System.Security.SecurityException
+                    Return BranchId
+                End Try
             End If
-            Logger.i("rKeyApp.Close()" & vbCr, True, New StackFrame(True))
-            rKeyApp.Close()
+
+            Try
+                If Not rKeyApp.GetValue("BranchId") Is Nothing Then
+                    ' CLng throws if the stored value cannot convert to Long.
+                    BranchId = CLng(rKeyApp.GetValue("BranchId"))
+                    Logger.i("BranchId=" & BranchId, True, New StackFrame(True))
+
+                End If
+            Finally
+                Logger.i("rKeyApp.Close()" & vbCr, True, New StackFrame(True))
+                rKeyApp.Close()
+            End Try
 
             Return BranchId
 
