@@ -229,7 +229,7 @@ Partial Public Class BRIVIVIADatagridControl
 
         Try 'controlador pricipal
             If ColumnaNombre = strTotalizarGrupo Then
-                Dim frmSelectTotalCols As New BRIVIVIADatagridControlSeleccionarColumnasTotalesDialog(BRIVIVIADatos, dtgControl)
+                Using frmSelectTotalCols As New BRIVIVIADatagridControlSeleccionarColumnasTotalesDialog(BRIVIVIADatos, dtgControl)
                 ' Totals are rebuilt only when the dialog closes with OK.
                 If frmSelectTotalCols.ShowDialog = Windows.Forms.DialogResult.OK Then
 
@@ -240,6 +240,7 @@ Partial Public Class BRIVIVIADatagridControl
                     InitializeGroupsListView()
 
                 End If
+                End Using
             Else
 
                 Me.Cursor = Cursors.WaitCursor
@@ -429,7 +430,7 @@ Partial Public Class BRIVIVIADatagridControl
         Dim Rowselected As DatagridControlDataSet.columnas_visibles_seleccionadasRow
 
         Try
-            Dim frmSelect As New BRIVIVIADatagridControlSeleccionarColumnasDialog(dsDatagridControl, dtgControl)
+            Using frmSelect As New BRIVIVIADatagridControlSeleccionarColumnasDialog(dsDatagridControl, dtgControl)
             If frmSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 boolSeleccionarTodos = True
 
@@ -453,6 +454,7 @@ Partial Public Class BRIVIVIADatagridControl
 
                 CType(btnColumnas.DropDownItems(strSeleccionarColALL), System.Windows.Forms.ToolStripMenuItem).Checked = boolSeleccionarTodos
             End If
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
