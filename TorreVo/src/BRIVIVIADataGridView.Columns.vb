@@ -61,8 +61,7 @@ Public Class BRIVIVIADataGridViewComboBoxColumn
         dataGridViewBRIVIVIA.ColumnaSoloLectura = DataGridViewColumnBRIVIVIA.ColumnaSoloLectura
         dataGridViewBRIVIVIA.ColumnaValorDeSecuencia = DataGridViewColumnBRIVIVIA.ColumnaValorDeSecuencia
         dataGridViewBRIVIVIA.ColumnaTipoOrden = DataGridViewColumnBRIVIVIA.ColumnaTipoOrden
-        ' ColumnaPermiteModificarEnEdicion is not among the settings copied here, so the result
-        ' keeps its default of True.
+        dataGridViewBRIVIVIA.ColumnaPermiteModificarEnEdicion = DataGridViewColumnBRIVIVIA.ColumnaPermiteModificarEnEdicion
         dataGridViewBRIVIVIA.ColumnaEditarConDobleClic = DataGridViewColumnBRIVIVIA.ColumnaEditarConDobleClic
         dataGridViewBRIVIVIA.ColummnaFechaDelSistema = DataGridViewColumnBRIVIVIA.ColummnaFechaDelSistema
 
@@ -631,7 +630,7 @@ Public Class BRIVIVIADataGridViewPercentageColumn
             Return MyBase.CellTemplate
         End Get
         Set(ByVal value As System.Windows.Forms.DataGridViewCell)
-            If value IsNot Nothing AndAlso Not value.[GetType]().IsAssignableFrom(GetType(DataGridViewPercentageCell)) Then
+            If value IsNot Nothing AndAlso Not GetType(DataGridViewPercentageCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a DataGridViewPercentageCell")
             End If
             MyBase.CellTemplate = value
@@ -807,8 +806,8 @@ Public Class DataGridViewPercentageCell
             ' stop here instead of reaching the constructor.
             If rectPercent.Width > 0 Then
                 ' The gradient is bound to this bar's rectangle, so a brush cannot be reused
-                ' across paints. The earlier brush is disposed before a new one replaces it, which
-                ' leaves at most one held by the cell.
+                ' across paints. The brush is disposed as soon as the bar is drawn, so the cell
+                ' holds none between paints.
                 If brushPercent IsNot Nothing Then
                     brushPercent.Dispose()
                     brushPercent = Nothing
@@ -816,6 +815,8 @@ Public Class DataGridViewPercentageCell
                 brushPercent = New Drawing2D.LinearGradientBrush(rectPercent, Color.White, Color.DarkGray, Drawing2D.LinearGradientMode.Vertical)
                 graphics.FillRectangle(brushPercent, rectPercent)
                 graphics.DrawRectangle(Pens.DimGray, rectPercent)
+                brushPercent.Dispose()
+                brushPercent = Nothing
             End If
         End If
 
