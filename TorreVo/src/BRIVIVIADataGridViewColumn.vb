@@ -411,13 +411,13 @@ Public Class BRIVIVIADataGridViewColumnas
 
     Default Public ReadOnly Property ColumnasBRIVIVIA(Index As Integer) As BRIVIVIADataGridViewColumn
         Get
-            Return GetColumna(Index)
+            Return GetColumna(_GrillaBRIVIVIA.Columns(Index))
         End Get
     End Property
 
     Default Public ReadOnly Property ColumnasBRIVIVIA(NombreColumna As String) As BRIVIVIADataGridViewColumn
         Get
-            Return GetColumna(NombreColumna)
+            Return GetColumna(_GrillaBRIVIVIA.Columns(NombreColumna))
         End Get
     End Property
 
