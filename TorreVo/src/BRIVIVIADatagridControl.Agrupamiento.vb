@@ -62,6 +62,7 @@ Partial Public Class BRIVIVIADatagridControl
             Throw ex
         Finally
             ListView2.EndUpdate()
+            ListView2.ResumeLayout()
 
         End Try
     End Sub
@@ -96,9 +97,9 @@ Partial Public Class BRIVIVIADatagridControl
         ' An empty hash gives a zero-length array, and no groups are added.
         Dim listViewGroups(hash.Count - 1) As ListViewGroup
         hash.Values.CopyTo(listViewGroups, 0)
-        ' The sort order is read from lvTemp, a new ListView whose Sorting is None. It is not read
-        ' from ListView2.
-        Array.Sort(listViewGroups, New ListViewGroupSorter(lvTemp.Sorting))
+        ' The sort order is read from ListView1, whose Sorting the caller sets before grouping. It
+        ' is not read from ListView2.
+        Array.Sort(listViewGroups, New ListViewGroupSorter(ListView1.Sorting))
         lvTemp.Groups.AddRange(listViewGroups)
 
         ' The prefix is added after sorting. For example, column "Zona" with value "Norte" gives
@@ -210,11 +211,8 @@ Partial Public Class BRIVIVIADatagridControl
     ''' <summary>Pinta en la cabecera de cada columna del listview si esta aplicado o no alfanumerico la ordenacion de dicha columna</summary>
     Private Sub ListView1_DrawColumnHeader(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewColumnHeaderEventArgs) Handles ListView1.DrawColumnHeader
 
-        e.DrawDefault = True
+        e.DrawDefault = False
 
-        If ListView1.Columns(e.ColumnIndex).Tag = Global.TorreVo.Controls.BRIVIVIATipoEventoEnColumna.Filtro Then
-            e.Graphics.DrawImage(My.Resources.Filter2, 34, 2, 16, 16)
-        End If
         ListView1.Columns(e.ColumnIndex).ImageIndex = 3
 
         Using sf As New StringFormat()
@@ -229,6 +227,10 @@ Partial Public Class BRIVIVIADatagridControl
 
             ' Draw the standard header background. 
             e.DrawBackground()
+
+            If ListView1.Columns(e.ColumnIndex).Tag = Global.TorreVo.Controls.BRIVIVIATipoEventoEnColumna.Filtro Then
+                e.Graphics.DrawImage(My.Resources.Filter2, 34, 2, 16, 16)
+            End If
 
             Using f As Font = New Font("Helvetica", 10, FontStyle.Bold)
                 e.Graphics.DrawString(e.Header.Text, f, Brushes.Black, e.Bounds, sf)
