@@ -171,7 +171,9 @@ Partial Public Class BRIVIVIADatagridControl
             ' produce an order.
             Dim UltimoRegistro As Integer = dsDatagridControl.Columnas.Count - 1
             _OrdenPorDefecto = String.Empty
+            _strOrdenamientoMostrar = String.Empty
             For i As Integer = 0 To UltimoRegistro
+                Dim LargoAnterior As Integer = _OrdenPorDefecto.Length
 
                 'Si es el último elemento
                 If i = UltimoRegistro Then
@@ -201,7 +203,7 @@ Partial Public Class BRIVIVIADatagridControl
                     End If
                 End If
 
-                _strOrdenamientoMostrar &= _OrdenPorDefecto.Replace(dsDatagridControl.Columnas(i).nombre, dsDatagridControl.Columnas(i).titulo)
+                _strOrdenamientoMostrar &= _OrdenPorDefecto.Substring(LargoAnterior).Replace(dsDatagridControl.Columnas(i).nombre, dsDatagridControl.Columnas(i).titulo)
 
             Next
 
