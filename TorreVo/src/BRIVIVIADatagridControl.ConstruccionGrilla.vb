@@ -197,9 +197,11 @@ Partial Public Class BRIVIVIADatagridControl
 
                             dtgControl.Columns.Add(percentageColumn)
                     End Select
-                    ' Count - 1 is the column just added, which holds when tipocontrol is 1, 2, 3
-                    ' or 7.
-                    dtgControl.Columns(dtgControl.Columns.Count - 1).Tag = TorreVo.Controls.BRIVIVIATipoEventoEnColumna.Null
+                    ' The column is tagged by name. No column is added when tipocontrol is not 1,
+                    ' 2, 3 or 7.
+                    If dtgControl.Columns.Contains(strNombreColumna) Then
+                        dtgControl.Columns(strNombreColumna).Tag = TorreVo.Controls.BRIVIVIATipoEventoEnColumna.Null
+                    End If
                 Next
                 dtgControl.MultiSelect = Me._SeleccionMultiple
                 dtgControl.AllowUserToResizeRows = Me._PermiteCambiarTamanoFila
