@@ -197,6 +197,20 @@ Partial Public Class BRIVIVIADatagridControl
                   ''Siempre se debe seleccionar en la lista las columnas del datasource a mostrar
                   SeleccionarTodasLasColumnas(True)
 
+                  Try
+                     ''Se activa la propiedad Cargando en DatagridControl, para evitar que se llamen 
+                     ''otros procesos mientras se sincroniza la informacion en el DatagridControl
+                     ''y la informacion del dsDatagridControl.Datost 
+                     dtgControl.Cargando = True
+                     ''Se elimina el Filtro en caso que exista para manejar la adicion de registros 
+                     ''como si estuviera la informacion completa y se pudiera editar la celda
+                     bsDatagridControl.Filter = ""
+
+                  Finally
+                     ''Hasta aqui el DatagridControl va a estar editable
+                     dtgControl.Cargando = False
+                  End Try
+
                   ''Se indica que esta agregando una fila Nueva
                   dtgControl.AgregandoFilaNueva = True
 
@@ -229,21 +243,6 @@ Partial Public Class BRIVIVIADatagridControl
                   dtgControl.CurrentCell = celda
                   ''Se pone la tabla en modo Edicion, de esta forma quedan todas las celdas editables
                   EditarRegistroEstilo()
-
-
-                  Try
-                     ''Se activa la propiedad Cargando en DatagridControl, para evitar que se llamen 
-                     ''otros procesos mientras se sincroniza la informacion en el DatagridControl
-                     ''y la informacion del dsDatagridControl.Datost 
-                     dtgControl.Cargando = True
-                     ''Se elimina el Filtro en caso que exista para manejar la adicion de registros 
-                     ''como si estuviera la informacion completa y se pudiera editar la celda
-                     bsDatagridControl.Filter = ""
-
-                  Finally
-                     ''Hasta aqui el DatagridControl va a estar editable
-                     dtgControl.Cargando = False
-                  End Try
 
                End If
 
@@ -533,7 +532,7 @@ Partial Public Class BRIVIVIADatagridControl
       ' Errors on the row header column (-1) are ignored. Errors on combo box columns are not
       ' shown and not cancelled.
       If e.ColumnIndex <> -1 Then
-         If e.Exception IsNot Nothing And dtgControl.Columns(dtgControl.CurrentCell.ColumnIndex).CellType IsNot GetType(DataGridViewComboBoxCell) Then
+         If e.Exception IsNot Nothing AndAlso dtgControl.Columns(e.ColumnIndex).CellType IsNot GetType(DataGridViewComboBoxCell) Then
             MessageBox.Show(e.Exception.Message, "Error en el campo " & dtgControl(e.ColumnIndex).HeaderText, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             e.Cancel = True
          End If
@@ -543,7 +542,7 @@ Partial Public Class BRIVIVIADatagridControl
       Try
          EditarCeldaEstilo()
       Catch ex As Exception
-         ShowError(sender.GetType.ToString)
+         ShowError(ex.Message)
       End Try
    End Sub
    Private Sub dtgControl_GuardarFila(Row As DataRow, Celda As DataGridViewCell, TipoAcceso As TipoDeAccesoADatos) Handles dtgControl.BRIVIVIAGuardarFila
