@@ -571,11 +571,12 @@ Partial Class BRIVIVIADatagridControl
 
     Private Sub BackgroundWorkerDataTable_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerDataTable.DoWork
         Try
-            ' Exceptions are caught inside DoWork, so RunWorkerCompleted always runs with e.Error
-            ' set to Nothing and binds whatever data is present.
+            ' Exceptions are written to debug output and rethrown, so RunWorkerCompleted receives
+            ' them in e.Error.
             LoadDatos(CType(e.Argument, DataTable))
         Catch ex As Exception
             Debug.Write(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -585,6 +586,12 @@ Partial Class BRIVIVIADatagridControl
     ''' </summary>
     Private Sub BackgroundWorkerDataTable_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerDataTable.RunWorkerCompleted
         Try
+            If e.Error IsNot Nothing Then
+                BRIVIVIAUtilidades.ShowError(e.Error.Message)
+                BRIVIVIADefaultCursor()
+                Return
+            End If
+
             dtgControl.Cargando = True
             Application.DoEvents()
 
