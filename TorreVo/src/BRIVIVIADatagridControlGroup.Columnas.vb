@@ -439,7 +439,6 @@ Partial Public Class BRIVIVIADatagridControlGroup
    End Sub
    Public Sub AgregarDetalleColumnasTipoComboBox(Of T)(ByVal list As IList(Of T), ByVal NombreColumna As String, ByVal ValueMember As Object, ByVal DisplayMember As String)
       Try
-         dsDatagridControl.Datos.Clear()
          Dim RowCount As Integer = 0
 
          Dim PropertyType As Type = GetType(T)
@@ -534,7 +533,7 @@ Partial Public Class BRIVIVIADatagridControlGroup
                   ' the default "A", the value " A " becomes True and anything else, "I" included,
                   ' becomes False.
                   If drs(0)("checkboxvalorhomologado") Then
-                     If pd.GetValue(row).ToString.Trim = drs(0)("CheckBoxValorHomologadoVerdadero").ToString.Trim Then
+                     If Convert.ToString(pd.GetValue(row)).Trim = drs(0)("CheckBoxValorHomologadoVerdadero").ToString.Trim Then
                         filaDatos(pd.Name) = True
                      Else
                         filaDatos(pd.Name) = False
@@ -548,11 +547,9 @@ Partial Public Class BRIVIVIADatagridControlGroup
                      ' or System.Int32.
                      Select Case BRIVIVIAUtilidades.TipoDeDato(System.Type.GetType(dsDatagridControl.Columnas.Select("nombre = '" & pd.Name & "'")(0)("tipodato")))
                         Case BRIVIVIAUtilidades.TipoDato.FalsoVerdadero
-                           If Not pd.GetValue(row) Then
-                              filaDatos(pd.Name) = 0
-                              If Not String.IsNullOrEmpty(pd.GetValue(row)) Then
-                                 filaDatos(pd.Name) = pd.GetValue(row)
-                              End If
+                           filaDatos(pd.Name) = 0
+                           If Not String.IsNullOrEmpty(pd.GetValue(row)) Then
+                              filaDatos(pd.Name) = pd.GetValue(row)
                            End If
 
                         Case BRIVIVIAUtilidades.TipoDato.Texto
@@ -571,7 +568,7 @@ Partial Public Class BRIVIVIADatagridControlGroup
                               End If
                            End If
                         Case BRIVIVIAUtilidades.TipoDato.Numerico
-                           filaDatos(pd.Name) = True
+                           filaDatos(pd.Name) = 0
                            If Not String.IsNullOrEmpty(pd.GetValue(row)) Then
                               filaDatos(pd.Name) = pd.GetValue(row)
                            End If
