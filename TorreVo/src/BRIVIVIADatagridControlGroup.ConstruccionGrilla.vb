@@ -42,7 +42,7 @@ Partial Public Class BRIVIVIADatagridControlGroup
                     ' cell.
                     If CType(drs(0)!checkboxvalorhomologado, Boolean) Then
                         For Each ElementoDatos As DataRow In dsDatagridControl.Datos
-                            If ElementoDatos.Item(ElementoColumna.nombre) = drs(0)!CheckBoxValorHomologadoVerdadero.ToString.Trim Then
+                            If Not ElementoDatos.IsNull(ElementoColumna.nombre) AndAlso ElementoDatos.Item(ElementoColumna.nombre) = drs(0)!CheckBoxValorHomologadoVerdadero.ToString.Trim Then
                                 ElementoDatos.Item(ElementoColumna.nombre) = True
                             Else
                                 ElementoDatos.Item(ElementoColumna.nombre) = False
@@ -464,7 +464,7 @@ Partial Public Class BRIVIVIADatagridControlGroup
                 ActualizarTotales()
             End If
         Catch ex As Exception
-            Throw ex
+            ShowError(ex.Message)
         End Try
     End Sub
 
