@@ -137,16 +137,17 @@ Partial Public Class BRIVIVIADatagridControlGroup
             ' property overwrites _OrdenPorDefecto and appends to _strOrdenamientoMostrar, so it
             ' changes state as well as returning a value.
             Dim MaxIndexDs As Integer = dsDatagridControl.Columnas.Count - 1
+            Dim OrdenMostrar As String = String.Empty
             ' Cleared so that each read starts from the current column settings rather than from
             ' an earlier result.
             _OrdenPorDefecto = String.Empty
             For Index = 0 To MaxIndexDs
-                ' The last column gets a leading comma only when there is more than one column.
-                ' With a single column its expression is written with no separator.
+                ' The last column gets a leading comma only when an earlier column already added
+                ' an expression. With a single column its expression is written with no separator.
                 If Index = MaxIndexDs Then
                     If MaxIndexDs > 0 Then
                         If Not String.IsNullOrEmpty(TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)) Then
-                            _OrdenPorDefecto = _OrdenPorDefecto + "," & dsDatagridControl.Columnas(Index).nombre + TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)
+                            _OrdenPorDefecto = _OrdenPorDefecto + If(String.IsNullOrEmpty(_OrdenPorDefecto), "", ",") & dsDatagridControl.Columnas(Index).nombre + TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)
                         End If
                     Else
                         If Not String.IsNullOrEmpty(TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)) Then
@@ -154,23 +155,24 @@ Partial Public Class BRIVIVIADatagridControlGroup
                         End If
                     End If
                 Else
-                    ' The first column is never preceded by a comma. Later columns always are,
-                    ' provided they carry a sort type.
+                    ' The first column is never preceded by a comma. Later columns are, when they
+                    ' carry a sort type and an earlier column already added an expression.
                     If Index = 0 Then
                         If Not String.IsNullOrEmpty(TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)) Then
                             _OrdenPorDefecto = _OrdenPorDefecto + dsDatagridControl.Columnas(Index).nombre + TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)
                         End If
                     Else
                         If Not String.IsNullOrEmpty(TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)) Then
-                            _OrdenPorDefecto = _OrdenPorDefecto + "," & dsDatagridControl.Columnas(Index).nombre + TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)
+                            _OrdenPorDefecto = _OrdenPorDefecto + If(String.IsNullOrEmpty(_OrdenPorDefecto), "", ",") & dsDatagridControl.Columnas(Index).nombre + TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)
                         End If
                     End If
                 End If
-                ' The display text takes the running sort string and replaces this column's nombre
-                ' with its titulo, so the label shows column titles instead of field names. This
-                ' getter only appends to _strOrdenamientoMostrar and never resets it.
-                _strOrdenamientoMostrar = _strOrdenamientoMostrar + _OrdenPorDefecto.Replace(dsDatagridControl.Columnas(Index).nombre, dsDatagridControl.Columnas(Index).titulo)
+                ' The display text adds this column's titulo with its sort suffix, so the label
+                ' shows column titles instead of field names. This getter only appends to
+                ' _strOrdenamientoMostrar and never resets it.
+                If Not String.IsNullOrEmpty(TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)) Then OrdenMostrar = OrdenMostrar + If(String.IsNullOrEmpty(OrdenMostrar), "", ",") + dsDatagridControl.Columnas(Index).titulo + TipoDeOrdenamiento(dsDatagridControl.Columnas(Index).tipoorden)
             Next
+            _strOrdenamientoMostrar = _strOrdenamientoMostrar + OrdenMostrar
             'Es la primera vez que debe colocar el order default
             If _TipoAdicionColumnas = TipoAdicionColumnas.Manual And String.IsNullOrEmpty(_OrdenPorDefecto) Then
                 For Index = 0 To dsDatagridControl.Columnas.Count - 1
