@@ -67,6 +67,7 @@ Public Class CreateEditMenuItemsForm
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.BtnSave.Enabled = False
         End Try
 
     End Sub
@@ -109,6 +110,10 @@ Public Class CreateEditMenuItemsForm
         Try
             ' Only types 1 and 2 have required fields. Type 2 also needs a parent in TxtRoot. Any
             ' other value passes unchecked.
+            If Me.CmbType1.SelectedValue Is Nothing Then
+                MessageBox.Show(Util.GetResxMessage("TmtMenuItemsValidateType"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
+            End If
             If Me.CmbType1.SelectedValue = 1 Then
                 If Me.TxtName.Text = String.Empty Then
                     MessageBox.Show(Util.GetResxMessage("TmtMenuItemsValidateName"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Error)
