@@ -98,8 +98,7 @@ Public Class CreateEditVehiclesForm
     End Sub
     ''' <summary>
     ''' This runs off the UI thread, so it only fills fields and never touches controls. If it
-    ''' fails, the lists not yet built stay Nothing, and binding in RunWorkerCompleted then fails
-    ''' inside its own Try.
+    ''' fails, the error is passed on to RunWorkerCompleted, which reports it.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
@@ -129,12 +128,11 @@ Public Class CreateEditVehiclesForm
 
             For Each drop As DropDownListItem In Vehicles
                 LVehicles.Add(drop.Display)
-                ' Hashtable.Add throws on a repeated key. Two vehicles with the same Display text
-                ' end the loading here, through the Catch below.
-                HVehicles.Add(drop.Display, drop.Value)
+                ' A repeated Display text keeps the value of the last vehicle with that text.
+                HVehicles(drop.Display) = drop.Value
             Next
         Catch ex As Exception
-            Debug.WriteLine(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -145,6 +143,9 @@ Public Class CreateEditVehiclesForm
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
             Try
+                If e.Error IsNot Nothing Then
+                    Throw e.Error
+                End If
                 CmbVehicleType.DataSource = VehicleType
                 CmbVehicleType.ValueMember = "Value"
                 CmbVehicleType.DisplayMember = "Display"
@@ -189,7 +190,7 @@ Public Class CreateEditVehiclesForm
                     TxtCode.Text = Key
                 End If
             Catch ex As Exception
-                Debug.WriteLine(ex.Message)
+                MessageBox.Show(ex.Message, Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             ' This is set even when binding fails.
@@ -330,11 +331,10 @@ Public Class CreateEditVehiclesForm
 
     Private Sub CmbBrand_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbBrand.SelectedIndexChanged
         Try
-            ' A brand value of 0 leaves the previous model list in place. With no brand selected,
-            ' SelectedItem is Nothing, and the exception is rethrown to the caller.
-            If Long.Parse(CmbBrand.SelectedItem.Value) <> 0 Then
+            ' A brand value of 0, or no brand selected, leaves the previous model list in place.
+            If CmbBrand.SelectedItem IsNot Nothing AndAlso Long.Parse(CmbBrand.SelectedItem.Value) <> 0 Then
                 'Cargar Modelos
-                VehicleModels = Me.TmtnVehicleModelsDao.GetDropDownList(Convert.ToInt64(CmbBrand.SelectedValue))
+                VehicleModels = Me.TmtnVehicleModelsDao.GetDropDownList(Convert.ToInt64(CmbBrand.SelectedItem.Value))
                 LVehicleModels = New AutoCompleteStringCollection()
                 For Each drop As DropDownListItem In VehicleModels
                     LVehicleModels.Add(drop.Display)
