@@ -273,13 +273,13 @@ Public Class MainFrm
             Dim oElmntChild As XmlElement
             For Each dir As DirectoryInfo In directoryInfo.GetDirectories()
                 ' Each folder becomes an element named after it; a name that is not a valid XML
-                ' name throws, and the catch below drops the rest of that level's subfolders.
+                ' name throws, and the catch below passes the error on so no manifest is saved.
                 oElmntChild = xmlDoc.CreateElement(dir.Name)
                 oElmntRoot.AppendChild(oElmntChild)
                 createRootNode(xmlDoc, oElmntChild, dir.FullName)
             Next
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            Throw
         End Try
     End Sub
 
