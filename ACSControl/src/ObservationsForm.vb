@@ -89,14 +89,18 @@ Public Class ObservationsForm
                 LIncidentTypes.Add(oItm.Display)
             Next
         Catch ex As Exception
-            ' Errors only go to debug output, so RunWorkerCompleted still runs and binds whatever
-            ' the fields hold, leaving the list empty.
+            ' Errors go to debug output and are passed on to RunWorkerCompleted, which shows them.
             Debug.WriteLine(ex.Message)
+            Throw
         End Try
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
+            If e.Error IsNot Nothing Then
+                MessageBox.Show(e.Error.Message, Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
             '' Inicializamos el combito donde se lista los tipos de incidentes
             Me.CmbIncidentTypes.DataSource = IncidentTypes
             ' These replace the designer's member names and must match the DropDownListItem
@@ -135,7 +139,7 @@ Public Class ObservationsForm
     Private Function ValidateFields()
         Try
             ' In VB, comparing a string to Nothing is also true for an empty string.
-            If Me.CmbIncidentTypes.Text = Nothing Then
+            If Me.CmbIncidentTypes.Text = Nothing OrElse Me.CmbIncidentTypes.SelectedIndex < 0 Then
                 MessageBox.Show(Util.GetResxMessage("ObservationsValidateIncident"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
