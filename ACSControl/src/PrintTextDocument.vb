@@ -28,6 +28,11 @@ Public Class PrintTextDocument
 
     Public Sub SampleContent()
 
+        If Document IsNot Nothing Then
+            For Each item In Document
+                item.Font.Dispose()
+            Next
+        End If
         Document = New List(Of LineString)
 
         Dim Nor As New Font("Consolas", 9, FontStyle.Regular)
