@@ -107,7 +107,7 @@ Public Class QueryRecordsForm
             CmbCities.SelectedValue = ctx.Branch.BRC_CITY_ID
             CmbBranches.SelectedValue = ctx.Branch.BRC_ID
         Catch ex As Exception
-            Debug.WriteLine(ex.Message)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
         End Try
     End Sub
