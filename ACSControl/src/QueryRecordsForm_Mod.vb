@@ -123,9 +123,9 @@ Handles BackgroundWorker1.RunWorkerCompleted
             Me.CmbBranches.SelectedValue = References.ctx.Branch.BRC_ID
 
         Catch ex As Exception
-            ' On failure the message goes only to debug output, and the combos keep whatever state
+            ' On failure the message is shown to the user, and the combos keep whatever state
             ' they had reached.
-            Debug.WriteLine(ex.Message)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
 
