@@ -242,12 +242,14 @@ Public Class QueryRecordsInstallationPersonalForm
     End Sub
 
     Private WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
+    Dim PhotoPending As Boolean
     Public Sub StartWorker1()
         If BackgroundWorker1.IsBusy Then
+            PhotoPending = True
         Else
             ' RunWorkerAsync throws InvalidOperationException while the worker is busy, so
-            ' requests made during a running load are dropped. The photo then shown is for the
-            ' CurrentKey read when DoWork started.
+            ' requests made during a running load are held and run again when it completes,
+            ' with the latest CurrentKey.
             BackgroundWorker1.RunWorkerAsync()
         End If
     End Sub
@@ -270,6 +272,7 @@ Public Class QueryRecordsInstallationPersonalForm
 
         Catch ex As Exception
             ' Failures go only to debug output; the worker thread shows nothing to the user.
+            Photo = Nothing
             Debug.WriteLine(ex.Message)
         End Try
 
@@ -285,6 +288,11 @@ Public Class QueryRecordsInstallationPersonalForm
 
     Private Sub RunWorkCompleted()
 
+        If PhotoPending Then
+            PhotoPending = False
+            StartWorker1()
+            Exit Sub
+        End If
         DrawFoto(Photo)
 
 
@@ -320,7 +328,9 @@ Public Class QueryRecordsInstallationPersonalForm
         Try
 
             If o Is Nothing Then
+                Dim oldImage As Image = Me.FotoPictureBox.Image
                 Me.FotoPictureBox.Image = Nothing
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 Exit Sub
             End If
 
@@ -331,7 +341,13 @@ Public Class QueryRecordsInstallationPersonalForm
             Else
                 ' Bitmap.FromStream needs its stream for as long as the image lives. Copying it
                 ' into a new Bitmap at the box size removes that dependence on ms.
-                Me.FotoPictureBox.Image = New Bitmap(Bitmap.FromStream(ms), Me.FotoPictureBox.Size)
+                Using ms
+                    Using srcImage As Image = Bitmap.FromStream(ms)
+                        Dim previousImage As Image = Me.FotoPictureBox.Image
+                        Me.FotoPictureBox.Image = New Bitmap(srcImage, Me.FotoPictureBox.Size)
+                        If previousImage IsNot Nothing Then previousImage.Dispose()
+                    End Using
+                End Using
 
             End If
 
@@ -380,12 +396,13 @@ Public Class QueryRecordsInstallationPersonalForm
 
         ' The dialog receives the REC_ID of the selected row; the list is reloaded only when it
         ' returns OK.
-        Dim ObservationsPopup As New ObservationsForm(ctx, Util.Action.Edit, BRIVIVIADatagridControl1.FilaActual("REC_ID"))
-        ObservationsPopup.ShowDialog()
+        Using ObservationsPopup As New ObservationsForm(ctx, Util.Action.Edit, BRIVIVIADatagridControl1.FilaActual("REC_ID"))
+            ObservationsPopup.ShowDialog()
 
-        If ObservationsPopup.DialogResult = DialogResult.OK Then
-            LoadDatos(False)
-        End If
+            If ObservationsPopup.DialogResult = DialogResult.OK Then
+                LoadDatos(False)
+            End If
+        End Using
     End Sub
 
 End Class
