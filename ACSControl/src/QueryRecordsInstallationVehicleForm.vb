@@ -79,6 +79,7 @@ Public Class QueryRecordsInstallationVehicleForm : Implements CCLIDatagridContro
             BtnSearch.Enabled = False
             ' A new context and DAO are built on every load. Any code holding the previous Context
             ' (such as the delete handler) must finish with it before this call.
+            If Context IsNot Nothing Then Context.Dispose()
             Context = New AcsContext
             Me.TmtnVehicleRecordsDao = New TmtnVehicleRecordsDao(Context)
             ' The page rows and the total count are both queried for the same branch id, so the
