@@ -125,20 +125,23 @@ Public Class QueryVehicleRecordsForm
             HVehicles = New Hashtable
             For Each item As DropDownListItem In Vehicles
                 LVehicles.Add(item.Display)
-                ' Hashtable.Add throws on a display text already present. The catch below then
-                ' ends the loop, so vehicles after the duplicate get neither a suggestion nor an
-                ' id.
-                HVehicles.Add(item.Display, item.Value)
+                ' A repeated display text keeps the id of the last vehicle with that text.
+                HVehicles(item.Display) = item.Value
             Next
         Catch ex As Exception
-            ' Failures are only written to Debug. RunWorkerCompleted still runs and binds whatever
-            ' lists were loaded before the failure.
+            ' Failures are written to Debug and passed on, so RunWorkerCompleted receives them in
+            ' e.Error.
             Debug.WriteLine(ex.Message)
+            Throw
         End Try
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
+            If e.Error IsNot Nothing Then
+                BRIVIVIAUtilidades.ShowError(e.Error)
+                Return
+            End If
 
             CmbVehicleRecordType.DataSource = VehicleRecordType
             CmbVehicleRecordType.ValueMember = "Value"
@@ -235,8 +238,8 @@ Public Class QueryVehicleRecordsForm
 
             ' Vehicles match by exact display text, because the Hashtable uses case-sensitive
             ' string keys. Any other text, including empty, leaves VEH_ID at 0. HVehicles is
-            ' filled by the worker, so BtnSearch stays disabled until then.
-            If HVehicles.ContainsKey(TxtVehicle.Text) Then
+            ' filled by the worker and is Nothing until then, which also leaves VEH_ID at 0.
+            If HVehicles IsNot Nothing AndAlso HVehicles.ContainsKey(TxtVehicle.Text) Then
                 VEH_ID = HVehicles.Item(TxtVehicle.Text)
             End If
 
