@@ -108,14 +108,14 @@ Public Class QueryVehiclesForm
             HVehicles = New Hashtable
             For Each item As DropDownListItem In Vehicles
                 LVehicles.Add(item.Display)
-                ' Hashtable.Add throws on a duplicate key. If two vehicles share a Display text,
-                ' the loop stops there and the exception only goes to Debug, so LVehicles and
-                ' HVehicles end up partial.
-                HVehicles.Add(item.Display, item.Value)
+                ' Two vehicles may share a Display text. The indexer keeps the last Value for it
+                ' instead of throwing, so the loop goes on and the lists stay complete.
+                HVehicles(item.Display) = item.Value
 
             Next
         Catch ex As Exception
             Debug.WriteLine(ex.Message())
+            Throw
         End Try
 
     End Sub
@@ -127,6 +127,9 @@ Public Class QueryVehiclesForm
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         Try
+            If e.Error IsNot Nothing Then
+                TorreVo.BRIVIVIAUtilidades.ShowError(e.Error)
+            End If
 
             'TIPO
             CmbVehicleType.DataSource = VehicleType
