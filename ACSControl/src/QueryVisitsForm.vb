@@ -125,10 +125,9 @@ Public Class QueryVisitsForm
 
             For Each item In Vehicles
                 LVehicle.Add(item.Display)
-                ' A repeated display text makes Add throw, which ends the loop. The catch below
-                ' only logs it, so later vehicles are left out of both the suggestions and the
-                ' lookup.
-                HVehicle.Add(item.Display, item.Value)
+                ' A repeated display text keeps the value of the last vehicle with that text, so
+                ' later vehicles still reach both the suggestions and the lookup.
+                HVehicle(item.Display) = item.Value
             Next
 
         Catch ex As Exception
@@ -289,7 +288,7 @@ Public Class QueryVisitsForm
                 ' Only an exact, case-sensitive match of the full display text gives an id.
                 ' Partial or unknown text searches with 0. HVehicle is filled by the background
                 ' worker, which is why search stays disabled until the worker completes.
-                If HVehicle.ContainsKey(TxtVehicle.Text) Then
+                If HVehicle IsNot Nothing AndAlso HVehicle.ContainsKey(TxtVehicle.Text) Then
                     VehicleID = CLng(HVehicle(TxtVehicle.Text))
                 End If
 
