@@ -32,16 +32,15 @@ Public Class SecurityContext
                           ByVal Branch As TMTN_BRANCHES) As Boolean
 
         Try
-            'Aplicamos la codificacion del password a SHA1
-            _SqlProvider.LoginService(Username, SHA1Encode(Password), Branch.BRC_ID)
-
-            Me.Branch = Branch
-
             Try
+                'Aplicamos la codificacion del password a SHA1
+                _SqlProvider.LoginService(Username, SHA1Encode(Password), Branch.BRC_ID)
             Catch ex As Exception
                 Logout()
                 Throw New Exception("Usuario no autorizado!")
             End Try
+
+            Me.Branch = Branch
 
             Return IsAuthenticated
         Catch ex As Exception
