@@ -49,6 +49,7 @@ Partial Public Class SecurityFormAdvanced
     End Sub
 
     Private Sub ReloadContext()
+        If Context IsNot Nothing Then Context.Dispose()
         Context = New AcsContext
         System.Diagnostics.Debug.WriteLine(Context.Configuration.LazyLoadingEnabled)
         System.Diagnostics.Debug.WriteLine(Context.Configuration.AutoDetectChangesEnabled)
@@ -237,6 +238,7 @@ Partial Public Class SecurityFormAdvanced
             Next
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
             ActionsTabUsers()
             Me.Cursor = Cursors.Default
@@ -386,8 +388,8 @@ Partial Public Class SecurityFormAdvanced
                     Using ResMgr As New ResXResourceSet(My.Resources.langFile)
                         TxtUserName.Tag = False
                         boolCargando = True
-                        MessageBox.Show("Error" _
-                                        , ResMgr.GetString("TsecUserNameExists"), MessageBoxButtons.OK _
+                        MessageBox.Show(ResMgr.GetString("TsecUserNameExists") _
+                                        , "Error", MessageBoxButtons.OK _
                                         , MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         TxtUserName.Focus()
                     End Using
@@ -428,8 +430,8 @@ Partial Public Class SecurityFormAdvanced
                         Try
                             boolCargando = True
                             Using ResMgr As New ResXResourceSet(My.Resources.langFile)
-                                MessageBox.Show("Error" _
-                                        , ResMgr.GetString("TsecUserNameExists"), MessageBoxButtons.OK _
+                                MessageBox.Show(ResMgr.GetString("TsecUserNameExists") _
+                                        , "Error", MessageBoxButtons.OK _
                                         , MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             End Using
                             TxtUserName.Focus()
@@ -445,6 +447,7 @@ Partial Public Class SecurityFormAdvanced
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
             boolCargando = False
         End Try
@@ -474,6 +477,7 @@ Partial Public Class SecurityFormAdvanced
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
             Me.Cursor = Cursors.Default
         End Try
