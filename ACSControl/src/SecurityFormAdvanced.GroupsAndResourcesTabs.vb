@@ -388,7 +388,7 @@ Partial Public Class SecurityFormAdvanced
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -907,14 +907,14 @@ Partial Public Class SecurityFormAdvanced
                 If Me.TxtResourcesName.Tag = True Then
 
                     Me.UpdateCurrentResource(Resource)
-                    Me.TxtResourcesName.Tag = False
                     Context.SaveChanges()
+                    Me.TxtResourcesName.Tag = False
                 End If
 
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
             Me.Cursor = Cursors.Default
         End Try
