@@ -23,7 +23,7 @@ Public Class TMTN_DEVICE_TYPES
     Public Property DVT_VERSION As Long
     'Trạng thái xóa
     Public Property DVT_DELETED As String
-    Public Overridable Property TMTN_DEVICES As TMTN_DEVICES
+    Public Overridable Property TMTN_DEVICES As ICollection(Of TMTN_DEVICES) = New HashSet(Of TMTN_DEVICES)
     ''' <summary>
     ''' Starts as an empty set, so items can be added to a new instance without a Nothing check.
     ''' Overridable lets Entity Framework proxies lazy-load it.
