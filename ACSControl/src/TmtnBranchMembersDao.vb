@@ -21,7 +21,7 @@ Public Class TmtnBranchMembersDao
                 ).ToList
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
