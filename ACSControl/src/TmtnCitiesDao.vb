@@ -63,8 +63,9 @@ Public Class TmtnCitiesDao
                         Join branches In Context.TMTN_BRANCHES On o.CIT_ID Equals branches.BRC_CITY_ID
                         Where o.CIT_DELETED = "N" AndAlso o.CIT_ENABLED = "Y" _
                         AndAlso branches.BRC_ENABLED = "Y"
-                        Order By o.CIT_NAME Descending
-                        Select New With {o.CIT_ID, o.CIT_NAME}
+                        Select o.CIT_ID, o.CIT_NAME
+                        Distinct
+                        Order By CIT_NAME Descending
 
 
             Dim Result As New List(Of DropDownListItem)
