@@ -102,6 +102,7 @@ Public Class TmtnPersonsDao
             ' Add only queues the insert on the shared context, so nothing is written until the
             ' caller saves it.
             Context.TMTN_PERSONS.Add(o)
+            Return o
         Catch ex As Exception
             Throw
         End Try
