@@ -63,6 +63,7 @@ Public Class TmtnSyncFlowDao
             ' the context is saved.
             o.SFW_ID = Util.GetSequence("TMTN_SYNC_FLOW_SEQ", Context)
             Context.TMTN_SYNC_FLOW.Add(o)
+            Return o
         Catch ex As Exception
             Throw
         End Try
@@ -81,6 +82,7 @@ Public Class TmtnSyncFlowDao
             Stored.SFW_MODIFIED_ON = DateTime.Now()
             ' This saves every pending change in the shared context, not just this update.
             Context.SaveChanges()
+            Return Stored
         Catch ex As Exception
             Throw ex
         End Try
