@@ -85,6 +85,7 @@ Public Class TmtnVisitsDao
             ' generated on insert.
             o.VST_ID = Util.GetSequence("TREC_VISITS_SEQ", Context)
             Context.TREC_VISITS.Add(o)
+            Return o
         Catch ex As Exception
             Throw
         End Try
