@@ -43,8 +43,8 @@ Public Class TsecResourcesDao
             o.RSC_MODIFIED_ON = Date.Now
             o.RSC_VERSION = 1
             o.RSC_DELETED = "N"
-            o.RSC_ID = GetSequence("TSEC_RESOURCES_SEQ", Context)
             Context.TSEC_RESOURCES.Add(o) 'Adding object in Dbset
+            Return o
         Catch ex As Exception
             Throw
         End Try
