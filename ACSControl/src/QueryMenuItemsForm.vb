@@ -77,6 +77,7 @@ Public Class QueryMenuItemsForm
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             ' Each load builds a new Context and DAO, so a search reads current rows instead of
             ' entities held by an earlier context.
+            If Context IsNot Nothing Then Context.Dispose()
             Context = New AcsContext()
             TmtnMenuItemsDao = New TmtnMenuItemsDao(Context)
             ' Empty boxes in VB compare equal to Nothing, so a blank root box sends Nothing while

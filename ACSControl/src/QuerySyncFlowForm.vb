@@ -74,6 +74,7 @@ Public Class QuerySyncFlowForm
             Cursor.Current = Cursors.WaitCursor
 			' A new context and DAO are built on every load, so rows saved by the add or edit form
 			' through References.ctx are read fresh rather than from an older context's cache.
+			If Context IsNot Nothing Then Context.Dispose()
 			Context = New AcsContext()
 			TmtnSyncFlowDao = New TmtnSyncFlowDao(Context)
 			' Both GetList and GetListCount filter on the same TxtName.Text, so the total count
