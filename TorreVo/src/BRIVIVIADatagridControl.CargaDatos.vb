@@ -96,9 +96,9 @@ Partial Public Class BRIVIVIADatagridControl
 
                     oData = BRIVIVIAUtilidades.TipoDeDato(Type.GetType(campo.tipodato))
                     If campo.checkboxvalorhomologado Then
-                        ' Any value other than the trimmed "true" text becomes False. This path
-                        ' skips the default filling.
-                        If newRow.Item(campo.nombre) = campo.CheckBoxValorHomologadoVerdadero.Trim Then
+                        ' Any value other than the trimmed "true" text, a null too, becomes False.
+                        ' This path skips the default filling.
+                        If Not newRow.IsNull(campo.nombre) AndAlso newRow.Item(campo.nombre) = campo.CheckBoxValorHomologadoVerdadero.Trim Then
                             newRow.Item(campo.nombre) = True
                         Else
                             newRow.Item(campo.nombre) = False
@@ -225,7 +225,7 @@ Partial Public Class BRIVIVIADatagridControl
                             Next
                         End If
                         If cColumna.checkboxvalorhomologado Then
-                            If cRow.Item(cColumna.nombre) = cColumna.CheckBoxValorHomologadoVerdadero.Trim Then
+                            If Not cRow.IsNull(cColumna.nombre) AndAlso cRow.Item(cColumna.nombre) = cColumna.CheckBoxValorHomologadoVerdadero.Trim Then
                                 cRow.Item(cColumna.nombre) = True
                             Else
                                 cRow.Item(cColumna.nombre) = False
