@@ -61,6 +61,7 @@ Public Class TmtnEmployeesDao
         .EMP_ID = Util.GetSequence("TMTN_EMPLOYEES_SEQ", Context)
       End With
       Context.TMTN_EMPLOYEES.Add(o)
+      Return o
     Catch ex As Exception
       Throw
     End Try
@@ -90,6 +91,7 @@ Public Class TmtnEmployeesDao
       End With
       ' This saves every pending change in the shared context, not only this row.
       Context.SaveChanges()
+      Return oToBeUpdated
     Catch ex As Exception
       Throw
     End Try

@@ -98,7 +98,7 @@ Public Class TmtnVehicleRecordsDao
             o.VRC_ID = Util.GetSequence("TREC_VEHICLE_RECORDS_SEQ", Context)
 
             Context.TREC_VEHICLE_RECORDS.Add(o)
-
+            Return o
         Catch ex As Exception
             Throw
         End Try
@@ -122,6 +122,7 @@ Public Class TmtnVehicleRecordsDao
             tbl.VRC_MODIFIED_BY = UName
             tbl.VRC_MODIFIED_ON = DateTime.Now
             Context.SaveChanges()
+            Return tbl
         Catch ex As Exception
             Throw ex
         End Try

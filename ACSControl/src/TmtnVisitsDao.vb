@@ -109,6 +109,7 @@ Public Class TmtnVisitsDao
             EditObj.VST_MODIFIED_BY = UName
             EditObj.VST_MODIFIED_ON = DateTime.Now
             Context.SaveChanges()
+            Return EditObj
         Catch ex As Exception
             Throw ex
         End Try

@@ -191,9 +191,8 @@ Public Class TsecUsersDao
             o.USR_MODIFIED_ON = DateTime.Now
             o.USR_VERSION = 1
             o.USR_DELETED = "N"
-            o.USR_ID = GetSequence("TSEC_USERS_SEQ", Context)
             Context.TSEC_USERS.Add(o)
-
+            Return o
         Catch ex As Exception
             Throw
         End Try
