@@ -26,11 +26,13 @@ Module Db
         Scalar(Database, Sql, Values)
     End Sub
 
-    ''' <summary>A sync flow for this test machine to the reader database, its password as Crypto.Decrypt(.., Key) reads it.</summary>
-    Public Sub SyncFlowTo(Key As String)
+    ''' <summary>Readers sync flows (ids 900 on) for this test machine to the reader database, its password as Crypto.Decrypt(.., Key) reads it.</summary>
+    Public Sub SyncFlowTo(Key As String, Optional Readers As Integer = 1)
         Exec("acs", "DELETE FROM TMTN_SYNC_FLOW WHERE SFW_LOCALHOST_UID = :P0", Machine)
-        Exec("acs", "INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (:P0, :P1, :P2, :P3, :P4, :P5, :P6, :P7, :P8, NOW(), NOW(), :P9, :P10)",
-             900, "test", Machine, "127.0.0.1", "13306", "acsreader", "ACSREADER", Encrypt("reader_pw", Key), "Y", 1, "N")
+        For i = 0 To Readers - 1
+            Exec("acs", "INSERT INTO TMTN_SYNC_FLOW (SFW_ID, SFW_NAME, SFW_LOCALHOST_UID, SFW_HOSTNAME, SFW_PORT, SFW_SERVICE_NAME, SFW_USERNAME, SFW_PASSWORD, SFW_ENABLED, SFW_CREATED_ON, SFW_MODIFIED_ON, SFW_VERSION, SFW_DELETED) VALUES (:P0, :P1, :P2, :P3, :P4, :P5, :P6, :P7, :P8, NOW(), NOW(), :P9, :P10)",
+             900 + i, "test", Machine, "127.0.0.1", "13306", "acsreader", "ACSREADER", Encrypt("reader_pw", Key), "Y", 1, "N")
+        Next
     End Sub
 
     Private Function Encrypt(Text As String, Key As String) As String

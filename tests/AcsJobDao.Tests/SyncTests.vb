@@ -15,6 +15,12 @@ Public Class SyncTests
         Db.Person(1001, "Ana Gomez Ruiz", 2)
         Call New TmtnPersonsDao(False, 1, Db.Machine).LoadPersons(1001L)
         Assert.Equal("Ana Gomez Ruiz", Db.Scalar("acsreader", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_ID = :P0", 1001))
+
+        ' Two reader flows: each pass reads its own reader's rows, so the second does not fail on the first's.
+        Db.SyncFlowTo("CRYPTO_KEY_PLACEHOLDER", 2)
+        Db.Person(1001, "Ana Ruiz", 3)
+        Call New TmtnPersonsDao(False, 1, Db.Machine).LoadPersons(1001L)
+        Assert.Equal("Ana Ruiz", Db.Scalar("acsreader", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_ID = :P0", 1001))
     End Sub
 
     <Fact>
@@ -29,6 +35,11 @@ Public Class SyncTests
         Db.Exec("acs", "UPDATE TMTN_EMPLOYEES SET EMP_EMAIL = :P1, EMP_VERSION = :P2 WHERE EMP_ID = :P0", 2001, "c@d.co", 2)
         Call New TmtnEmployeesDao(False, 1, Db.Machine).LoadEmployees(1002L)
         Assert.Equal("c@d.co", Db.Scalar("acsreader", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 2001))
+
+        Db.SyncFlowTo("<CRYPTO_KEY>", 2)
+        Db.Exec("acs", "UPDATE TMTN_EMPLOYEES SET EMP_EMAIL = :P1, EMP_VERSION = :P2 WHERE EMP_ID = :P0", 2001, "e@f.co", 3)
+        Call New TmtnEmployeesDao(False, 1, Db.Machine).LoadEmployees(1002L)
+        Assert.Equal("e@f.co", Db.Scalar("acsreader", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 2001))
     End Sub
 
     <Fact>
@@ -43,6 +54,11 @@ Public Class SyncTests
         Db.Exec("acs", "UPDATE TREC_VISITS SET VST_REASON = :P1, VST_VERSION = :P2 WHERE VST_ID = :P0", 3001, "Entrega", 2)
         Call New TrecVisitsDao(False, 1, Db.Machine).LoadVisits(1003L)
         Assert.Equal("Entrega", Db.Scalar("acsreader", "SELECT VST_REASON FROM TREC_VISITS WHERE VST_ID = :P0", 3001))
+
+        Db.SyncFlowTo("Crypt0", 2)
+        Db.Exec("acs", "UPDATE TREC_VISITS SET VST_REASON = :P1, VST_VERSION = :P2 WHERE VST_ID = :P0", 3001, "Retiro", 3)
+        Call New TrecVisitsDao(False, 1, Db.Machine).LoadVisits(1003L)
+        Assert.Equal("Retiro", Db.Scalar("acsreader", "SELECT VST_REASON FROM TREC_VISITS WHERE VST_ID = :P0", 3001))
     End Sub
 
     <Fact>
@@ -57,6 +73,11 @@ Public Class SyncTests
         Db.Exec("acs", "UPDATE TMTN_FINGERPRINTS SET FGP_FINGERPRINT = :P1, FGP_VERSION = :P2 WHERE FGP_ID = :P0", 4001, New Byte() {9}, 2)
         Call New TmtnFingerPrintsDao(False, 1, Db.Machine).LoadFingerPrints(1004L)
         Assert.Equal(New Byte() {9}, Db.Scalar("acsreader", "SELECT FGP_FINGERPRINT FROM TMTN_FINGERPRINTS WHERE FGP_ID = :P0", 4001))
+
+        Db.SyncFlowTo("<encryption-key>", 2)
+        Db.Exec("acs", "UPDATE TMTN_FINGERPRINTS SET FGP_FINGERPRINT = :P1, FGP_VERSION = :P2 WHERE FGP_ID = :P0", 4001, New Byte() {7}, 3)
+        Call New TmtnFingerPrintsDao(False, 1, Db.Machine).LoadFingerPrints(1004L)
+        Assert.Equal(New Byte() {7}, Db.Scalar("acsreader", "SELECT FGP_FINGERPRINT FROM TMTN_FINGERPRINTS WHERE FGP_ID = :P0", 4001))
     End Sub
 
 End Class
