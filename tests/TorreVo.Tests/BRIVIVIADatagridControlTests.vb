@@ -166,12 +166,17 @@ Public Class BRIVIVIADatagridControlTests
     Public Sub DataSourceDeTabla_CargaLasColumnasDefinidasYReemplazaValores()
         Dim grilla = NuevaGrilla()
         grilla.AgregarColumnas("Estado", "Estado", True, GetType(String), TipoCampoDataGridView.TextBox, True, True, True, TipoOrden.PorDefecto, True, True, ReemplazarValores:="A,Activo;I,Inactivo")
+        ' A check box column with homologated values, as the menu items' MIT_SHOWDIALOG; a null reads as unchecked.
+        grilla.AgregarColumnas("Dialogo", "Dialogo", True, GetType(String), TipoCampoDataGridView.CheckBox, True, True, True, TipoOrden.PorDefecto, True, True, CheckBoxConValoresHomologados:=True, CheckBoxValorHomologadoVerdadero:="Y", CheckBoxValorHomologadoFalso:="N")
+        ' A failed load shows an error box: it is closed, so the wait below fails instead of hanging.
+        AlAbrir(Of Form)(Sub(d) d.Close(), Function(f) f.Text = "Error")
         Dim tabla As New DataTable
         tabla.Columns.Add("Id", GetType(Long))
         tabla.Columns.Add("Estado", GetType(String))
         tabla.Columns.Add("Otra", GetType(String))
-        tabla.Rows.Add(7, "A", "x")
-        tabla.Rows.Add(8, "I", "y")
+        tabla.Columns.Add("Dialogo", GetType(String))
+        tabla.Rows.Add(7, "A", "x", "Y")
+        tabla.Rows.Add(8, "I", "y", DBNull.Value)
 
         Esperar(grilla, Sub() grilla.DataSource(tabla, 2))
 
@@ -179,6 +184,7 @@ Public Class BRIVIVIADatagridControlTests
         Assert.Equal(2, grilla.BRIVIVIADataGridView.RowCount)
         Assert.Equal({"ACTIVO", "INACTIVO"}, datos.Select(Function(r) r("Estado").ToString()).ToArray())
         Assert.False(datos.Columns.Contains("Otra"))
+        Assert.Equal({True, False}, datos.Select(Function(r) CBool(r("Dialogo"))).ToArray())
     End Sub
 
 End Class
