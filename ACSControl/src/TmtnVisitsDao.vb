@@ -85,6 +85,7 @@ Public Class TmtnVisitsDao
             ' generated on insert.
             o.VST_ID = Util.GetSequence("TREC_VISITS_SEQ", Context)
             Context.TREC_VISITS.Add(o)
+            Return o
         Catch ex As Exception
             Throw
         End Try
@@ -108,6 +109,7 @@ Public Class TmtnVisitsDao
             EditObj.VST_MODIFIED_BY = UName
             EditObj.VST_MODIFIED_ON = DateTime.Now
             Context.SaveChanges()
+            Return EditObj
         Catch ex As Exception
             Throw ex
         End Try
