@@ -132,6 +132,7 @@ Public Class CreateEditVehiclesForm
                 HVehicles(drop.Display) = drop.Value
             Next
         Catch ex As Exception
+            Debug.WriteLine(ex.Message)
             Throw
         End Try
     End Sub
