@@ -77,7 +77,7 @@ Public Class TsecGroupMembersDao
                              Select grm
                              Order By grm.USR_NAME).ToList
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
@@ -89,7 +89,7 @@ Public Class TsecGroupMembersDao
                              Select grm
                              Order By grm.GRP_NAME).ToList
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 

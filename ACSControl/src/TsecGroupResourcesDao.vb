@@ -58,7 +58,7 @@ Public Class TsecGroupResourcesDao
                              Select grr
                              Order By grr.GRP_NAME).ToList
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 

@@ -92,7 +92,7 @@ Public Class TsecUsersDao
             Return query.FirstOrDefault
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
@@ -271,7 +271,7 @@ Public Class TsecUsersDao
             End While
             Return lst
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -296,7 +296,7 @@ Public Class TsecUsersDao
             End While
             Return lst
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -321,7 +321,7 @@ Public Class TsecUsersDao
             End While
             Return lst
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
     Function GetListWoDepot(DepotId As Long, Optional UserName As String = Nothing) As List(Of TSEC_USERS)
@@ -344,7 +344,7 @@ Public Class TsecUsersDao
             End While
             Return lst
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 End Class
