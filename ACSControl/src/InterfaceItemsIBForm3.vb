@@ -225,11 +225,9 @@ Public Class InterfaceItemsIBForm3
                         EmployeeVal.EMP_BIRTH_DATE = Row.EMP_BIRTH_DATE
                         EmployeeVal.EMP_HIRE_DATE = Row.EMP_HIRE_DATE
                         EmployeeVal.EMP_ENABLED = Row.EMP_ENABLED
-                        EmployeeVal.EMP_CREATED_BY = ctx.UserName
-                        EmployeeVal.EMP_CREATED_ON = Now
                         EmployeeVal.EMP_MODIFIED_BY = ctx.UserName
                         EmployeeVal.EMP_MODIFIED_ON = Now
-                        EmployeeVal.EMP_VERSION = 1
+                        EmployeeVal.EMP_VERSION = EmployeeVal.EMP_VERSION + 1
                         EmployeeVal.EMP_DELETED = "N"
                         EmployeeVal.EMP_ENABLED = "Y"
                     End If

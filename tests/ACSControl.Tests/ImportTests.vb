@@ -82,6 +82,9 @@ Public Class ImportTests
         Assert.Equal(2L, CLng(SqlValue("acs", "SELECT PER_VERSION FROM TMTN_PERSONS WHERE PER_ID = :P0", 9222)))
         Assert.Equal("olga@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222))
         Assert.Equal(1L, CLng(SqlValue("acs", "SELECT EMP_BRANCH_ID FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222)))
+        ' The updated employee keeps its creator and goes up one version.
+        Assert.Equal(2L, CLng(SqlValue("acs", "SELECT EMP_VERSION FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222)))
+        Assert.IsType(Of DBNull)(SqlValue("acs", "SELECT EMP_CREATED_BY FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222))
         ' The sequences are ahead of the ids given, so the next person or employee created does not collide.
         Assert.True(CLng(SqlValue("acs", "SELECT TMTN_PERSONS_SEQ.NEXTVAL FROM DUAL")) > NewId)
         Dim EmpId = CLng(SqlValue("acs", "SELECT EMP_ID FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", NewId))
