@@ -299,13 +299,15 @@ Public Class InterfaceItemsIBForm2
     End Sub
 
     ''' <summary>
-    ''' Any exception from loading ends here, so RunWorkerCompleted still runs and binds whatever
-    ''' rows reached drlist before the failure.
+    ''' Any exception from loading ends here: it is shown and no row of the failed sheet is kept, so
+    ''' RunWorkerCompleted binds an empty list and no part of the sheet goes on to be saved.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
             Initialize(ctx, parametros)
-        Catch
+        Catch ex As Exception
+            drlist.Clear()
+            MessageBox.Show(ex.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
 

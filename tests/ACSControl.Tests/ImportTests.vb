@@ -47,6 +47,11 @@ Public Class ImportTests
         Assert.Equal(New Date(1990, 1, 2), Preview.DataGridView1.Rows(1).Cells("EMP_BIRTH_DATE").Value)
         Assert.True(Wizard.BtnBack.Enabled)
         CloseWizard()
+        ' A sheet the file does not hold: the error is shown and nothing is previewed.
+        Wizard = Step2("NoExiste$")
+        Assert.Contains(Messages, Function(m) m.StartsWith("No sheet 'NoExiste'"))
+        Assert.Equal(0, CType(Wizard.PnlStep.Controls(0), InterfaceItemsIBForm2).DataGridView1.Rows.Count)
+        CloseWizard()
     End Sub
 
     ''' <summary>One bad row (a branch that does not exist): its error is listed and nothing is saved.</summary>
