@@ -62,9 +62,9 @@ INSERT INTO TMTN_MENU_ITEMS (MIT_ID, MIT_NAME, MIT_OBJECT_NAME, MIT_OBJECT_TYPE,
   (51, 'Empleados', 'CreateEditEmployeesDialog', 'WF', 12, 5, 1, 501, 1, 'Y', 'admin', NOW(), 'admin', NOW(), 1, 'N'),
   (52, 'Importar empleados', 'InterfaceItemsIBMDI', 'WF', 13, 5, 1, 502, 1, 'N', 'admin', NOW(), 'admin', NOW(), 1, 'N');
 
--- The login's version gate: one enabled "UI" row.
+-- The login's version gate: one enabled "UI" row for version "1", the version the login sends.
 INSERT INTO TMTN_VERSION_CONTROL (VCT_ID, VCT_TYPE, VCT_APP_VERSION, VCT_ENABLED, VCT_REPOSITORY_URL, VCT_CREATED_BY, VCT_CREATED_ON, VCT_MODIFIED_BY, VCT_MODIFIED_ON, VCT_VERSION, VCT_DELETED) VALUES
-  (1, 'UI', '1.0.0.0', 'Y', 'http://127.0.0.1/acs/', 'admin', NOW(), 'admin', NOW(), 1, 'N');
+  (1, 'UI', '1', 'Y', 'http://127.0.0.1/acs/', 'admin', NOW(), 'admin', NOW(), 1, 'N');
 
 -- Catalogs the screens list.
 INSERT INTO TMTN_GENDERS (GEN_ID, GEN_NAME, GEN_DELETED) VALUES (1, 'Femenino', 'N'), (2, 'Masculino', 'N');

@@ -34,10 +34,11 @@ Public Class TmtnVersionControlDao
             Dim QueryString = From a In Context.TMTN_VERSION_CONTROL
                 Where a.VCT_DELETED = "N" _
                 AndAlso a.VCT_ENABLED = "Y" _
-                AndAlso a.VCT_TYPE = "UI"
+                AndAlso a.VCT_TYPE = Type _
+                AndAlso a.VCT_APP_VERSION = AppVersion
                 Select a
 
-            ' True when at least one enabled, not-deleted UI row exists.
+            ' True when an enabled, not-deleted row of this type holds this version.
             If QueryString.Count > 0 Then
                 Return True
             End If

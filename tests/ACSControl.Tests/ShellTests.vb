@@ -77,6 +77,8 @@ Public Class ShellTests
         Assert.Equal("Administrador", Main.LblUserName.Text)
         Assert.Equal("Sede Principal", Main.LblBranch.Text)
         Assert.Equal({"Seguridad", "Visitas", "Vehículos", "Registros", "Empleados", "Sesión", "Ventana"}, ShownMenu(Main))
+        ' The version gate lets in the version the login sends, and no other.
+        Assert.False(New SecureService().TmntVersionControlEnableVersion("2", "UI"))
 
         Dim Children = CType(Main.Invoke(Function() Enumerable.Range(0, 2).Select(Function(i) New Form With {.MdiParent = Main, .Visible = True}).ToArray()), Form())
         ClickMenu(Main, "Ventana", "Mosaico vertical")
