@@ -198,8 +198,8 @@ My.Resources.langFile)
         Try
             If Not CmbCities.SelectedValue Is Nothing Then
 
-                ' If CIT_ID cannot convert to Long, the empty Catch keeps the previous branch
-                ' list.
+                ' If the branches cannot be read, the list is emptied and the error shown, so no
+                ' branch of the previous city stays to log in with.
                 Dim CityId As Long = CType(CmbCities.SelectedValue, Long)
                 CmbBranches.DisplayMember = "BRC_NAME"
                 branches = Me.TmtnBranchesDao.GetList(CityId)
@@ -212,6 +212,8 @@ My.Resources.langFile)
                 CleanList(1)
             End If
         Catch ex As Exception
+            CleanList(1)
+            MessageBox.Show("Error; " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
 
     End Sub
@@ -227,7 +229,8 @@ My.Resources.langFile)
 
     End Sub
 
-    Private Sub LoginInputs_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbCities.KeyUp, UsernameTextBox.KeyUp, PasswordTextBox.KeyUp, CmbBranches.KeyUp
+    ' On key down, so the key up of the Enter that closes a warning box reaches no field here.
+    Private Sub LoginInputs_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbCities.KeyDown, UsernameTextBox.KeyDown, PasswordTextBox.KeyDown, CmbBranches.KeyDown
         If e.KeyCode.Equals(Keys.Enter) Then
             ActionForm()
         End If
