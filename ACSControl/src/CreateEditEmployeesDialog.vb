@@ -169,9 +169,11 @@ Public Class CreateEditEmployeesDialog
         Me.Close()
     End Sub
 
-    Private Sub CedulaTextBox_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles CedulaTextBox.KeyUp
+    ' On key down, so the key up of the Enter that closes a warning box does not search again. The
+    ' search waits for the lists to load (FlatLoad), as it uses the context the worker queries.
+    Private Sub CedulaTextBox_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles CedulaTextBox.KeyDown
         Try
-            If (e.KeyCode = Keys.Enter) Then
+            If (e.KeyCode = Keys.Enter) AndAlso Me.FlatLoad Then
                 Me.BuscarEmpleado()
             End If
 
@@ -410,7 +412,7 @@ Public Class CreateEditEmployeesDialog
     End Sub
 
     Private Sub BtnBuscarTercero_Click(sender As System.Object, e As System.EventArgs) Handles BtnBuscarTercero.Click
-        If Me.BuscarEmpleado() = False Then
+        If Me.FlatLoad AndAlso Me.BuscarEmpleado() = False Then
             MsgBox("Documento no registrado.")
         End If
 
