@@ -63,8 +63,9 @@ Public Class TmtnFingerPrintsDao
             '-------------------------------------------------------------------------------------
 
             Logger.i("Consultas generales _AcsContext.TMTN_FINGERPRINTS", _EnableLog, New System.Diagnostics.StackFrame(True))
+            ' The persons whose templates are loaded are the keys the caller put in FingerPrintsFilter.
             Dim FingerPrintsFilterSK As New List(Of Long)
-            For Each entry As DictionaryEntry In Me.AcsFingerPrints
+            For Each entry As DictionaryEntry In Me.FingerPrintsFilter
                 FingerPrintsFilterSK.Add(entry.Key)
             Next
 

@@ -78,6 +78,12 @@ Public Class SyncTests
         Db.Exec("acs", "UPDATE TMTN_FINGERPRINTS SET FGP_FINGERPRINT = :P1, FGP_VERSION = :P2 WHERE FGP_ID = :P0", 4001, New Byte() {7}, 3)
         Call New TmtnFingerPrintsDao(False, 1, Db.Machine).LoadFingerPrints(1004L)
         Assert.Equal(New Byte() {7}, Db.Scalar("acsreader", "SELECT FGP_FINGERPRINT FROM TMTN_FINGERPRINTS WHERE FGP_ID = :P0", 4001))
+
+        ' Through a reader's connection string: the templates of the persons in FingerPrintsFilter.
+        Db.Exec("acs", "UPDATE TMTN_FINGERPRINTS SET FGP_FINGERPRINT = :P1, FGP_VERSION = :P2 WHERE FGP_ID = :P0", 4001, New Byte() {5}, 4)
+        Dim Dao As New TmtnFingerPrintsDao(False, 1, Db.Machine) With {.FingerPrintsFilter = New Hashtable From {{1004L, Nothing}}}
+        Dao.LoadFingerPrints("Data Source=127.0.0.1:13306/acsreader;User Id=ACSREADER;Password=reader_pw")
+        Assert.Equal(New Byte() {5}, Db.Scalar("acsreader", "SELECT FGP_FINGERPRINT FROM TMTN_FINGERPRINTS WHERE FGP_ID = :P0", 4001))
     End Sub
 
 End Class
