@@ -514,12 +514,12 @@ namespace BelreRix
 
         public void cerrar_conexion2()
         {
-            // Clears the search count, so a later Sincronizar_Usuarios finds no devices until a
-            // new search runs.
+            // Closes the handle in each slot up to the search count, then clears that count, so a
+            // later Sincronizar_Usuarios finds no devices until a new search runs.
             if (m_NumOfDevice > 0)
             {
                 for (int i = 0; i < m_NumOfDevice; ++i)
-                    BSSDK.BS_CloseSocket(m_NumOfDevice);
+                    BSSDK.BS_CloseSocket(m_ConnectedDeviceHandle[i]);
 
                 m_NumOfDevice = 0;
             }

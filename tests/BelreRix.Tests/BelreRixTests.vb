@@ -101,6 +101,11 @@ Public Class BelreRixTests
         Mensajes(Sub() funciones.Sincronizar_Usuarios("127.0.0.2"))
         funciones.cerrar_conexion()
         Assert.NotEqual(BSSDK.BS_SDK_SUCCESS, BSSDK.BS_CloseSocket(primero))
+        ' cerrar_conexion2 closes the handle of each reader the search found.
+        Mensajes(Sub() funciones.Sincronizar_Usuarios("127.0.0.2"))
+        Dim segundo = funciones.m_ConnectedDeviceHandle(0)
+        funciones.cerrar_conexion2()
+        Assert.NotEqual(BSSDK.BS_SDK_SUCCESS, BSSDK.BS_CloseSocket(segundo))
     End Sub
 
     <Fact>
