@@ -21,8 +21,6 @@ Module Screens
     Private Clock As Windows.Forms.Timer
 
     Public Sub LogIn()
-        ' Worker completions are posted here and run by Application.DoEvents on the test thread.
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-CO")
         References.ctx = New SecurityContext()
         Using Context As New AcsContext
@@ -34,6 +32,10 @@ Module Screens
 
     ''' <summary>From now on answers the message boxes of every thread, while this thread waits.</summary>
     Public Sub AnswerMessages()
+        ' Worker completions are posted here and run by Application.DoEvents on the test thread. Mono posts for every
+        ' WindowsFormsSynchronizationContext through one control, made on the thread that makes the first: made here,
+        ' before ShellTests start the program on a thread that ends, it serves every later screen test.
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Messages.Clear()
         Answers.Clear()
         Answered.Clear()

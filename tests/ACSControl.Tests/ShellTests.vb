@@ -15,9 +15,6 @@ Public Class ShellTests
     Private Program As Thread
 
     Private Sub Start()
-        ' Mono posts the work of every WindowsFormsSynchronizationContext through one control, made on the thread that
-        ' makes the first: made here, not on the program's thread, which ends, it still serves the later screen tests.
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         AnswerMessages()
         Program = New Thread(Sub() GetType(MainFrm).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
         Program.SetApartmentState(ApartmentState.STA)
