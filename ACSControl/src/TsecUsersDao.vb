@@ -36,6 +36,9 @@ Public Class TsecUsersDao
     End Function
     Function GetListByName(GrpAdmin As String, Name As String) As List(Of TSEC_USERS)
         Try
+            If Name IsNot Nothing Then
+                Name = Name.ToLower
+            End If
 
             Dim sql As String = " SELECT DISTINCT TSEC_USERS.* FROM TSEC_USERS " &
                                 " LEFT JOIN TSEC_GROUP_MEMBERS ON (GRM_DELETED = 'N' AND TSEC_USERS.USR_ID = TSEC_GROUP_MEMBERS.GRM_MEMBER_ID) " &
@@ -98,6 +101,9 @@ Public Class TsecUsersDao
 
     Function FindUser(GrpAdmin As String, Name As String) As List(Of TSEC_USERS)
         Try
+            If Name IsNot Nothing Then
+                Name = Name.ToLower
+            End If
 
             Dim sql As String = " SELECT DISTINCT TSEC_USERS.* FROM TSEC_USERS " &
                                 " LEFT JOIN TSEC_GROUP_MEMBERS ON (GRM_DELETED = 'N' AND TSEC_USERS.USR_ID = TSEC_GROUP_MEMBERS.GRM_MEMBER_ID) " &
