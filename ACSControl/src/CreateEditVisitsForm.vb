@@ -299,7 +299,7 @@ Public Class CreateEditVisitsForm
                 Return False
             End If
 
-            If CmbEmployee.Text = Nothing Then
+            If CmbEmployee.SelectedValue = Nothing Then
                 MessageBox.Show(Util.GetResxMessage("TmtnVisitsValidateFunctionary"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
@@ -362,6 +362,10 @@ Public Class CreateEditVisitsForm
                             End If
                         End If
                     End If
+                ElseIf (o.VST_EFFECTIVE_DATE >= dtEfectiveDateFinal) Then
+                    ' With no other visit of the person, the validity is held to the same 30 days.
+                    MessageBox.Show("La vigencia de la visita no debe superar los 30 días", Util.GetResxMessage("AppMessage"), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                    Exit Sub
                 End If
 
                 o.VST_EMPLOYEE_ID = CmbEmployee.SelectedValue

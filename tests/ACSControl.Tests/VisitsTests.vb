@@ -166,8 +166,14 @@ Public Class VisitsTests
         Form.TxtPersonUid.Text = "9" & Returning
         Form.MskValidity.Text = Mask(31)
         Form.BtnSave.PerformClick()
-        Assert.Equal({Util.GetResxMessage("AppValidateVisitEfectiveDateLbl"), "La vigencia de la visita no debe superar los 30 días"}, Messages)
+        ' A first visit is held to the 30 days too.
+        Dim First = NewVisitor("Visitante Primero")
+        Form.TxtPersonUid.Text = "9" & First
+        Form.BtnSave.PerformClick()
+        Assert.Equal({Util.GetResxMessage("AppValidateVisitEfectiveDateLbl"), "La vigencia de la visita no debe superar los 30 días", "La vigencia de la visita no debe superar los 30 días"}, Messages)
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", First)))
 
+        Form.TxtPersonUid.Text = "9" & Returning
         Form.MskValidity.Text = Mask(29)
         Form.BtnSave.PerformClick()
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", InForce)))
@@ -182,12 +188,15 @@ Public Class VisitsTests
         Form.TxtPersonUid.Text = "9" & PersonId
         Form.TxtMotive.Text = "Auditoría"
         Form.CmbCompany.SelectedValue = 1L
-        Form.CmbEmployee.SelectedValue = 1L
+        Form.CmbEmployee.Text = "Nadie"
         Form.ChkPrint.Checked = True
+        ' An employee typed that is not in the list is refused.
+        Form.BtnSave.PerformClick()
+        Form.CmbEmployee.SelectedValue = 1L
 
         Answer(DialogResult.No)
         Form.BtnSave.PerformClick()
-        Assert.Equal({Util.GetResxMessage("TmtnVisitsCreateConfirm")}, Messages)
+        Assert.Equal({Util.GetResxMessage("TmtnVisitsValidateFunctionary"), Util.GetResxMessage("TmtnVisitsCreateConfirm")}, Messages)
 
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM TREC_VISITS WHERE VST_PERSON_ID = :P0", PersonId)))
         Assert.False(File.Exists(Label))
