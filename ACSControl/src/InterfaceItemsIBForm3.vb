@@ -209,7 +209,6 @@ Public Class InterfaceItemsIBForm3
                         Employee.EMP_MODIFIED_ON = Now
                         Employee.EMP_VERSION = 1
                         Employee.EMP_DELETED = "N"
-                        Employee.EMP_ENABLED = "Y"
                         Employee.EMP_ID = SeqEmployees
                         SeqEmployees = Util.GetSequence("TMTN_EMPLOYEES_SEQ", Context)
                         Context.TMTN_EMPLOYEES.Add(Me.Employee)
@@ -229,7 +228,6 @@ Public Class InterfaceItemsIBForm3
                         EmployeeVal.EMP_MODIFIED_ON = Now
                         EmployeeVal.EMP_VERSION = EmployeeVal.EMP_VERSION + 1
                         EmployeeVal.EMP_DELETED = "N"
-                        EmployeeVal.EMP_ENABLED = "Y"
                     End If
 
                 Next

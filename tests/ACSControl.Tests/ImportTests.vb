@@ -5,8 +5,8 @@ Imports Xunit
 ''' <summary>
 ''' The bulk import wizard: InterfaceItemsIBMDI shows step 2 (InterfaceItemsIBForm2), which reads and previews a sheet
 ''' of empleados.xlsx, and step 3 (InterfaceItemsIBForm3). Each sheet has a header row and persons with an employee at
-''' branch 1 who reports to employee 1, born 1990-01-02: Hoja1 holds 9221 Raul, 9222 Olga and 9223 Sara; Errores holds
-''' 9211 Ivan and 9212 Ines, whose branch 99 does not exist.
+''' branch 1 who reports to employee 1, born 1990-01-02: Hoja1 holds 9221 Raul, and 9222 Olga and 9223 Sara, whose employees
+''' are disabled (EMP_ENABLED N); Errores holds 9211 Ivan and 9212 Ines, whose branch 99 does not exist.
 ''' </summary>
 Public Class ImportTests
 
@@ -83,10 +83,12 @@ Public Class ImportTests
         Dim NewId = CLng(SqlValue("acs", "SELECT MAX(PER_ID) FROM TMTN_PERSONS WHERE PER_UID IN (:P0, :P1)", "9221", "9223"))
         Assert.Equal("Raul Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_UID = :P0", "9221"))
         Assert.Equal("sara@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", NewId))
+        Assert.Equal("N", SqlValue("acs", "SELECT EMP_ENABLED FROM TMTN_EMPLOYEES WHERE EMP_PERSON_ID = :P0", NewId))
         Assert.Equal("Olga Importado", SqlValue("acs", "SELECT PER_NAME FROM TMTN_PERSONS WHERE PER_ID = :P0", 9222))
         Assert.Equal(2L, CLng(SqlValue("acs", "SELECT PER_VERSION FROM TMTN_PERSONS WHERE PER_ID = :P0", 9222)))
         Assert.Equal("olga@example.com", SqlValue("acs", "SELECT EMP_EMAIL FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222))
         Assert.Equal(1L, CLng(SqlValue("acs", "SELECT EMP_BRANCH_ID FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222)))
+        Assert.Equal("N", SqlValue("acs", "SELECT EMP_ENABLED FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222))
         ' The updated employee keeps its creator and goes up one version.
         Assert.Equal(2L, CLng(SqlValue("acs", "SELECT EMP_VERSION FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222)))
         Assert.IsType(Of DBNull)(SqlValue("acs", "SELECT EMP_CREATED_BY FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", 9222))
