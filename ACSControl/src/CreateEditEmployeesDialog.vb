@@ -241,9 +241,11 @@ Public Class CreateEditEmployeesDialog
                 Me.CmbDeparment.SelectedValue = Me.TmtnEmployee.EMP_DEPARTMENT_ID
                 Me.CmbGroups.SelectedValue = Me.TmtnEmployee.EMP_GROUP_ID
                 Me.TELEFONO_TextBox.Text = Me.TmtnEmployee.EMP_PHONE
-                ' With no stored salary, the box keeps whatever it already held.
+                ' With no stored salary, the box is emptied, so an earlier employee's salary is not kept.
                 If Me.TmtnEmployee.EMP_SALARY IsNot Nothing Then
                     Me.SALARIO_ACTUALTextBox.Text = Me.TmtnEmployee.EMP_SALARY
+                Else
+                    Me.SALARIO_ACTUALTextBox.Text = String.Empty
                 End If
 
 

@@ -68,18 +68,22 @@ Public Class EmployeesTests
         Assert.Equal(2L, CLng(SqlValue("acsreader", "SELECT EMP_BRANCH_ID FROM TMTN_EMPLOYEES WHERE EMP_ID = :P0", EmpId)))
     End Sub
 
-    ''' <summary>The employee had no hire date: the one typed is saved too, and the version goes up by one.</summary>
+    ''' <summary>The employee had no hire date nor salary: the salary of the employee searched before is not kept, the hire date typed is saved too, and the version goes up by one.</summary>
     <Fact>
     Public Sub Edit_SavesTheChangesAndPushesThemToTheReader()
         NewPerson(9102, "9102", "Luis", "Mora")
         SyncFlowToReader()
-        SqlExec("acs", "INSERT INTO TMTN_EMPLOYEES (EMP_ID, EMP_PERSON_ID, EMP_BRANCH_ID, EMP_DEPARTMENT_ID, EMP_GROUP_ID, EMP_ROLE_ID, EMP_REPORT_TO, EMP_EMAIL, EMP_PHONE, EMP_SALARY, EMP_ENABLED, EMP_CREATED_ON, EMP_MODIFIED_ON, EMP_VERSION, EMP_DELETED) VALUES (:P0, :P0, :P1, :P1, :P1, :P1, :P1, :P2, :P3, :P4, :P5, NOW(), NOW(), :P1, :P6)",
-                9102, 1, "luis@example.com", "6019102", 1000, "Y", "N")
+        SqlExec("acs", "INSERT INTO TMTN_EMPLOYEES (EMP_ID, EMP_PERSON_ID, EMP_BRANCH_ID, EMP_DEPARTMENT_ID, EMP_GROUP_ID, EMP_ROLE_ID, EMP_REPORT_TO, EMP_EMAIL, EMP_PHONE, EMP_SALARY, EMP_ENABLED, EMP_CREATED_ON, EMP_MODIFIED_ON, EMP_VERSION, EMP_DELETED) VALUES (:P0, :P0, :P1, :P1, :P1, :P1, :P1, :P2, :P3, NULL, :P4, NOW(), NOW(), :P1, :P5)",
+                9102, 1, "luis@example.com", "6019102", "Y", "N")
         Call New AcsJobDao.TmtnEmployeesDao(False, 1, ScreensMachine).LoadEmployees(9102L)
         Dim Dialog = Open()
+        Dialog.CedulaTextBox.Text = "79300400"
+        Dialog.BtnBuscarTercero.PerformClick()
         Dialog.CedulaTextBox.Text = "9102"
         Dialog.BtnBuscarTercero.PerformClick()
         Assert.Equal("luis@example.com", Dialog.EMAILTextBox.Text)
+        Assert.Equal("", Dialog.SALARIO_ACTUALTextBox.Text)
+        Dialog.SALARIO_ACTUALTextBox.Text = "1000"
         Dialog.EMAILTextBox.Text = "luis.mora@example.com"
         Dialog.MtbDateAdmission.Text = "15/03/2021"
         Dialog.BtnGuardar.PerformClick()
