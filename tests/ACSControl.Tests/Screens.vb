@@ -19,6 +19,7 @@ Module Screens
     Private ReadOnly Answered As New HashSet(Of Form)
     Private ReadOnly Awaited As New List(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
     Private Clock As Windows.Forms.Timer
+    Private Ui As WindowsFormsSynchronizationContext
 
     Public Sub LogIn()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-CO")
@@ -35,7 +36,8 @@ Module Screens
         ' Worker completions are posted here and run by Application.DoEvents on the test thread. Mono posts for every
         ' WindowsFormsSynchronizationContext through one control, made on the thread that makes the first: made here,
         ' before ShellTests start the program on a thread that ends, it serves every later screen test.
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Ui = New WindowsFormsSynchronizationContext()
+        SynchronizationContext.SetSynchronizationContext(Ui)
         Messages.Clear()
         Answers.Clear()
         Answered.Clear()
@@ -83,6 +85,7 @@ Module Screens
 
     ''' <summary>Pumps this thread's messages until Condition gives a value that is not Nothing or False, and gives it back.</summary>
     Public Function WaitFor(Of T)(Condition As Func(Of T)) As T
+        UseScreensContext()
         Dim Limit = Date.Now.AddSeconds(60)
         Do
             Try
@@ -97,12 +100,20 @@ Module Screens
         Throw New TimeoutException("the screen did not get there in time; messages: " & String.Join(" | ", Messages))
     End Function
 
+    ''' <summary>Puts this thread's context back in place of the one xunit wraps it in while a test runs. After the
+    ''' test, xunit waits for each worker begun under its own, and would post that wait's end to this thread, which
+    ''' by then pumps no more: a worker a test leaves running would hang the run.</summary>
+    Private Sub UseScreensContext()
+        SynchronizationContext.SetSynchronizationContext(Ui)
+    End Sub
+
     ''' <summary>The last shown window of type T, once there is one.</summary>
     Public Function Window(Of T As Form)() As T
         Return WaitFor(Function() Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible))
     End Function
 
     Public Function Shown(Of T As Form)(Screen As T) As T
+        UseScreensContext()
         Screen.Show()
         Application.DoEvents()
         Return Screen
