@@ -14,16 +14,47 @@ Public Class ShellTests
 
     Private Program As Thread
 
+    ''' <summary>Posts to the program's thread. Mono's WindowsFormsSynchronizationContext posts the worker completions
+    ''' of every thread to the one that made the first (this test thread), where they would run beside the program.</summary>
+    Private Class ProgramThreadContext
+        Inherits SynchronizationContext
+        Public ReadOnly Target As New Control
+
+        Public Sub New()
+            Target.CreateControl()
+        End Sub
+
+        Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
+            Target.BeginInvoke(d, state)
+        End Sub
+
+        Public Overrides Sub Send(d As SendOrPostCallback, state As Object)
+            Target.Invoke(d, state)
+        End Sub
+
+        Public Overrides Function CreateCopy() As SynchronizationContext
+            Return Me
+        End Function
+    End Class
+
     Private Sub Start()
         AnswerMessages()
-        Program = New Thread(Sub() GetType(MainFrm).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
+        ' Kept off, else the program's first control puts a WindowsFormsSynchronizationContext in this one's place.
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Program = New Thread(Sub()
+                                 Dim Context As New ProgramThreadContext()
+                                 SynchronizationContext.SetSynchronizationContext(Context)
+                                 GetType(MainFrm).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+                                 Context.Target.Dispose()
+                             End Sub)
         Program.SetApartmentState(ApartmentState.STA)
         Program.Start()
     End Sub
 
-    ''' <summary>Fills the login, once it has loaded its cities, as a user does and presses LOGIN.</summary>
+    ''' <summary>Fills the login, once it has loaded its cities, as a user does and presses LOGIN. Until the login's
+    ''' window is made, InvokeRequired is False and Mono's Invoke runs on this thread, beside the program.</summary>
     Private Sub LogIn(User As String, Password As String)
-        Dim Login = WaitFor(Function() If(References._loginFrm IsNot Nothing AndAlso References._loginFrm.Visible AndAlso
+        Dim Login = WaitFor(Function() If(References._loginFrm IsNot Nothing AndAlso References._loginFrm.InvokeRequired AndAlso References._loginFrm.Visible AndAlso
             CBool(References._loginFrm.Invoke(Function() References._loginFrm.CmbCities.Items.Count > 0)), References._loginFrm, Nothing))
         Login.Invoke(Sub()
                          Login.UsernameTextBox.Text = User
