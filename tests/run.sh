@@ -13,6 +13,9 @@ if [ -z "$DISPLAY" ]; then
   export DISPLAY=:97; sleep 1
 fi
 export MONO_IOMAP=all
+# Mono's X input method makes an input context on each thread that opens a window (a worker's message box), and
+# libX11 at times crashes when two threads do so at once. No test types composed characters.
+export MONO_WINFORMS_XIM_STYLE=disabled
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
